@@ -1,0 +1,4 @@
+Partial Class frmArrivalOutlay
+    Inherits Parent
+
+End Class

@@ -1,0 +1,3 @@
+Partial Public Class frmShowCfk
+    Inherits Parent
+End Class
