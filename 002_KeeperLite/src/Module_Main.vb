@@ -34,15 +34,6 @@ Partial Module Module_Main
     Public billNom As String
     Public billDate As String
     Public showQ As Double
-    Public Structure At_ExcelPar
-        Dim FontName, FileOut, NameList As String
-        Dim type_scr As Integer
-        Dim FontSize, SizeHead, SizeFoot, LeftScr, RightScr, FirstHTr, Top_FTr, Left_FTr, Right_FTr, CodeKr, HorizontalAlign As Integer
-        Dim shape As Boolean 'рамка
-        Dim shapeR As Integer 'рамка мин=0, макс=-4134
-        Dim BAlign, HAlign As Integer
-        Dim FirstPage As Integer
-    End Structure
     Public GlPar As At_ExcelPar
     Public ToExcel As Boolean = True
 
@@ -91,11 +82,6 @@ Partial Module Module_Main
     'Переменные для построения ДЕРЕВА СПРАВОЧНИКОВ
     Public ProgTree As System.Windows.Forms.TreeView = Nothing
     Public ImgProg As System.Windows.Forms.ImageList = Nothing
-    Public Structure MTr
-        Dim NameTutorVert As String 'Имя картинки "ствола" дерева
-        Dim NameTutorWidth As String 'Имя картинки "ветви" дерева
-        Dim lMenu As Integer 'Количество элементов в меню
-    End Structure
     Public MMt As MTr = Nothing
     Public MMt1 As MTr = Nothing
     Public EnablePeriod As Boolean = False 'Переменные для построения строки периода дат при формировании отчера
