@@ -32,40 +32,7 @@ Partial Module Module_Main
                 Cur_Dir = f
                 'присвоение новой строки соединения
                 set_Con()
-                Dim v1 As String = ""
-                Dim new_ver As Boolean = False
-                'проверка на версию
-                v1 = ""
-
-                ' The loop ends only when tblVer returns exactly N_VerDB. A different version
-                ' resets v1 to "" so the loop runs again. After each failure the user either opens
-                ' frmTest and the query is retried, or presses Cancel and End closes the program.
-                While v1 = ""
-                    Try
-                        ' A failed query, such as a missing table or an unreadable file, is
-                        ' treated the same as an empty version.
-                        v1 = tblCommand1("SELECT top 1 fldVer FROM tblVer ")
-                    Catch ex As Exception
-                        v1 = ""
-                    End Try
-                    If v1 <> "" Then
-                        If v1 <> N_VerDB Then
-                            new_ver = True
-                            v1 = ""
-                        End If
-                    Else
-                        new_ver = True
-                    End If
-                    If new_ver = True Then
-                        If MsgBox(s_err8, MsgBoxStyle.Question + MsgBoxStyle.OkCancel, s_err2) = MsgBoxResult.Ok Then
-                            Dim fm As New frmTest
-                            fm.ShowDialog()
-                        Else
-                            End
-                        End If
-                        new_ver = False
-                    End If
-                End While
+                test_ver()
 
                 'сохранение в реестре пути
                 SaveSetting(MyName, MySection & N_VerDB, name1, Cur_Dir)
@@ -80,6 +47,44 @@ Partial Module Module_Main
             End If
         End If
         fd.Dispose()
+    End Sub
+
+    'проверка версии базы данных: новая или старая база проходит через frmTest
+    Sub test_ver()
+        Dim v1 As String = ""
+        Dim new_ver As Boolean = False
+        'проверка на версию
+        v1 = ""
+
+        ' The loop ends only when tblVer returns exactly N_VerDB. A different version
+        ' resets v1 to "" so the loop runs again. After each failure the user either opens
+        ' frmTest and the query is retried, or presses Cancel and End closes the program.
+        While v1 = ""
+            Try
+                ' A failed query, such as a missing table or an unreadable file, is
+                ' treated the same as an empty version.
+                v1 = tblCommand1("SELECT top 1 fldVer FROM tblVer ")
+            Catch ex As Exception
+                v1 = ""
+            End Try
+            If v1 <> "" Then
+                If v1 <> N_VerDB Then
+                    new_ver = True
+                    v1 = ""
+                End If
+            Else
+                new_ver = True
+            End If
+            If new_ver = True Then
+                If MsgBox(s_err8, MsgBoxStyle.Question + MsgBoxStyle.OkCancel, s_err2) = MsgBoxResult.Ok Then
+                    Dim fm As New frmTest
+                    fm.ShowDialog()
+                Else
+                    End
+                End If
+                new_ver = False
+            End If
+        End While
     End Sub
 
 

@@ -438,6 +438,41 @@ Partial Module Module_Main
     Public PNameFileImport As String = ""
 
     Public Sub Main()
+        'каталоги программы: база, схема и шаблоны лежат рядом с программой
+        Setup_Dir = Application.StartupPath
+        XML_Dir = Setup_Dir & "\" & NameXML
+        XLT_Dir = Setup_Dir & "\XLT"
+        Cur_Dir = GetSetting(MyName, MySection & N_VerDB, name1, Setup_Dir & "\" & name_Data)
+        UserXLT_Dir = GetSetting(MyName, MySection, name20, Setup_Dir & TUserXLTDir)
+        Log_Dir = GetSetting(MyName, MySection, name9, Setup_Dir)
+        Cfk_dir = GetSetting(MyName, MySection, name3, Setup_Dir)
+        Lang = GetSetting(MyName, MySection, name300, Lang)
+        User_Pictures = GetSetting(MyName, MySection, name36, User_Pictures)
+        ImageDevices = GetSetting(MyName, MySection, name67, ImageDevices)
+        ImageOutlay = GetSetting(MyName, MySection, name68, ImageOutlay)
+        PDepotDeviceDelete = GetSetting(MyName, MySection, name86, PDepotDeviceDelete)
+        set_Event(name117, P_Win) : set_Event(name167, PEnableSn) : set_Event(name169, ToExcel)
+        set_Event(name305, EnableNormDev) : set_Event(name306, EnableNormOut)
+        set_Event(name307, EnableGarDevice) : set_Event(name308, EnableDateLife)
+        set_int(name309, PGarDevice1) : set_int(name310, PGarDevice2)
+        set_int(name311, PDateLife1) : set_int(name312, PDateLife2)
+        set_Event(name299, P_InvNom) : set_Event(name298, P_InvNumber) : set_int(name297, P_TNumber)
+        set_Event(name296, P_InvNomProg) : set_Event(name295, P_InvNumberProg) : set_int(name294, P_TNumberProg)
+        set_Event(name293, P_InvNomLicense) : set_Event(name292, P_InvNumberLicense) : set_int(name291, P_TNumberLicense)
+        set_Event(name288, P_InvNomOrder) : set_Event(name287, P_InvNumberOrder) : set_int(name286, P_TNumberOrder)
+        ReadColor(name301, PDeviceNormColor) : ReadColor(name302, PDeviceCrVColor)
+        ReadColor(name303, POutlayNormColor) : ReadColor(name304, POutlayCrVColor)
+        TypeOfVersion = "0"
+        set_Con()
+        'проверка лицензии: без ключа программа работает в пробном режиме
+        bool_reg = reg()
+        If System.IO.File.Exists(Cur_Dir) Then
+            test_ver()
+        Else
+            MsgBox(s_err1, MsgBoxStyle.Exclamation, s_err2)
+            open_file()
+        End If
+        Application.Run(New frmStart)
     End Sub
 
     'Процедура заполнения строки таблицы tmp по id для создания уникального значения поля кода
