@@ -709,8 +709,8 @@ Partial Module Module_Main
         ByVal m_Jx1 As Integer, ByVal vis1 As Boolean, ByVal m_I11 As Integer, _
         ByVal m_J11 As Integer, ByVal Arr_Z1(,) As String, ByVal m_Arr_Z1 As Integer, _
         ByVal OpenUserXlt1 As Boolean, ByRef ff1 As Windows.Forms.Form, _
-        ByVal N_Table11 As String, ByVal N_Table21 As String, ByVal N_Table31 As String, _
-        ByVal N_Table41 As String, Optional typeRep As Integer = 0, _
+        Optional ByVal N_Table11 As String = "", Optional ByVal N_Table21 As String = "", Optional ByVal N_Table31 As String = "", _
+        Optional ByVal N_Table41 As String = "", Optional typeRep As Integer = 0, _
         Optional N_Tablex11 As String = "", Optional nKx As String = "", _
         Optional Sortx As String = "", Optional nK1x As String = "", Optional nK2x As String = "", _
         Optional nK3x As String = "", Optional nK4x As String = "", Optional nK5x As String = "")
