@@ -108,7 +108,7 @@ Partial Module Module_Main
                 ' Releasing the runtime wrapper and collecting lets this process drop its hold on
                 ' Excel. Excel itself stays open and visible for the user.
                 If ToExcel Then
-                    Marshal.ReleaseComObject(objApp)
+                    If Marshal.IsComObject(objApp) Then Marshal.ReleaseComObject(objApp)
                     objApp = Nothing
                     GC.Collect()
                 Else

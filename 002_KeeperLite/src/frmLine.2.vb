@@ -419,7 +419,8 @@ Partial Public Class frmLine
                     If USc = True Then
                         Thread.CurrentThread.CurrentCulture = NCB
                     End If
-                    Runtime.InteropServices.Marshal.ReleaseComObject(XX) : XX = Nothing : GC.Collect()
+                    If Runtime.InteropServices.Marshal.IsComObject(XX) Then Runtime.InteropServices.Marshal.ReleaseComObject(XX)
+                    XX = Nothing : GC.Collect()
                 Else
                     ' This shows the hidden Calc document.
                     sst.getCurrentController().getFrame().getContainerWindow().setVisible(True)

@@ -911,7 +911,7 @@ Partial Public Class frmLine
                 ' process's hold on the Excel instance.
                 If ToExcel Then
                     ExcelApp.Visible = True
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelApp)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(ExcelApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelApp)
                     ExcelApp = Nothing
                     GC.Collect()
                 Else

@@ -207,7 +207,7 @@ Partial Public Class frmLine
                     ' Excel is made visible before its reference is released, so the user keeps
                     ' the filled workbook open.
                     ExcVar.Visible = True
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcVar)
+                    If System.Runtime.InteropServices.Marshal.IsComObject(ExcVar) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcVar)
                     ExcVar = Nothing
                     System.GC.Collect()
                 Else

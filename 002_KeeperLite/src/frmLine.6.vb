@@ -748,7 +748,7 @@ Partial Public Class frmLine
                 ' process's COM reference is released.
                 If ToExcel Then
                     BuRes.Visible = True
-                    Marshal.ReleaseComObject(BuRes)
+                    If Marshal.IsComObject(BuRes) Then Marshal.ReleaseComObject(BuRes)
                     BuRes = Nothing
                     GC.Collect()
                 Else

@@ -263,7 +263,7 @@ Partial Public Class frmLine
                     ' reference is released.
                     xspreadsheetdocument.Visible = True
 
-                    ReleaseComObject(xspreadsheetdocument)
+                    If IsComObject(xspreadsheetdocument) Then ReleaseComObject(xspreadsheetdocument)
                     xspreadsheetdocument = Nothing
                     GC.Collect()
 
