@@ -1,0 +1,79 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class repo_SeleDeviceMol
+    Inherits Parent
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
+        Me.MenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem3 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.TxtPeople = New System.Windows.Forms.TextBox()
+        Me.Button9 = New System.Windows.Forms.Button()
+        Me.MenuStrip1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MenuStrip1
+        '
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MenuItem1, Me.MenuItem3, Me.MenuItem2})
+        Me.MenuStrip1.Name = "MenuStrip1"
+        Me.MenuItem1.Name = "MenuItem1"
+        Me.MenuItem1.Text = "Печать отчёта"
+        Me.MenuItem3.Name = "MenuItem3"
+        Me.MenuItem3.Text = "Редактировать шаблон"
+        Me.MenuItem2.Name = "MenuItem2"
+        Me.MenuItem2.Text = "Просмотр данных"
+        '
+        'GroupBox1: сотрудник
+        '
+        Me.GroupBox1.Controls.Add(Me.TxtPeople)
+        Me.GroupBox1.Controls.Add(Me.Button9)
+        Me.GroupBox1.Location = New System.Drawing.Point(7, 35)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(226, 48)
+        Me.GroupBox1.Text = " Материально ответственный "
+        Me.TxtPeople.Location = New System.Drawing.Point(6, 19)
+        Me.TxtPeople.Name = "TxtPeople"
+        Me.TxtPeople.ReadOnly = True
+        Me.TxtPeople.Size = New System.Drawing.Size(187, 20)
+        Me.Button9.Location = New System.Drawing.Point(199, 18)
+        Me.Button9.Name = "Button9"
+        Me.Button9.Size = New System.Drawing.Size(22, 22)
+        Me.Button9.Text = "..."
+        '
+        'repo_SeleDeviceMol
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.ClientSize = New System.Drawing.Size(360, 100)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.MenuStrip1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MainMenuStrip = Me.MenuStrip1
+        Me.MaximizeBox = False
+        Me.Name = "repo_SeleDeviceMol"
+        Me.Text = "Оборудование по сотрудникам"
+        Me.MenuStrip1.ResumeLayout(False)
+        Me.MenuStrip1.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents MenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents TxtPeople As System.Windows.Forms.TextBox
+    Friend WithEvents Button9 As System.Windows.Forms.Button
+End Class
