@@ -525,7 +525,7 @@ Partial Public Class frmImportMag
     End Sub
 
 
-    Private Sub lsv1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lsv1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsv1.ColumnClick
         ' A new comparer is set for the clicked column each time a header is clicked.
         lsv1.ListViewItemSorter = New MListViewItemComparer(e.Column)
         Mset_header(e.Column, CType(sender, ListView))

@@ -478,12 +478,12 @@ Partial Public Class frmImportMag
             Loop
         End If
     End Sub
-    Private Sub frmImportMag_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmImportMag_Closing(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         End_Import = True
         If Not ThreadImport Is Nothing Then ThreadImport.Abort()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         End_Import = True
         Me.Button2.Enabled = False
     End Sub

@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class frmImportMag
     Inherits Parent
 
-    Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         If lsv1.SelectedItems.Count > 0 Then
             ' Clearing first means a row from an earlier selection is never reused. When
             ' TypeOfVersion is not "0" the table stays empty and the message is shown.
@@ -80,11 +80,11 @@ Partial Public Class frmImportMag
         End If
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         dblclick()
     End Sub
 
-    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' stImp disables Button1 while an import runs, so the timer cannot start a second one on
         ' top of it.
         If Button1.Enabled And cAuto.Checked Then
@@ -159,23 +159,23 @@ Partial Public Class frmImportMag
 
     End Sub
 
-    Private Sub Up_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Up_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Up.ValueChanged
         ' The interval is stored for later sessions and mirrored in PCompareHour for the current
         ' one.
         SaveSetting(MyName, MySection, name107, Up.Value)
         PCompareHour = Up.Value
     End Sub
 
-    Private Sub lsv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lsv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsv1.DoubleClick
         dblclick()
 
     End Sub
 
-    Private Sub lsv1_ItemMouseHover(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemMouseHoverEventArgs)
+    Private Sub lsv1_ItemMouseHover(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemMouseHoverEventArgs) Handles lsv1.ItemMouseHover
         setToolTip(ToolTip2, lsv1, e)
     End Sub
 
-    Private Sub frmImportMag_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmImportMag_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Cursor = Cursors.WaitCursor
         lsv1.Dispose()
         SaveLsv(Me, lsv1)
@@ -185,7 +185,7 @@ Partial Public Class frmImportMag
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         showHTM("\f4\comimport.htm")
     End Sub
 

@@ -123,7 +123,7 @@ Partial Public Class frmScan
         AddHandler txtIP7.Leave, AddressOf RefrTxtIP
         AddHandler txtIP8.Leave, AddressOf RefrTxtIP
         ' Restores whether range scanning is on from the stored setting name162.
-        checkIPFix.Checked = CType(GetEvent(name162), Boolean)
+        checkIPFix.Checked = (GetEvent(name162) = True.ToString)
         checkIP.Checked = True
         imlIP = New ImageList
         imlIP.Images.Add(pctIP.Image)
@@ -136,8 +136,8 @@ Partial Public Class frmScan
         lsv1.Columns.Add(snl3, 120, HorizontalAlignment.Center)
         SetHeader(Me, lsv1)
         If TypeOfVersion = "0" Then
-            cn = New OleDb.OleDbConnection(S_Con)
-            da = New OleDb.OleDbDataAdapter("select * from tblIP order by fldNameIP", cn)
+            c = New OleDb.OleDbConnection(S_Con)
+            da = New OleDb.OleDbDataAdapter("select * from tblIP order by fldNameIP", c)
             cm = New OleDb.OleDbCommandBuilder(da)
             da.FillSchema(ds, SchemaType.Source, "tblIP")
             da.Fill(ds, "tblIP")
@@ -295,6 +295,8 @@ Partial Public Class frmScan
             SaveSetting(MyName, MySection, name168, nup2.Value.ToString)
         End If
 
+        ' The search thread reports through BeginInvoke, which needs the window handle.
+        CreateHandle()
         add_dom()
 
     End Sub

@@ -21,7 +21,7 @@ Partial Public Class frmShowChanges
     Private iml2 As System.Windows.Forms.ImageList
     Public F2 As System.IO.FileInfo
     Public F As System.IO.FileInfo
-    Dim Sr As System.IO.StreamWriter
+    Dim Sr As System.IO.StreamReader
     Dim Sw As System.IO.StreamWriter
     Dim s1 As String = "Период изменений : "
     Dim s2 As String = "Дата"
