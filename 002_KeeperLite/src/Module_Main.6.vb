@@ -128,6 +128,22 @@ Partial Module Module_Main
 		PSprKod = "xxx"
 	End Sub
 	''' <summary>
+	''' Коды справочника nametable (поле kod) по порядку строк, для версии SQL Server
+	''' (TypeOfVersion "1"); массив того же размера, что у вызывающих форм (frmShowPlacing).
+	''' </summary>
+	Public Function GetListSprArray(ByVal nametable As String, ByVal kod As String) As String()
+		Dim arr(200000) As String
+		Dim dts As New DataSet()
+		Dim oda As New SqlClient.SqlDataAdapter("select * from " & nametable, New SqlClient.SqlConnection(S_Con1))
+		oda.Fill(dts, nametable)
+		Dim j As Integer = 0
+		For Each dbr As DataRow In dts.Tables(nametable).Rows
+			arr(j) = dbr(kod)
+			j = j + 1
+		Next
+		Return arr
+	End Function
+	''' <summary>
 	''' If kod is not found, or its position is past the last item, index 0 is selected, so cmb
 	''' needs at least one item.
 	''' </summary>

@@ -407,6 +407,23 @@ Public Class frmAdm
 
     End Sub 'init_comp
 
+    ' Arr_TMenu (имя пункта, текст) заполняется из главного меню окна-владельца: по нему
+    ' testGrMenu заводит права группы на пункты меню, а frmMain.logon их применяет.
+    Private Sub frmAdm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        If Arr_TMenu(0, 0) <> "" OrElse Not TypeOf Owner Is frmMain Then Exit Sub
+        Dim i As Integer = 0
+        For Each m As ToolStripItem In CType(Owner, frmMain).MenuStrip1.Items
+            If Not TypeOf m Is ToolStripMenuItem Then Continue For
+            For Each p As ToolStripItem In {m}.Concat(CType(m, ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem))
+                If TypeOf p Is ToolStripMenuItem AndAlso p.Name <> "" AndAlso i < Max_TMenu Then
+                    Arr_TMenu(i, 0) = p.Name
+                    Arr_TMenu(i, 1) = p.Text.Replace("&", "")
+                    i += 1
+                End If
+            Next
+        Next
+    End Sub
+
     Private Sub trv1_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles trv1.MouseDown
         ' Get the tree node at that mouse coordinates 
         mySelectedNode = trv1.GetNodeAt(e.X, e.Y)

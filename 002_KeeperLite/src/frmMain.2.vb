@@ -28,7 +28,7 @@ Partial Public Class frmMain
         Dim F_ As New frmSprKindService()
         F_.Show(CType(Me, IWin32Window))
     End Sub
-    Private Sub MenuItem95_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem95_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem95.Click
         ' Show returns once the form is loaded, without waiting for it to close, so the wait
         ' cursor covers only creation and loading.
         Me.Cursor = Cursors.WaitCursor
@@ -42,7 +42,7 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem96_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem96_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem96.Click
         Me.Cursor = Cursors.WaitCursor
         strKodDevice = "xxx"
         strKodPeople = "xxx"
@@ -53,12 +53,12 @@ Partial Public Class frmMain
         F_.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub MenuItem97_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem97_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem97.Click
         Me.Cursor = Cursors.WaitCursor
         ShowSpr("tblTypeOrder")
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub MenuItem98_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem98_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem98.Click
         Me.Cursor = Cursors.WaitCursor
         StrKodOrder = "xxx"
         EnableSeleOrder = False
@@ -67,12 +67,12 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem100_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem100_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem100.Click
         Me.Cursor = Cursors.WaitCursor
         ShowSpr("tblSprStateOutlay")
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub MenuItem102_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem102_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem102.Click
         Me.Cursor = Cursors.WaitCursor
         strKodPeople = "xxx"
         strKodPlace = "xxx"
@@ -83,7 +83,7 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         Me.Cursor = Cursors.WaitCursor
         ' Only code running while the dialog is open can set enable_SelectPlace to True between
         ' these lines. Clearing it before and after keeps a value left from an earlier run from
@@ -100,92 +100,92 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem103_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem103_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem103.Click
         Dim F_repo_SeleIP As New repo_SeleIP()
         F_repo_SeleIP.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem104_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem104_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem104.Click
         Dim F_repo_SeleInvSer As New repo_SeleInvSer()
         F_repo_SeleInvSer.Show(CType(Me, IWin32Window))
     End Sub
-    Private Sub MenuItem105_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem105_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem105.Click
         Dim F_repo_SeleParam As New repo_SeleParam()
         F_repo_SeleParam.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem106_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem106_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem106.Click
         Dim F_repo_SeleDevicePrice As New repo_SeleDevicePrice()
         F_repo_SeleDevicePrice.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem107_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem107_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem107.Click
         Dim F_repo_SeleDeviceMol As New repo_SeleDeviceMol()
         F_repo_SeleDeviceMol.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem108_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem108_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem108.Click
         Dim F_repo_SeleMove As New repo_SeleMove()
         F_repo_SeleMove.Show(CType(Me, IWin32Window))
     End Sub
-    Private Sub MenuItem109_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem109_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem109.Click
         Dim F_repo_SelePlanService As New repo_SelePlanService()
         F_repo_SelePlanService.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem110_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem110_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem110.Click
         Dim F_repo_SeleHistoryService As New repo_SeleHistoryService()
         F_repo_SeleHistoryService.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem111_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem111_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem111.Click
         Dim F_repo_SeleList As New repo_SeleList()
         F_repo_SeleList.Show(CType(Me, IWin32Window))
     End Sub
-    Private Sub MenuItem34_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem34_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem34.Click
         Dim F_repo_SeleProgramms As New repo_SeleProgramms()
         F_repo_SeleProgramms.Show(CType(Me, IWin32Window))
     End Sub
-    Private Sub MenuItem54_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem54_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem54.Click
         Dim F_repo_SeleMove1 As New repo_SeleMove1()
         F_repo_SeleMove1.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem37_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
         Dim F_repo_SeleOutlay As New repo_SeleOutlay()
         F_repo_SeleOutlay.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem50_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem50_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem50.Click
         Dim F_repo_SeleOutlayRas As New repo_SeleOutlayRas()
         F_repo_SeleOutlayRas.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem53_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem53_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem53.Click
         Dim F_repo_SeleCostOutlay As New repo_SeleCostOutlay()
         F_repo_SeleCostOutlay.Show(CType(Me, IWin32Window))
     End Sub
-    Private Sub MenuItem38_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem38_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem38.Click
         Dim F_repo_SeleDeviceAll As New repo_SeleDeviceAll()
         F_repo_SeleDeviceAll.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem49_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem49_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem49.Click
         Dim F_repo_SeleDeviceUst As New repo_SeleDeviceUst()
         F_repo_SeleDeviceUst.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem39_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem39_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem39.Click
         Dim F_repo_SeleDeviceInv As New repo_SeleDeviceInv()
         F_repo_SeleDeviceInv.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem52_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem52_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem52.Click
         Dim F_repo_SeleCosts As New repo_SeleCosts()
         F_repo_SeleCosts.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem33_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem33_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         Me.Cursor = Cursors.WaitCursor
         ' Same flag handling as for places: the report opens only if the dialog set
         ' enable_SelectPeople during this run.
@@ -201,59 +201,59 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem59_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem59_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem59.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_ As New frmImport()
         F_.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem61_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem61_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem61.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_frmCfk As New frmCfk()
         F_frmCfk.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem85_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem85_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem85.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_frmMergeModel As New frmMergeModel()
         F_frmMergeModel.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub MenuItem87_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem87_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem87.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_frmImportMag As New frmImportMag()
         F_frmImportMag.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub MenuItem88_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem88_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem88.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_frmPeriodImpMag As New frmPeriodImpMag()
         F_frmPeriodImpMag.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub MenuItem84_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem84_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem84.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_Query As New frmQuery()
         F_Query.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub MenuItem67_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem67_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem67.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_frmSetEvent As New frmSetEvent()
         F_frmSetEvent.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem68_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem68_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem68.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_frmSeekEvent As New frmSeekEvent()
         F_frmSeekEvent.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem121_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem121_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem121.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_Query As New frmShowPeople()
         F_Query.EnableSelect = False
@@ -261,21 +261,21 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem122_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem122_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem122.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_Query As New frmShowPlace()
         F_Query.EnableSelect = False
         F_Query.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub MenuItem94_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem94_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem94.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_ As New frmSprKindService()
         F_.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub lsv2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lsv2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsv2.ColumnClick
         ' Setting a new comparer re-sorts the list at once. A fresh comparer is made for each
         ' clicked column.
         lsv2.ListViewItemSorter = New MListViewItemComparer(e.Column)
@@ -351,15 +351,15 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub MenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem.Click
         itClick()
     End Sub
 
-    Private Sub lsv2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lsv2_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsv2.DoubleClick
         itClick()
     End Sub
 
-    Private Sub MenuItem63_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem63_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem63.Click
         Me.Cursor = Cursors.WaitCursor
         ' A form shown with ShowDialog is hidden, not disposed, when closed, so Using releases it.
         Using F_Adm As New frmAdm
@@ -368,13 +368,13 @@ Partial Public Class frmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem62_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem62_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem62.Click
         Using F_CP As New frmCP
             F_CP.ShowDialog(CType(Me, IWin32Window))
         End Using
     End Sub
 
-    Private Sub MenuItem45_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem45_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem45.Click
         ' The clear dialog opens only when MsgShow returns True for the s23 prompt.
         If MsgShow(CType(Me, Form), s23, 1, s_err2) Then
             Using F_Adm As New frmClear
@@ -383,22 +383,22 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub MenuItem48_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem48_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem48.Click
         Using F_test As New frmTest
             F_test.ShowDialog(CType(Me, IWin32Window))
         End Using
     End Sub
 
-    Private Sub btclose_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btclose_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles btclose.MouseEnter
         ' pp5 and pp4 serve as image sources for the hover and normal looks of the close button.
         btclose.Image = pp5.Image
     End Sub
 
-    Private Sub btclose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btclose_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles btclose.MouseLeave
         btclose.Image = pp4.Image
     End Sub
 
-    Private Sub MenuItem70_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem70_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem70.Click
         trv1.Nodes.Clear()
         setVis(True)
         ' Setup_Dir and instr_file are joined with no separator added.
@@ -512,7 +512,7 @@ Partial Public Class frmMain
     ''' cleared back to 1, so reopening it reads the disk again. A loaded folder that yielded no
     ''' children stays 2, and later clicks on it do nothing.
     ''' </summary>
-    Private Sub trv1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub trv1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles trv1.Click
         If trv1.SelectedNode IsNot Nothing Then
             Dim node As TreeNode = trv1.SelectedNode
             If node.GetNodeCount(True) = 0 Then
@@ -541,7 +541,7 @@ Partial Public Class frmMain
     ''' Selects the node under the pointer on mouse down, so the following Click sees the node just
     ''' clicked. A press on empty space leaves the previous selection.
     ''' </summary>
-    Private Sub trv1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub trv1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles trv1.MouseDown
         trv1SelNode = trv1.GetNodeAt(e.X, e.Y)
         If trv1SelNode IsNot Nothing Then
             trv1.SelectedNode = trv1SelNode
@@ -563,17 +563,17 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub btclose_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btclose_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btclose.Click
         setVis(False)
     End Sub
 
-    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
         If e.KeyCode = Keys.Return Then
             findText()
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         findText()
     End Sub
 
@@ -668,19 +668,19 @@ Partial Public Class frmMain
         Next
     End Sub
 
-    Private Sub MenuItem43_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem43_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem43.Click
         Using F_Adm As New frmActiv
             F_Adm.ShowDialog(CType(Me, IWin32Window))
         End Using
     End Sub
 
-    Private Sub MenuItem41_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem41_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
         Using F_Adm As New frmZag
             F_Adm.ShowDialog(CType(Me, IWin32Window))
         End Using
     End Sub
 
-    Private Sub MenuItem101_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem101_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem101.Click
         Using F_comp As New frmCompression
             F_comp.ShowDialog(CType(Me, IWin32Window))
         End Using
@@ -692,28 +692,28 @@ Partial Public Class frmMain
         F_.Show(CType(Me, IWin32Window))
     End Sub
 
-    Private Sub MenuItem150_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem150_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem150.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_ As New frmScan()
         F_.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem151_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem151_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem151.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_ As New frmShowLog()
         F_.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem152_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem152_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem152.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_ As New frmShowChanges()
         F_.Show(CType(Me, IWin32Window))
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem153_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem153_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem153.Click
         Me.Cursor = Cursors.WaitCursor
         Dim F_ As New frmReports()
         F_.Show(CType(Me, IWin32Window))
@@ -724,7 +724,7 @@ Partial Public Class frmMain
     ''' The template list is rebuilt each time the menu item is selected, so files added or removed
     ''' since the last time show up.
     ''' </summary>
-    Private Sub MenuItem154_Select(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem154_Select(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem154.DropDownOpening
         show_UserXlt()
     End Sub
 

@@ -4,7 +4,7 @@ Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
 	
 	
-	Private Sub MenuItem114_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub MenuItem114_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem114.Click
 		Me.Cursor = Cursors.WaitCursor
         PEnableLicense = False
         StrKodOrder = "xxx"

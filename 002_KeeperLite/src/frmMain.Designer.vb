@@ -1,5 +1,18 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
+
+    'Форма переопределяет dispose для очистки списка компонентов.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Является обязательной для конструктора форм Windows Forms
+    Private components As System.ComponentModel.IContainer
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -1306,4 +1319,109 @@ Partial Class frmMain
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents MenuItem112 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem12 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItem93 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem95 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem96 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem102 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem98 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem14 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem130 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem20 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem21 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem22 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem100 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem26 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem92 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItem97 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem94 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem19 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem25 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem27 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem28 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem51 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem99 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem120 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem121 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem122 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem65 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem84 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItem68 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem67 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem46 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem150 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem151 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem152 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem59 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem61 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem85 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItem87 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem88 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem31 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem153 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem205 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem103 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem32 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem33 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem34 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem37 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem50 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem38 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem49 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem39 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItem52 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem53 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem54 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem104 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem105 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem106 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem107 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem108 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem109 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem110 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem111 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem40 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem70 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem41 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MenuItem63 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem62 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem91 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem42 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem43 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem101 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem48 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MenuItem45 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BottomToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents TopToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents RightToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents LeftToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents ContentPanel As System.Windows.Forms.ToolStripContentPanel
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ProgressBar1 As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel4 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents pp3 As System.Windows.Forms.PictureBox
+    Friend WithEvents pp2 As System.Windows.Forms.PictureBox
+    Friend WithEvents pp1 As System.Windows.Forms.PictureBox
+    Friend WithEvents pct1 As System.Windows.Forms.PictureBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents MenuItem114 As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -6,7 +6,7 @@ Partial Public Class frmMain
     Dim s_z2 As String
     Dim s20 As String
     Dim s21 As String
-    Private bW As System.ComponentModel.BackgroundWorker
+    Private WithEvents bW As New System.ComponentModel.BackgroundWorker
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
@@ -26,7 +26,7 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         'Empty unused threads.
         If ThreadImport IsNot Nothing Then ThreadImport.Abort()
@@ -34,8 +34,10 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         refPPrg(95)
+        ' Индикатор хода работ в строке состояния (InitPgr/SetPgr/ClearPgr).
+        pProgress = ProgressBar1
         pProgress.Visible = False
         status_panel1()
 
@@ -67,7 +69,7 @@ Partial Public Class frmMain
             StatusStrip1.Items(0).Text = s_z2 & Cur_Dir
         End If
     End Sub
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         StatusStrip1.Items(4).Text = "" & Format(Now, "HH:mm:ss")
         status_panel1()
         ' Auto_Start lets the background worker and the reminder window start only once, on the
@@ -365,7 +367,7 @@ Partial Public Class frmMain
             End If
         Next
     End Sub
-    Private Sub lsv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lsv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsv1.DoubleClick
         Dim oComponent, t As Object
         If lsv1.SelectedItems.Count > 0 Then
 
@@ -392,27 +394,27 @@ Partial Public Class frmMain
             Next
         Next
     End Sub
-    Private Sub MenuItem25_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem25_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
 
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprSupplier")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
         Cursor = Cursors.WaitCursor
         Dim frm2 As New frmSprPrograms
         frm2.Show(Me)
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblDomain")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprCorp")
         Cursor = Cursors.Default
@@ -420,56 +422,56 @@ Partial Public Class frmMain
 
 
 
-    Private Sub MenuItem51_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem51_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem51.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprDop")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblEdizm")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprPlacing")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprService")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprLiquidate")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprDriver")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem22.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprState")
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Cursor = Cursors.WaitCursor
         Dim frm2 As New frmSprModelOutlayNew
         frm2.Show(Me)
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
         Cursor = Cursors.WaitCursor
         Dim frm2 As New frmSprModelNew
         frm2.Show(Me)
@@ -477,7 +479,7 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         Cursor = Cursors.WaitCursor
 
         ' "xxx" is used as the reset value for these selection keys, as in the other menu
@@ -492,14 +494,14 @@ Partial Public Class frmMain
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem91_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem91_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem91.Click
         Using frmOstatok1 As New frmSavePeriod
             frmOstatok1.ShowDialog(Me)
         End Using
     End Sub
 
 
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Cursor = Cursors.WaitCursor
         'все ключи на 0
         strKodDepot = "xxx"
@@ -524,7 +526,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub MenuItem130_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem130_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem130.Click
         Cursor = Cursors.WaitCursor
 
         EnableParameter = False
@@ -534,7 +536,7 @@ Partial Public Class frmMain
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem65_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem65_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem65.Click
         Cursor = Cursors.WaitCursor
 
         EnableSeekDevice = False
@@ -545,14 +547,14 @@ Partial Public Class frmMain
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub MenuItem99_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem99_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem99.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblSprPost")
         Cursor = Cursors.Default
     End Sub
 
 
-    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         Cursor = Cursors.WaitCursor
 
         PublicEnablePeople = True
@@ -568,13 +570,13 @@ Partial Public Class frmMain
     End Sub
 
 
-    Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem42_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem42.Click
         Using frmOstatok As New frmSetup
             frmOstatok.ShowDialog(Me)
         End Using
     End Sub
 
-    Private Sub MenuItem92_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem92_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem92.Click
         Cursor = Cursors.WaitCursor
         ShowSpr("tblTypeProgram")
         Cursor = Cursors.Default
@@ -582,7 +584,7 @@ Partial Public Class frmMain
 
 
 
-    Private Sub MenuItem93_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem93_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem93.Click
         Cursor = Cursors.WaitCursor
 
         'чтобы сразу показать все данные по программам

@@ -61,3 +61,9 @@ Public Class frmMsg
     End Sub
 
 End Class
+
+' Кнопки окна сообщения: значение k функции MsgShow (0 - OK, 1 - OK/Отмена с вопросом).
+Public Enum MsgButtons
+    OK = 0
+    YesNo = 1
+End Enum

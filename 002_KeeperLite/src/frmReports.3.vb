@@ -81,6 +81,7 @@ Partial Public Class frmReports
             MenuItem23.Text = "Field"
         End If
 
+        If Arr_TableInfo(0, 0) = "" Then fill_TableInfo()
         iml1 = New ImageList
         ' The order of the images sets the icon indices: 0 for tables, 1 for fields, 2 for fields
         ' marked for the dialog.
@@ -108,6 +109,44 @@ Partial Public Class frmReports
         job2.Text = 10
         Head1.Text = 10
         Head2.Text = 5
+    End Sub
+
+    ''' <summary>
+    ''' Заполняет Arr_TableInfo по структуре базы (GetSchema): по три строки на таблицу - имена
+    ''' (таблица в столбце 0, первичный ключ в столбце 1, остальные поля по порядку), подписи
+    ''' (подписей в базе нет: имя без приставки tbl/fld, чтобы строка подписей шаблона не совпала
+    ''' со строкой имён полей) и вид поля для диалога: "" текст, "1" дата, "2" число, "3" да/нет.
+    ''' Таблицы, не поместившиеся в массив, не попадают в мастер.
+    ''' </summary>
+    Friend Shared Sub fill_TableInfo()
+        System.Array.Clear(Arr_TableInfo, 0, Arr_TableInfo.Length)
+        If TypeOfVersion <> "0" Then Exit Sub
+        Dim dtC, dtI As DataTable
+        Using con As New OleDbConnection(S_Con)
+            con.Open()
+            dtC = con.GetSchema("Columns")
+            dtI = con.GetSchema("Indexes")
+        End Using
+        Dim r As Integer = -3, c As Integer = 0
+        For Each tn As String In dtC.DefaultView.ToTable(True, "TABLE_NAME").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0)))
+            If r + 6 > UBound(Arr_TableInfo, 1) Then Exit For
+            r += 3 : c = 1
+            Arr_TableInfo(r, 0) = tn : Arr_TableInfo(r + 1, 0) = System.Text.RegularExpressions.Regex.Replace(tn, "^tbl(?=.)", "")
+            Dim pk As String = ""
+            For Each x As DataRow In dtI.Select("TABLE_NAME='" & tn & "' AND PRIMARY_KEY=True")
+                pk = CStr(x("COLUMN_NAME"))
+            Next
+            For Each x As DataRow In dtC.Select("TABLE_NAME='" & tn & "'", "ORDINAL_POSITION").OrderBy(Function(y) CStr(y("COLUMN_NAME")) <> pk)
+                If c >= UBound(Arr_TableInfo, 2) Then Exit For
+                Arr_TableInfo(r, c) = CStr(x("COLUMN_NAME")) : Arr_TableInfo(r + 1, c) = System.Text.RegularExpressions.Regex.Replace(Arr_TableInfo(r, c), "^fld(?=.)", "")
+                Select Case CInt(x("DATA_TYPE"))
+                    Case 7 : Arr_TableInfo(r + 2, c) = "1"
+                    Case 2, 3, 4, 5, 6, 131 : Arr_TableInfo(r + 2, c) = "2"
+                    Case 11 : Arr_TableInfo(r + 2, c) = "3"
+                End Select
+                c += 1
+            Next
+        Next
     End Sub
 
     Private Sub cmbMainTable_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbMainTable.SelectedValueChanged

@@ -409,44 +409,351 @@ Partial Public Class frmShowHistoryService
 
 
     End Sub
-    Private Sub txtD1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtD1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtD1.ValueChanged
         txt1.Text = txtD1.Value.ToShortDateString
     End Sub
 
-    Private Sub txtD2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtD2_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtD2.ValueChanged
         txt2.Text = txtD2.Value.ToShortDateString
     End Sub
 
-    Private Sub txtPrice_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPrice_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrice.Leave
 
         test_int(txtPrice)
     End Sub
 
-    Private Sub txtPrice1_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPrice1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrice1.Leave
 
         test_int(txtPrice1)
     End Sub
 
 
-    Private Sub txtTime_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtTime_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTime.Leave
 
         test_int(txtTime)
     End Sub
 
-    Private Sub lsv1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lsv1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsv1.ColumnClick
         ' Each click installs a new comparer for the clicked column.
         lsv1.ListViewItemSorter = New MListViewItemComparer(e.Column)
         Mset_header(e.Column, CType(sender, ListView))
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' The combo and its code array are passed together and must stay index-aligned.
         ShowSprX("tblSprService", "fldKodService", "fldNameService", Me, cmbService, arr_Service)
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ShowSprX("tblSprSupplier", "fldKodSupplier", "fldName", Me, cmbSupp, arr_Supp)
     End Sub
 
 
+    Public Sub New()
+        InitializeComponent()
+        ' Тексты по-русски; при Lang = "2" init_comp заменяет их английскими.
+        s1 = "Все"
+        s2 = "Внимание ..."
+        s3 = "Дата, время начала"
+        s4 = "Дата, время окончания"
+        s5 = "Продолжительность"
+        s6 = "Вид работ"
+        s7 = "Описание работ"
+        s8 = "Исполнитель"
+        s9 = "Организация"
+        s10 = "Подразделение"
+        s11 = "Участок"
+        s12 = "Склад"
+        s13 = "Рабочее место/сотрудник"
+        s14 = "Устройство"
+        s15 = "Стоимость"
+        s16 = "Стоимость1"
+        s17 = "Примечание"
+        s18 = "Вы не указали объект работ." + Chr(13) + "Выберите устройство, рабочее место, или сотрудника."
+        s19 = "Запись будет удалена. Вы уверены?"
+        s20 = "Запись не найдена, возможно, она была удалена другим сотрудником по сети."
+        s21 = "Вы хотите сохранить изменения данных?"
+        s22 = " сер.№ "
+        s23 = " инв.№ "
+        s24 = "Сотрудник"
+        s25 = "Оплата"
+        s26 = "Оплата1"
+        s27 = "Вы не выбрали сотрудника."
+        s28 = "№ документа"
+        s29 = "Дата документа"
+        s30 = "Гарантия"
+        s31 = "По Вашему запросу данные не найдены."
+        s67 = "Запланированных работ нет."
+        s71 = "Заявки нет. Будете выбирать новую?"
+        ds = New DataSet
+        ' Codes run parallel to the combo items, as in the other lists (20001 entries).
+        ReDim arr_Service(20000), arr_Supp(20000), arr_Service1(20000), arr_Supp1(20000)
+        ' The callers set these shared codes before they create the form ("xxx" = none).
+        strKodPlaceF = strKodPlace
+        strKodPeopleF = strKodPeople
+        strKodDeviceF = strKodDevice
+        strKodPlanServiceF = strKodPlanService
+        strKodOrderF = StrKodOrder
+        init_comp()
+    End Sub
+
+    ''' <summary>
+    ''' Adds a completed work from the edit fields for the chosen device, workplace or employee
+    ''' (txtPlace.MaxLength 400, 200 or 300, as in saveS), then reads it back through the list's
+    ''' joins and selects its new line.
+    ''' </summary>
+    Private Sub addS()
+        If txtPlace.Tag = "xxx" Then
+            MsgShow(Me, s18, 0, s2)
+            Button8.Select()
+            Return
+        End If
+        ds.Clear()
+        Dim r As DataRow = ds.Tables("tblHistoryService").NewRow
+        add_tmp(r, "fldKodHistory")
+        r("fldD1") = txtD1.Value
+        r("fldD2") = txtD2.Value
+        r("fldTime") = txtTime.Text
+        r("fldHar") = txtHar.Text
+        r("fldNote") = txtNote.Text
+        r("fldNAkt") = txtNAkt.Text
+        r("fldGar") = txtGar.Text
+        r("fldDateAkt") = Add_RecDate(txtDateakt)
+        r("fldPrice") = txtPrice.Text
+        r("fldPrice1") = txtPrice1.Text
+        r("fldKodPlace") = "xxx"
+        r("fldKodPeople") = "xxx"
+        r("fldKodDevice") = "xxx"
+        If txtPlace.MaxLength = 200 Then r("fldKodPlace") = txtPlace.Tag
+        If txtPlace.MaxLength = 300 Then r("fldKodPeople") = txtPlace.Tag
+        If txtPlace.MaxLength = 400 Then r("fldKodDevice") = txtPlace.Tag
+        r("fldKodService") = arr_Service(cmbService.SelectedIndex)
+        r("fldKodSupplier") = arr_Supp(cmbSupp.SelectedIndex)
+        r("fldKodPlan") = strKodPlanServiceF
+        r("fldKodOrder") = strKodOrderF
+        r("fldOperator") = user_fio
+        add_Row(ds, r, "tblHistoryService", "fldKodHistory")
+        If TypeOfVersion = "0" Then
+            update_table(ds, da, "tblHistoryService", "fldKodHistory", r, True, 1)
+        End If
+        Try
+            ds.Tables("tblHistoryService1").Rows.Clear()
+        Catch ex As Exception
+        End Try
+        ' The same five branches as saveS, with the new key as a parameter of each.
+        Dim daR As New OleDbDataAdapter("select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, ' ' as fldNameType, ' ' as fldNameModel, ' ' as fldSerNom, ' ' as fldInvNom, ' ' as fldNameDepot, tblSprPlace.fldName as fldNamePLace, tblSprPlace.fldHar as fldHarPlace, tblSprPlace.fldAdr as fldAdr, tblSprPlace.fldNetName as fldNet, tblHistoryService.fldNote, tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar,tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite from tblHistoryService, tblSprPlace,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodPlace=tblSprPlace.fldKodPlace and tblSprPlace.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldKodHistory=? ", c)
+        daR.SelectCommand.CommandText &= " UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, ' ' as fldNameType, ' ' as fldNameModel, ' ' as fldSerNom, ' ' as fldInvNom, ' ' as fldNameDepot, tblSprPeople.fldFio as fldNamePLace, tblSprPeople.fldDol as fldHarPlace, tblSprPeople.fldAdr as fldAdr, tblSprPeople.fldPhone as fldNet, tblHistoryService.fldNote, tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar,tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite from tblHistoryService, tblSprPeople,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodPeople=tblSprPeople.fldKodPeople and tblSprPeople.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldKodHistory=? "
+        daR.SelectCommand.CommandText &= " UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, ' ' as fldNameDepot, tblSprPeople.fldFio as fldNamePLace, tblSprPeople.fldDol as fldHarPlace, tblSprPeople.fldAdr as fldAdr, tblSprPeople.fldPhone as fldNet, tblHistoryService.fldNote, tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar,tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite from tblHistoryService, tblSprPeople,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite, tblDevice, tblSprType, tblSprModel where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodPeople=tblSprPeople.fldKodPeople and tblSprPeople.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldKodHistory=? "
+        daR.SelectCommand.CommandText &= " UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, ' ' as fldNameDepot, tblSprPlace.fldName as fldNamePLace, tblSprPlace.fldHar as fldHarPlace, tblSprPlace.fldAdr as fldAdr, tblSprPlace.fldNetName as fldNet, tblHistoryService.fldNote, tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar,tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite from tblHistoryService, tblSprPlace,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite, tblDevice, tblSprType, tblSprModel where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodPlace=tblSprPlace.fldKodPlace and tblSprPlace.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldKodHistory=? "
+        daR.SelectCommand.CommandText &= " UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, tblSprDepot.fldName as fldNameDepot, ' ' as fldNamePLace, ' ' as fldHarPlace, ' ' as fldAdr, ' ' as fldNet, tblHistoryService.fldNote, tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar,tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, ' ' as fldNameFirm, ' ' as fldNameShop, ' ' as fldNameSite from tblHistoryService, tblSprDepot,tblSprService, tblSprSupplier, tblDevice, tblSprType, tblSprModel where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodDepot=tblSprDepot.fldKodDepot and tblHistoryService.fldKodHistory=? "
+        For k As Integer = 0 To 4
+            daR.SelectCommand.Parameters.AddWithValue("fldKodHistory" & k, r("fldKodHistory"))
+        Next
+        daR.Fill(ds, "tblHistoryService1")
+        If ds.Tables("tblHistoryService1").Rows.Count > 0 Then
+            r = ds.Tables("tblHistoryService1").Rows(0)
+            Dim arr_s(17) As String
+            arr_s(0) = loadText(r, "fldD1")
+            arr_s(1) = loadText(r, "fldD2")
+            arr_s(2) = loadText(r, "fldTime")
+            arr_s(3) = loadText(r, "fldNameService")
+            arr_s(4) = loadText(r, "fldHar")
+            arr_s(5) = loadText(r, "fldNameSupplier")
+            arr_s(6) = loadText(r, "fldNameFirm")
+            arr_s(7) = loadText(r, "fldNameShop")
+            arr_s(8) = loadText(r, "fldNameSite")
+            arr_s(9) = loadText(r, "fldNameDepot")
+            If r("fldNamePlace").ToString.Trim <> "" Then
+                arr_s(10) = loadText(r, "fldNamePlace") + ", " + loadText(r, "fldHarPlace") + ", " + loadText(r, "fldAdr") + ", " + loadText(r, "fldNet")
+            Else
+                arr_s(10) = " "
+            End If
+            If r("fldKodDevice") <> "xxx" Then
+                arr_s(11) = loadText(r, "fldNameType") + " ( " + loadText(r, "fldNameModel") + " )" + s22 + loadText(r, "fldSerNom") + s23 + loadText(r, "fldInvNom")
+            Else
+                arr_s(11) = " "
+            End If
+            arr_s(12) = loadText(r, "fldPrice")
+            arr_s(13) = loadText(r, "fldPrice1")
+            arr_s(14) = loadText(r, "fldNAkt")
+            arr_s(15) = loadText(r, "fldDateAkt")
+            arr_s(16) = loadText(r, "fldGar")
+            arr_s(17) = loadText(r, "fldNote")
+            Dim lst As New ListViewItem(arr_s, 0)
+            lst.Tag = r("fldKodHistory")
+            If r("fldColor") = True Then
+                lst.BackColor = Color.FromArgb(r("fldR"), r("fldG"), r("fldB"))
+            End If
+            lsv1.Items.Add(lst)
+            lsv1.SelectedItems.Clear()
+            lst.Selected = True
+            lsv1.TopItem = lst
+        End If
+        lsv1.Select()
+    End Sub
+
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        addS()
+    End Sub
+
+    ''' <summary>
+    ''' Chooses the object of the work by the radio buttons: a workplace (MaxLength 200), an
+    ''' employee (300) or a device (400), as saveS reads them.
+    ''' </summary>
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        If rPlace.Checked Then
+            If txtPlace.Tag <> "xxx" And txtPlace.MaxLength = 200 Then strKodPlace = txtPlace.Tag
+            Using f As New frmShowPlace
+                f.ShowDialog(Me)
+            End Using
+            If enable_SelectPlace And strKodPlace <> "xxx" Then
+                txtPlace.Text = strTextPlace
+                txtPlace.Tag = strKodPlace
+                txtPlace.MaxLength = 200
+            End If
+        ElseIf rPeople.Checked Then
+            If txtPlace.Tag <> "xxx" And txtPlace.MaxLength = 300 Then strKodPeople = txtPlace.Tag
+            Using f As New frmShowPeople
+                f.ShowDialog(Me)
+            End Using
+            If enable_SelectPeople And strKodPeople <> "xxx" Then
+                txtPlace.Text = strTextPeople
+                txtPlace.Tag = strKodPeople
+                txtPlace.MaxLength = 300
+            End If
+        Else
+            enable_Device = False
+            strKodDevice = "xxx"
+            EnableSeekDevice = True
+            EnableTestRas = False
+            Using f As New frmSeek
+                f.ShowDialog(Me)
+            End Using
+            If enable_Device And strKodDevice <> "xxx" Then
+                txtPlace.Tag = strKodDevice
+                Dim cmd As New OleDbCommand("SELECT tblSprType.fldNameType+' ( '+tblSprModel.fldNameModel+' )" & s22 & "'+tblDevice.fldSerNom+'" & s23 & "'+tblDevice.fldInvNom FROM tblDevice, tblSprType, tblSprModel WHERE tblDevice.fldKodType=tblSprType.fldKodType AND tblDevice.fldKodModel=tblSprModel.fldKodModel AND tblDevice.fldKodDevice=? ", c)
+                cmd.Parameters.AddWithValue("fldKodDevice", strKodDevice)
+                If c.State = ConnectionState.Closed Then c.Open()
+                txtPlace.Text = Convert.ToString(cmd.ExecuteScalar())
+                c.Close()
+                txtPlace.MaxLength = 400
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Recalculates the sums of the selected completed works from their lines in tblWorks.
+    ''' </summary>
+    Private Sub MenuItem26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
+        If lsv1.SelectedItems.Count <= 0 Then Return
+        If c.State = ConnectionState.Closed Then c.Open()
+        For Each item As ListViewItem In lsv1.SelectedItems
+            Dim cmd As New OleDbCommand("UPDATE tblHistoryService SET fldPrice=(SELECT Nz(SUM(fldPrice),0) FROM tblWorks WHERE fldKodHistory=?), fldPrice1=(SELECT Nz(SUM(fldPrice1),0) FROM tblWorks WHERE fldKodHistory=?) WHERE fldKodHistory=?", c)
+            For k As Integer = 0 To 2
+                cmd.Parameters.AddWithValue("fldKodHistory" & k, CStr(item.Tag))
+            Next
+            cmd.ExecuteNonQuery()
+            cmd = New OleDbCommand("SELECT fldPrice, fldPrice1 FROM tblHistoryService WHERE fldKodHistory=?", c)
+            cmd.Parameters.AddWithValue("fldKodHistory", CStr(item.Tag))
+            Using rd As OleDbDataReader = cmd.ExecuteReader()
+                If rd.Read() Then
+                    item.SubItems(12).Text = rd("fldPrice").ToString
+                    item.SubItems(13).Text = rd("fldPrice1").ToString
+                End If
+            End Using
+        Next
+        c.Close()
+        txtPrice.Text = lsv1.SelectedItems(0).SubItems(12).Text
+        txtPrice1.Text = lsv1.SelectedItems(0).SubItems(13).Text
+    End Sub
+
+    ''' <summary>
+    ''' Loads tblHist for the report with the list's own conditions (refr or refr1).
+    ''' </summary>
+    Private Sub fill_ds()
+        Me.Cursor = Cursors.WaitCursor : Me.Refresh()
+        Try
+            ds.Tables("tblHist").Rows.Clear()
+        Catch ex As Exception
+        End Try
+        Dim str_where As String = ""
+        Dim strFromPeople As String = ""
+        If strKodPlaceF = "xxx" And strKodPeopleF = "xxx" And strKodDeviceF = "xxx" And strKodPlanServiceF = "xxx" Then
+            If cHarS.Checked Then str_where = str_where & " and tblHistoryService.fldHar LIKE '%" & tHar.Text.Replace("'", "''") & "%' "
+            If cService.Checked AndAlso cmbSer.SelectedItem <> s1 Then str_where = str_where & " and tblHistoryService.fldKodService='" & arr_Service1(cmbSer.SelectedIndex) & "' "
+            If cNAkt.Checked Then str_where = str_where & " and tblHistoryService.fldNAkt LIKE '%" & ttAkt.Text.Replace("'", "''") & "%' "
+            If cSupp.Checked AndAlso cmbSu.SelectedItem <> s1 Then str_where = str_where & " and tblHistoryService.fldKodSupplier='" & arr_Supp1(cmbSu.SelectedIndex) & "' "
+            If cPeople.Checked And tPeople.Tag <> "xxx" Then
+                str_where = str_where + " and tblHistoryServicePeople.fldKodPeopleS='" + tPeople.Tag + "' "
+                strFromPeople = ", tblHistoryServicePeople "
+                str_where = str_where & " and tblHistoryService.fldKodHistory=tblHistoryServicePeople.fldKodHistory "
+            End If
+        Else
+            str_where = " AND tblHistoryService.fldKodPlace='" & strKodPlaceF & "' AND tblHistoryService.fldKodPeople='" & strKodPeopleF & "' AND tblHistoryService.fldKodDevice='" & strKodDeviceF & "' "
+            If strKodPlanServiceF <> "xxx" Then str_where = str_where + " AND tblHistoryService.fldKodPlan='" & strKodPlanServiceF & "' "
+        End If
+        If strKodOrderF <> "xxx" Then str_where = " AND tblHistoryService.fldKodOrder='" & strKodOrderF & "' "
+		da1.SelectCommand.CommandText = "select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, " & _
+									"' ' as fldNameType, ' ' as fldNameModel, ' ' as fldSerNom, ' ' as fldInvNom, ' ' as fldNameDepot, tblSprPlace.fldName as fldNamePLace, tblSprPlace.fldHar as fldHarPlace, tblSprPlace.fldAdr as fldAdr, tblSprPlace.fldNetName as fldNet, tblHistoryService.fldNote, " & _
+									"tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar," & _
+									"tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite " & _
+									"from tblHistoryService, tblSprPlace,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite" & strFromPeople & _
+									" where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodPlace=tblSprPlace.fldKodPlace and tblSprPlace.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldD1>=? and tblHistoryService.fldD2<=? " & str_where
+		' Each later branch carries its own pair of ? date bounds, and str_where is repeated so
+		' that every filter applies to every branch.
+		da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & _
+									" UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, " & _
+									"' ' as fldNameType, ' ' as fldNameModel, ' ' as fldSerNom, ' ' as fldInvNom, ' ' as fldNameDepot, tblSprPeople.fldFio as fldNamePLace, tblSprPeople.fldDol as fldHarPlace, tblSprPeople.fldAdr as fldAdr, tblSprPeople.fldPhone as fldNet, tblHistoryService.fldNote, " & _
+									"tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar," & _
+									"tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite " & _
+									"from tblHistoryService, tblSprPeople,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite" & strFromPeople & _
+									" where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodPeople=tblSprPeople.fldKodPeople and tblSprPeople.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldD1>=? and tblHistoryService.fldD2<=? " & str_where
+		da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & _
+									" UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, " & _
+									"tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, ' ' as fldNameDepot, tblSprPeople.fldFio as fldNamePLace, tblSprPeople.fldDol as fldHarPlace, tblSprPeople.fldAdr as fldAdr, tblSprPeople.fldPhone as fldNet, tblHistoryService.fldNote, " & _
+									"tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar," & _
+									"tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite " & _
+									"from tblHistoryService, tblSprPeople,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite, tblDevice, tblSprType, tblSprModel" & strFromPeople & _
+									" where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodPeople=tblSprPeople.fldKodPeople and tblSprPeople.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldD1>=? and tblHistoryService.fldD2<=? " & str_where
+		da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & _
+									" UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, " & _
+									"tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, ' ' as fldNameDepot, tblSprPlace.fldName as fldNamePLace, tblSprPlace.fldHar as fldHarPlace, tblSprPlace.fldAdr as fldAdr, tblSprPlace.fldNetName as fldNet, tblHistoryService.fldNote, " & _
+									"tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar," & _
+									"tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite " & _
+									"from tblHistoryService, tblSprPlace,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite, tblDevice, tblSprType, tblSprModel" & strFromPeople & _
+									" where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodPlace=tblSprPlace.fldKodPlace and tblSprPlace.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldD1>=? and tblHistoryService.fldD2<=? " & str_where
+		' Depot rows are not joined to firm, shop or site, so those columns come back blank.
+		da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & _
+									" UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, " & _
+									"tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, tblSprDepot.fldName as fldNameDepot, ' ' as fldNamePLace, ' ' as fldHarPlace, ' ' as fldAdr, ' ' as fldNet, tblHistoryService.fldNote, " & _
+									"tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar," & _
+									"tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, ' ' as fldNameFirm, ' ' as fldNameShop, ' ' as fldNameSite " & _
+									"from tblHistoryService, tblSprDepot,tblSprService, tblSprSupplier, tblDevice, tblSprType, tblSprModel" & strFromPeople & _
+									" where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodDepot=tblSprDepot.fldKodDepot and tblHistoryService.fldD1>=? and tblHistoryService.fldD2<=? " & str_where
+		
+		' This ORDER BY sorts the combined result: newest start date first, then end date, service
+		' and description.
+
+        If cDateP.Checked And strKodDeviceF = "xxx" And strKodPlaceF = "xxx" And strKodPeopleF = "xxx" And strKodPlanServiceF = "xxx" And strKodOrderF = "xxx" Then
+            For Each n As String In New String() {"fldD1", "fldD11", "fldD12", "fldD13", "fldD14"}
+                If D1.Checked = False Then
+                    da1.SelectCommand.Parameters(n).Value = d_Def
+                Else
+                    da1.SelectCommand.Parameters(n).Value = CDate(D1.Value.ToShortDateString)
+                End If
+            Next
+            For Each n As String In New String() {"fldD2", "fldD21", "fldD22", "fldD23", "fldD24"}
+                da1.SelectCommand.Parameters(n).Value = CDate(D2.Value.ToShortDateString).AddDays(1)
+            Next
+        Else
+            For Each n As String In New String() {"fldD1", "fldD11", "fldD12", "fldD13", "fldD14"}
+                da1.SelectCommand.Parameters(n).Value = d_Def
+            Next
+            For Each n As String In New String() {"fldD2", "fldD21", "fldD22", "fldD23", "fldD24"}
+                da1.SelectCommand.Parameters(n).Value = Today.AddDays(1)
+            Next
+        End If
+        da1.Fill(ds, "tblHist")
+        Me.Cursor = Cursors.Default
+    End Sub
 End Class

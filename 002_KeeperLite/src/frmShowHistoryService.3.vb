@@ -61,7 +61,7 @@ Partial Public Class frmShowHistoryService
 									"tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar," & _
 									"tblHistoryService.fldKodHistory, tblHistoryService.fldKodService, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite " & _
 									"from tblHistoryService, tblSprPlace,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite" & strFromPeople & _
-									" where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodPlace=tblSprPlace.fldKodPlace and tblSprPlace.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm " & str_where
+									" where tblHistoryService.fldKodService=tblSprService.fldKodService and tblHistoryService.fldKodSupplier=tblSprSupplier.fldKodSupplier and tblHistoryService.fldKodPlace=tblSprPlace.fldKodPlace and tblSprPlace.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblHistoryService.fldD1>=? and tblHistoryService.fldD2<=? " & str_where
 		' Each later branch carries its own pair of ? date bounds, and str_where is repeated so
 		' that every filter applies to every branch.
 		da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & _
@@ -238,11 +238,11 @@ Partial Public Class frmShowHistoryService
 		Cursor = System.Windows.Forms.Cursors.Default
 	End Sub
 	
-	Private Sub Button9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button9.Click
 		refr()
 	End Sub
 	
-	Private Sub Button14_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button14_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button14.Click
 		' The current choice is passed to the people dialog through the shared strKodPeople.
 		If tPeople.Tag <> "xxx" Then
 			strKodPeople = tPeople.Tag
@@ -258,7 +258,7 @@ Partial Public Class frmShowHistoryService
 		End If
 	End Sub
 	
-	Private Sub Button10_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button10_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button10.Click
 		sele_per(Me, D1, D2)
 	End Sub
 End Class

@@ -125,10 +125,10 @@ Partial Public Class frmShowHistoryService : Inherits Parent
             End If
         End If
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         saveS()
     End Sub
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         Dim d As Double = 0
         ' The span is measured in minutes and shown as hours with two decimals. For example, 90
         ' minutes gives 1.5 and 100 minutes gives 1.67. If txtD2 is before txtD1, the result is 0
@@ -178,16 +178,16 @@ Partial Public Class frmShowHistoryService : Inherits Parent
             End If
         End If
     End Sub
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         deleS()
     End Sub
-    Private Sub lsv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lsv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsv1.DoubleClick
         ShowJL()
     End Sub
-    Private Sub lsv1_ItemMouseHover(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemMouseHoverEventArgs)
+    Private Sub lsv1_ItemMouseHover(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemMouseHoverEventArgs) Handles lsv1.ItemMouseHover
         setToolTip(ToolTip2, lsv1, e)
     End Sub
-    Private Sub lsv1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub lsv1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lsv1.KeyDown
         If fff = True Then
             If e.KeyCode = Keys.Insert Then
                 addS()

@@ -3,7 +3,7 @@ Imports System.data.oledb
 Partial Public Class frmShowHistoryService
     Inherits Parent
 
-    Private Sub lsv1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lsv1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsv1.SelectedIndexChanged
         If lsv1.SelectedItems.Count > 0 Then
             Try
                 ' An error while clearing is ignored so the rest of the load still runs.
@@ -110,7 +110,7 @@ Partial Public Class frmShowHistoryService
 
     End Sub
 
-    Private Sub lsv2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lsv2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsv2.ColumnClick
         lsv2.ListViewItemSorter = New MListViewItemComparer(e.Column)
         Mset_header(e.Column, CType(sender, ListView))
     End Sub
@@ -171,11 +171,11 @@ Partial Public Class frmShowHistoryService
         End If
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         addP()
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' The current person key is handed to the picker so it can start from that person.
         If ttPeople.Tag <> "xxx" Then
             strKodPeople = ttPeople.Tag
@@ -193,11 +193,11 @@ Partial Public Class frmShowHistoryService
 
     End Sub
 
-    Private Sub ttPay_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ttPay_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ttPay.Leave
         test_int(ttPay)
     End Sub
 
-    Private Sub ttPay1_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ttPay1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ttPay1.Leave
         test_int(ttPay1)
     End Sub
 
@@ -243,7 +243,7 @@ Partial Public Class frmShowHistoryService
         End If
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         saveP()
     End Sub
 
@@ -269,11 +269,11 @@ Partial Public Class frmShowHistoryService
         End If
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         deleP()
     End Sub
 
-    Private Sub lsv2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub lsv2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lsv2.KeyDown
         ' Insert and Delete keys act only while fff1 is True.
         If fff1 Then
             If e.KeyCode = Keys.Insert Then
@@ -286,7 +286,7 @@ Partial Public Class frmShowHistoryService
         End If
     End Sub
 
-    Private Sub lsv2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lsv2_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsv2.SelectedIndexChanged
         If lsv2.SelectedItems.Count > 0 Then
             ' Each selection reloads the staff row from the table, so the edit boxes show stored
             ' values and not list text.
@@ -343,11 +343,11 @@ Partial Public Class frmShowHistoryService
 
     End Function
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         ShowSprX("tblSprService", "fldKodService", "fldNameService", Me, cmbSer, arr_Service1)
     End Sub
 
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         ShowSprX("tblSprSupplier", "fldKodSupplier", "fldName", Me, cmbSu, arr_Supp1)
     End Sub
 
@@ -367,11 +367,11 @@ Partial Public Class frmShowHistoryService
     End Sub
 
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         ShowJL()
     End Sub
 
-    Private Sub frmShowHistoryService_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmShowHistoryService_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Cursor = Cursors.WaitCursor
         ' The list layouts are saved before lsv1 is disposed below.
         SaveLsv(Me, lsv1)
@@ -389,7 +389,7 @@ Partial Public Class frmShowHistoryService
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub frmShowHistoryService_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmShowHistoryService_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 

@@ -135,7 +135,7 @@ Partial Public Class frmShowHistoryService
         Call ClearPgr()
 
     End Sub
-    Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Dim strPlace As String
         Dim strDevice As String
         Dim strPeople As String
@@ -187,25 +187,25 @@ Partial Public Class frmShowHistoryService
         End If
 
     End Sub
-    Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         saveS()
     End Sub
-    Private Sub MenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem4_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         addS()
     End Sub
-    Private Sub MenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         deleS()
     End Sub
-    Private Sub MenuItem31_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem31_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
         saveP()
     End Sub
-    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         addP()
     End Sub
-    Private Sub MenuItem33_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem33_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         deleP()
     End Sub
-    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         MenuItem23.DropDownItems.Clear()
         MenuItem24.DropDownItems.Clear()
         fillItem(MenuItem23, AddressOf MenuItem23_Click, MenuItem24, AddressOf MenuItem24_Click, "SeleHistoryService")
@@ -240,6 +240,46 @@ Partial Public Class frmShowHistoryService
                 End If
             Else
                 MsgShow(Me, s31, 0, s2)
+            End If
+        End If
+    End Sub
+    Private Sub Button17_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button17.Click
+        showHTM("\f1\histser.htm")
+    End Sub
+
+    ''' <summary>
+    ''' Shows the request of the selected work, or lets one be chosen, and links the result to the
+    ''' work.
+    ''' </summary>
+    Private Sub MenuItem25_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
+        If lsv1.SelectedItems.Count <= 0 Then Return
+        Dim b_ins As Boolean = False
+        Dim a As ListViewItem = lsv1.SelectedItems(0)
+        If c.State = ConnectionState.Closed Then c.Open()
+        Dim cmd As New OleDbCommand("SELECT top 1 fldKodOrder FROM tblHistoryService WHERE fldKodHistory=?", c)
+        cmd.Parameters.AddWithValue("fldKodHistory", CStr(a.Tag))
+        Dim s As String = Convert.ToString(cmd.ExecuteScalar())
+        If s = "" Then s = "xxx"
+        cmd = New OleDbCommand("SELECT top 1 fldKodOrder FROM tblSprOrder WHERE fldKodOrder=?", c)
+        cmd.Parameters.AddWithValue("fldKodOrder", s)
+        b_ins = Convert.ToString(cmd.ExecuteScalar()) <> ""
+        c.Close()
+        If Not b_ins Then b_ins = MsgShow(Me, s71, 1, s2)
+        If b_ins Then
+            lsv1.SelectedItems.Clear()
+            a.Selected = True
+            StrKodOrder = s
+            EnableSeleOrder = True
+            Using frmOrder As New frmShowOrder
+                frmOrder.ShowDialog(Me)
+            End Using
+            If EnableSeleOrder = True And Not StrKodOrder = "xxx" Then
+                cmd = New OleDbCommand("UPDATE tblHistoryService SET fldKodOrder=? WHERE fldKodHistory=?", c)
+                cmd.Parameters.AddWithValue("fldKodOrder", StrKodOrder)
+                cmd.Parameters.AddWithValue("fldKodHistory", CStr(a.Tag))
+                If c.State = ConnectionState.Closed Then c.Open()
+                cmd.ExecuteNonQuery()
+                c.Close()
             End If
         End If
     End Sub

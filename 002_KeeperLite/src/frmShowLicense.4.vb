@@ -382,4 +382,247 @@ Partial Public Class frmShowLicense
     Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         SaveL()
     End Sub
+    ''' <summary>
+    ''' Writes the detail fields into the selected licence and redraws its line. The remainder of
+    ''' installations is counted again as seats times users less the programs that hold the
+    ''' licence; a count below the installations already made is refused with s27.
+    ''' </summary>
+    Private Sub SaveL()
+        If lsv1.SelectedItems.Count <= 0 OrElse Not MsgShow(Me, s20, 1, s2) Then Return
+        If CType(TxtQ.Text, Double) = 0 Then
+            MsgShow(Me, s25, 2, s2)
+            TxtQ.Focus()
+            Return
+        End If
+        If CType(TxtQUsers.Text, Double) = 0 Then
+            MsgShow(Me, s26, 2, s2)
+            TxtQUsers.Focus()
+            Return
+        End If
+        Dim cmd As New OleDb.OleDbCommand("SELECT COUNT(*) FROM tblProgramms WHERE fldKodLicense=?", c)
+        cmd.Parameters.AddWithValue("fldKodLicense", CStr(lsv1.SelectedItems(0).Tag))
+        If c.State = ConnectionState.Closed Then c.Open()
+        Dim kUsed As Double = CDbl(cmd.ExecuteScalar())
+        c.Close()
+        If CType(TxtQ.Text, Double) * CType(TxtQUsers.Text, Double) < kUsed Then
+            MsgShow(Me, s27, 2, s2)
+            TxtQ.Focus()
+            Return
+        End If
+
+        ds.Clear()
+        da.SelectCommand.CommandText = "select * from tblLicense WHERE fldKodLicense=? "
+        da.SelectCommand.Parameters.Clear()
+        da.SelectCommand.Parameters.AddWithValue("fldKodLicense", CStr(lsv1.SelectedItems(0).Tag))
+        da.Fill(ds, "tblLicense")
+        da.SelectCommand.Parameters.Clear()
+        If ds.Tables("tblLicense").Rows.Count <= 0 Then
+            MsgShow(Me, s19, 0, s2)
+            lsv1.SelectedItems(0).Remove()
+            Return
+        End If
+        Dim dr As DataRow = ds.Tables("tblLicense").Rows(0)
+        dr.Item("fldInvNom") = Me.txtInvNom.Text
+        dr.Item("fldNameL") = Me.TxtNameL.Text
+        dr.Item("fldKeyL") = Me.TxtKeyL.Text
+        dr.Item("fldNLicense") = Me.TxtNLicense.Text
+        dr.Item("fldAct") = Me.checkAct.Checked
+        dr.Item("fldHasp") = Me.checkHasp.Checked
+        dr.Item("fldBindHard") = Me.checkBindHard.Checked
+        dr.Item("fldBuyVer") = Me.txtBuyVer.Text
+        dr.Item("fldCurVer") = Me.TxtCurVer.Text
+        dr.Item("fldQ") = Me.TxtQ.Text
+        dr.Item("fldQUsers") = Me.TxtQUsers.Text
+        dr.Item("fldRest") = CType(Me.TxtQ.Text, Double) * CType(Me.TxtQUsers.Text, Double) - kUsed
+        dr.Item("fldDatePlacing") = Add_RecDate(Me.txtDatePlacing)
+        dr.Item("fldDateR") = Add_RecDate(Me.TxtDateR)
+        dr.Item("fldDateKey") = Add_RecDate(Me.TxtDateKey)
+        dr.Item("fldNote") = Me.txtNote.Text
+        dr.Item("fldDateLicense") = Add_RecDate(Me.txtDateLicense)
+        dr.Item("fldSum") = Me.txtSum.Text
+        dr.Item("fldSum1") = Me.txtSum1.Text
+        dr.Item("fldCourseU") = Me.txtCourseU.Text
+        dr.Item("fldSumU") = Me.txtSumU.Text
+        dr.Item("fldBillNom") = Me.txtBillNom.Text
+        dr.Item("fldBillDate") = Add_RecDate(Me.txtBillDate)
+        dr.Item("fldWayBillNom") = Me.txtWayBillNom.Text
+        dr.Item("fldWayBillDate") = Add_RecDate(Me.txtWayBillDate)
+        dr.Item("fldPayNom") = Me.txtPayNom.Text
+        dr.Item("fldPayDate") = Add_RecDate(Me.txtPayDate)
+        dr.Item("fldKodPeopleL") = Me.txtPeopleL.Tag
+        dr.Item("fldKodSupplier") = Me.arr_Supp(Me.cmbSupp.SelectedIndex)
+        dr.Item("fldKodProgramm") = Me.arr_Prog(Me.cmbProg.SelectedIndex)
+        dr.Item("fldKodFirm1") = Me.arr_Firm1(Me.cmbFirm1.SelectedIndex)
+        dr.Item("fldKodPlacing") = Me.arr_Placing(Me.cmbPlacing.SelectedIndex)
+        dr.Item("fldKodState") = Me.arr_State(Me.cmbState.SelectedIndex)
+        dr.Item("fldKodAdd") = Me.arr_Dop(Me.cmbAdd.SelectedIndex)
+        dr.Item("fldKodLiquidate") = Me.arr_Liquidate(Me.cmbLiquidate.SelectedIndex)
+        dr.Item("fldLiquidate") = Add_RecDate(Me.txtLiquidate)
+        dr.Item("fldOperator") = user_fio
+        If TypeOfVersion = "0" Then
+            update_table(ds, Me.da, "tblLicense", "fldKodLicense", dr, True, 1)
+        End If
+
+        ' The line is drawn again through the same joins as the list.
+        Dim itm As ListViewItem = lsv1.SelectedItems(0)
+        Try
+            ds.Tables("tblLicense1").Rows.Clear()
+        Catch ex As Exception
+        End Try
+        Dim da2 As New OleDb.OleDbDataAdapter("SELECT tblLicense.*, tblSprProgramms.fldNameProg, tblSprSupplier.fldName AS fldNameSupplier, tblSprFirm.fldName AS fldNameFirm1, tblSprDop.fldNameDop FROM tblLicense, tblSprSupplier, tblSprDop, tblSprProgramms, tblSprFirm WHERE tblLicense.fldKodSupplier=tblSprSupplier.fldKodSupplier AND tblLicense.fldKodFirm1=tblSprFirm.fldKodFirm AND tblLicense.fldKodAdd=tblSprDop.fldKodAdd AND tblLicense.fldKodProgramm=tblSprProgramms.fldKodProgramm AND tblLicense.fldKodLicense=? ", c)
+        da2.SelectCommand.Parameters.AddWithValue("fldKodLicense", CStr(itm.Tag))
+        da2.Fill(ds, "tblLicense1")
+        If ds.Tables("tblLicense1").Rows.Count > 0 Then
+            dr = ds.Tables("tblLicense1").Rows(0)
+            itm.SubItems(0).Text = loadText(dr, "fldNameL")
+            itm.SubItems(1).Text = loadText(dr, "fldNameProg")
+            itm.SubItems(2).Text = loadText(dr, "fldBuyVer")
+            itm.SubItems(3).Text = loadText(dr, "fldInvNom")
+            itm.SubItems(4).Text = loadText(dr, "fldQ")
+            itm.SubItems(5).Text = loadText(dr, "fldQUsers")
+            itm.SubItems(6).Text = loadText(dr, "fldRest")
+            itm.SubItems(7).Text = loadText(dr, "fldSum")
+            itm.SubItems(8).Text = loadText(dr, "fldNameSupplier")
+            itm.SubItems(9).Text = loadText(dr, "fldNameFirm1")
+            itm.SubItems(10).Text = loadText(dr, "fldNameDop")
+        End If
+        lsv1.Select()
+    End Sub
+
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
+        showHTM("\f1\license.htm")
+    End Sub
+
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+        SaveL()
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        AddL()
+    End Sub
+
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        DeleL()
+    End Sub
+
+    ''' <summary>
+    ''' The print and template menus are rebuilt on each opening, as in the other lists.
+    ''' </summary>
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
+        MenuItem23.DropDownItems.Clear()
+        MenuItem24.DropDownItems.Clear()
+        fillItem(MenuItem23, AddressOf MenuItem23_Click, MenuItem24, AddressOf MenuItem24_Click, "SeleLicense")
+    End Sub
+
+    Private Sub MenuItem24_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        modifyXLT(CType(sender, ToolStripMenuItem).Tag, "Data", True)
+    End Sub
+
+    ''' <summary>
+    ''' Prints the licences of the last search through the chosen template.
+    ''' </summary>
+    Private Sub MenuItem23_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If lsv1.Items.Count > 0 Then
+            Try
+                ds.Tables("tblLic").Rows.Clear()
+            Catch ex As Exception
+            End Try
+            da1.Fill(ds, "tblLic")
+            If ds.Tables("tblLic").Rows.Count > 0 Then
+                Dim ln As Integer = 1
+                Dim arr(ln, 2) As String
+                arr(0, 0) = "&D_Sort" : arr(0, 2) = ""
+                arr(1, 0) = "&D_Proc" : arr(1, 2) = ""
+                Dim f As New frmLine
+                GlPar = New At_ExcelPar(CType(sender, ToolStripMenuItem).Tag, "Data", ds, "tblLic", 20, 20, False, 20, 20, arr, ln, False, Me)
+                f.Text = f.Text + " - " + Me.Text
+                If PPMain IsNot Nothing Then
+                    f.Show(PPMain)
+                Else
+                    f.Show(Me)
+                End If
+            Else
+                MsgShow(Me, s23, 0, s2)
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the request of the selected licence, or lets one be chosen, and links the result to
+    ''' the licence.
+    ''' </summary>
+    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+        If lsv1.SelectedItems.Count <= 0 Then Return
+        Dim action As Boolean = False, strKodAction As String = "xxx"
+        Dim cmd As New OleDb.OleDbCommand("SELECT top 1 fldKodOrder FROM tblLicense WHERE fldKodLicense=?", c)
+        cmd.Parameters.AddWithValue("fldKodLicense", CStr(lsv1.SelectedItems(0).Tag))
+        If c.State = ConnectionState.Closed Then c.Open()
+        Dim s As String = Convert.ToString(cmd.ExecuteScalar())
+        If s <> "" Then strKodAction = s
+        cmd = New OleDb.OleDbCommand("SELECT top 1 fldKodOrder FROM tblSprOrder WHERE fldKodOrder=?", c)
+        cmd.Parameters.AddWithValue("fldKodOrder", strKodAction)
+        s = Convert.ToString(cmd.ExecuteScalar())
+        c.Close()
+        If s <> "" Then
+            action = True
+        ElseIf MsgShow(Me, s71, 1, s2) Then
+            action = True
+        End If
+        If action Then
+            Dim li As ListViewItem = lsv1.SelectedItems(0)
+            lsv1.SelectedItems.Clear()
+            li.Selected = True
+            StrKodOrder = strKodAction
+            EnableSeleOrder = True
+            Using f As New frmShowOrder
+                f.ShowDialog(Me)
+            End Using
+            If EnableSeleOrder And StrKodOrder <> "xxx" Then
+                cmd = New OleDb.OleDbCommand("UPDATE tblLicense SET fldKodOrder=? WHERE fldKodLicense=?", c)
+                cmd.Parameters.AddWithValue("fldKodOrder", StrKodOrder)
+                cmd.Parameters.AddWithValue("fldKodLicense", CStr(li.Tag))
+                If c.State = ConnectionState.Closed Then c.Open()
+                cmd.ExecuteNonQuery()
+                c.Close()
+            End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Selection mode: hands the chosen licence back to the caller and closes.
+    ''' </summary>
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+        If lsv1.SelectedItems.Count > 0 Then
+            EnableSeleLicense = True
+            StrKodLicense = CStr(lsv1.SelectedItems(0).Tag)
+            Me.Close()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the installations of the selected licence; new installations made there take a seat
+    ''' of this licence.
+    ''' </summary>
+    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
+        If lsv1.SelectedItems.Count <= 0 Then Return
+        Me.Cursor = Cursors.WaitCursor
+        Dim li As ListViewItem = lsv1.SelectedItems(0)
+        lsv1.SelectedItems.Clear()
+        li.Selected = True
+        StrKodLicense = CStr(li.Tag)
+        StrKodOrder = "xxx"
+        strKodPlace = "xxx"
+        strKodPeople = "xxx"
+        PEnableProg = False
+        Using f As New frmShowPrograms
+            f.ShowDialog(Me)
+        End Using
+        ' Installations made or removed there change the remainder, so it is read again.
+        Dim cmd As New OleDb.OleDbCommand("SELECT TOP 1 fldRest FROM tblLicense WHERE fldKodLicense=?", c)
+        cmd.Parameters.AddWithValue("fldKodLicense", CStr(li.Tag))
+        If c.State = ConnectionState.Closed Then c.Open()
+        li.SubItems(6).Text = Convert.ToString(cmd.ExecuteScalar())
+        c.Close()
+        Me.Cursor = Cursors.Default
+    End Sub
 End Class

@@ -5,7 +5,7 @@ Partial Public Class frmShowNorm
     Inherits KeeperLite.Parent
 
 #Region "   --Events-- "
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Cursor = Cursors.WaitCursor
         ' Cleared before the dialog so the check below never acts on a flag left set by an earlier
         ' call.
@@ -28,7 +28,7 @@ Partial Public Class frmShowNorm
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub Button7_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button7.Click
         add()
     End Sub
 

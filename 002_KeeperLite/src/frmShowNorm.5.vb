@@ -5,7 +5,7 @@ Partial Public Class frmShowNorm
 
 #Region " прочее "
 
-    Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         ' Both submenus are emptied before fillItem rebuilds them from "SeleNorm", so each opening
         ' starts from empty lists.
         MenuItem23.DropDownItems.Clear()
@@ -542,7 +542,7 @@ Partial Public Class frmShowNorm
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         showHTM("\f1\norm.htm")
     End Sub
 

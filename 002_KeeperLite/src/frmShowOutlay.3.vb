@@ -1,17 +1,17 @@
 Partial Public Class frmShowOutlay
     Inherits Parent
 
-    Private Sub trv1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub trv1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles trv1.MouseDown
         ' The node under the pointer is selected for any mouse button. A TreeView does not do this
         ' by itself on a right click.
         MySel1 = Me.trv1.GetNodeAt(e.X, e.Y)
         If Not (MySel1 Is Nothing) Then Me.trv1.SelectedNode = MySel1
     End Sub
-    Private Sub trv2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub trv2_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles trv2.MouseDown
         MySel2 = Me.trv2.GetNodeAt(e.X, e.Y)
         If Not (MySel2 Is Nothing) Then Me.trv2.SelectedNode = MySel2
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Dim dA, dAlast As Date
         If cDateA.Checked Then
             ' ToShortDateString followed by CDate drops the time of day, so the lower bound starts
@@ -37,44 +37,44 @@ Partial Public Class frmShowOutlay
         fill_trvOutlayMotD(Me, trv2, iml3, dA, dAlast, dL, dLlast)
     End Sub
 
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         fill_trvX(Me, trv1, iml2, pctDepot, pct1, pct2, pct3, pct4, pct5, True)
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         ' The tree is hidden during ExpandAll so it is not redrawn for every node it opens.
         trv1.Hide()
         trv1.ExpandAll()
         trv1.Show()
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         trv1.Hide()
         trv1.CollapseAll()
         trv1.Show()
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         trv2.Hide()
         trv2.ExpandAll()
         trv2.Show()
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         trv2.Hide()
         trv2.CollapseAll()
         trv2.Show()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         seek_InTrv(TextBox1, trv1, CheckBox2)
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         seek_InTrv(TextBoxName, trv2, CheckBox1)
     End Sub
 
-    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
         ' The current tag is handed to the picker through the shared variable so the dialog opens
         ' on the present choice. "xxx" is the marker for no selection.
         If txtPeople.Tag <> "xxx" Then strKodPeople = txtPeople.Tag
@@ -89,7 +89,7 @@ Partial Public Class frmShowOutlay
         End If
     End Sub
 
-    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
         ' Same handshake as the other people picker, but for tPeople.
         If tPeople.Tag <> "xxx" Then strKodPeople = tPeople.Tag
         Using frmShowPeople As New frmShowPeople
@@ -101,7 +101,7 @@ Partial Public Class frmShowOutlay
         End If
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         ' Same shared-variable handshake as the people pickers, using the place variables.
         If txtPlace.Tag <> "xxx" Then strKodPlace = txtPlace.Tag
         Using frmShowPlace As New frmShowPlace
@@ -113,22 +113,22 @@ Partial Public Class frmShowOutlay
         End If
     End Sub
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         ' The arguments are the table, its key field and its name field. The chosen entry goes
         ' into cmbSupplier and arr_supp.
         ShowSprX("tblSprSupplier", "fldKodSupplier", "fldName", Me, cmbSupplier, arr_supp)
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         ShowSprX("tblSprStateOutlay", "fldKodStateOutlay", "fldNameState", Me, cmbState, arr_state)
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         ' This fills both ends of the motion-date range from a period picker.
         sele_per(Me, DateA, DateA1)
     End Sub
 
-    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
         sele_per(Me, DateLife, DateLife1)
     End Sub
 
@@ -225,11 +225,11 @@ Partial Public Class frmShowOutlay
         End If
     End Sub
 
-    Private Sub ItemDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ItemDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItemDelete.Click
         delZZ()
     End Sub
 
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         ' Same shared-variable handshake, using the depot variables and enable_Depot.
         If txtDepot.Tag <> "xxx" Then strKodDepot = txtDepot.Tag
         Using frmSeleDepot As New frmSeleDepot
@@ -241,7 +241,7 @@ Partial Public Class frmShowOutlay
         End If
     End Sub
 
-    Private Sub MenuItem41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem41_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
         If lsv1.SelectedItems.Count > 0 Then
             Kod_Form = "1" : Kod_S = "1"
             ' The selected motion keys are passed to the order form through shared variables.

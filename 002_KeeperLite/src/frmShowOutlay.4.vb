@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Data.OleDb
 Partial Public Class frmShowOutlay
     Inherits Parent
 
@@ -127,7 +128,7 @@ Partial Public Class frmShowOutlay
         ds.Clear()
         ClearPgr()
     End Sub
-    Private Sub frmShowOutlay_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmShowOutlay_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Me.Cursor = Cursors.WaitCursor
         SaveLsv(Me, lsv1)
         lsv1.Dispose()
@@ -139,11 +140,126 @@ Partial Public Class frmShowOutlay
         iml3.Dispose()
         Me.Cursor = Cursors.Default
     End Sub
-    Private Sub frmShowOutlay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmShowOutlay_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' Окно открывают главное меню (все ключи 'xxx') и frmShow (держатель или партия, s_where,
+        ' период d_x1..d_x2): ключи и условия берутся из общих переменных.
+        strKodDeviceF = strKodDevice : strKodPlaceF = strKodPlace : strKodPeopleF = strKodPeople
+        strKodDepotF = strKodDepot : StrKodArrivalOutlayF = strKodArrivalOutlay
+        sAddF = s_where : D1F = d_x1 : D2F = d_x2
+        s1 = "Дата выдачи" : s2 = "Тип материала" : s3 = "Вид материала" : s4 = "Срок годности"
+        s5 = "Количество" : s6 = "Цена" : s7 = "Сумма" : s8 = "Цена 1" : s9 = "Цена 2"
+        s10 = "Состояние" : s11 = "Примечание" : s12 = "Организация" : s13 = "Подразделение"
+        s14 = "Отдел" : s15 = "Склад" : s16 = "Сотрудник, рабочее место" : s17 = "Устройство" : s18 = "Поставщик"
+        s21 = ", с/н: " : s22 = ", инв. №: "
+        s23 = "По Вашему запросу данные не найдены." : s24 = "Внимание ..."
+        s25 = "Вы действительно хотите удалить запись?"
+        fff = Access("tblMotionOutlay")
+        ItemDelete.Visible = fff : MenuItem2.Visible = fff
 
+        ds = New DataSet
+        iml1 = New ImageList : iml2 = New ImageList : iml3 = New ImageList
+        lsv1.SmallImageList = iml1
+        trv1.ImageList = iml2
+        trv2.ImageList = iml3
+        lsv1.View = View.Details
+        For Each h As String In New String() {s1, s2, s3, s4, s5, s6, s7, s8, s9, s10, s11, s12, s13, s14, s15, s16, s17, s18}
+            lsv1.Columns.Add(h, 100, HorizontalAlignment.Left)
+        Next
+        SetHeader(Me, lsv1)
+        txtPeople.Tag = "xxx" : tPeople.Tag = "xxx" : txtPlace.Tag = "xxx" : txtDepot.Tag = "xxx" : txtDevice.Tag = "xxx"
+
+        If TypeOfVersion = "0" Then
+            odc = New OleDbConnection(S_Con)
+            sdaMotion = New OleDbDataAdapter("", odc)
+            ' Шесть ветвей UNION ALL, в каждой по четыре ? : выдача с, по, срок годности с, по.
+            For k As Integer = 0 To 5
+                sdaMotion.SelectCommand.Parameters.Add("fldDateMotion" & IIf(k = 0, "", CStr(2 * k)), OleDbType.DBDate)
+                sdaMotion.SelectCommand.Parameters.Add("fldDateMotion" & CStr(2 * k + 1), OleDbType.DBDate)
+                sdaMotion.SelectCommand.Parameters.Add("fldDateLife" & IIf(k = 0, "", CStr(2 * k)), OleDbType.DBDate)
+                sdaMotion.SelectCommand.Parameters.Add("fldDateLife" & CStr(2 * k + 1), OleDbType.DBDate)
+            Next
+            sdaSupp = New OleDbDataAdapter("SELECT fldName, fldKodSupplier FROM tblSprSupplier ORDER BY fldName", odc)
+            sdaSupp.Fill(ds, "tblSprSupplier")
+            sdaFirm = New OleDbDataAdapter("SELECT fldName, fldKodFirm FROM tblSprFirm ORDER BY fldName", odc)
+            sdaFirm.Fill(ds, "tblSprFirm")
+            sdaState = New OleDbDataAdapter("SELECT fldNameState, fldKodStateOutlay FROM tblSprStateOutlay ORDER BY fldNameState", odc)
+            sdaState.Fill(ds, "tblSprStateOutlay")
+        End If
+        init_cmb("tblSprSupplier", "fldName", "fldKodSupplier", cmbSupplier, arr_supp)
+        init_cmb("tblSprFirm", "fldName", "fldKodFirm", cmbFirm, arr_firm)
+        init_cmb("tblSprStateOutlay", "fldNameState", "fldKodStateOutlay", cmbState, arr_state)
+        ds.Clear()
+        set_perN(DateA, DateA1)
+        set_perN(DateLife, DateLife1)
+
+        If strKodDeviceF = "xxx" And strKodPlaceF = "xxx" And strKodPeopleF = "xxx" And strKodDepotF = "xxx" And StrKodArrivalOutlayF = "xxx" Then
+            Button13_Click(Nothing, Nothing)
+            Button2_Click(Nothing, Nothing)
+            refr()
+        Else
+            refr1()
+        End If
     End Sub
 
-    Private Sub lsv1_ItemMouseHover(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemMouseHoverEventArgs)
+    Private Sub init_cmb(ByVal nt As String, ByVal nf As String, ByVal nk As String, ByRef cmb As ComboBox, ByRef arr() As String)
+        ReDim arr(ds.Tables(nt).Rows.Count)
+        For k As Integer = 0 To ds.Tables(nt).Rows.Count - 1
+            cmb.Items.Add(Trim(ds.Tables(nt).Rows(k).Item(nf)))
+            arr(k) = ds.Tables(nt).Rows(k).Item(nk)
+        Next
+        If cmb.Items.Count > 0 Then cmb.SelectedIndex = 0 Else cmb.Enabled = False
+    End Sub
+
+    ' Обновить: список по фильтрам окна или, если окно открыто для держателя или партии, по ним.
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
+        If SplitContainer1.Visible Then refr() Else refr1()
+    End Sub
+
+    ' Переместить выбранную запись движения (весь остаток записи или его часть).
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        If lsv1.SelectedItems.Count > 0 Then
+            strKodMotion = lsv1.SelectedItems(0).Tag
+            showQ = CDbl(tblCommand1("SELECT fldQMotion FROM tblMotionOutlay WHERE fldKodMotion='" & Replace(strKodMotion, "'", "''") & "' "))
+            strKodArrivalOutlay = tblCommand1("SELECT fldKodArrivalOutlay FROM tblMotionOutlay WHERE fldKodMotion='" & Replace(strKodMotion, "'", "''") & "' ")
+            Using frm As New frmMove
+                frm.ShowDialog(Me)
+            End Using
+            strKodMotion = "xxx"
+            If enable_Move Then
+                enable_Move = False
+                Button9_Click(sender, e)
+            End If
+        End If
+    End Sub
+
+    ' Сведения о партии: окно партий, открытое на партии выбранной записи.
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+        If lsv1.SelectedItems.Count > 0 Then
+            strKodArrivalOutlay = tblCommand1("SELECT fldKodArrivalOutlay FROM tblMotionOutlay WHERE fldKodMotion='" & Replace(CStr(lsv1.SelectedItems(0).Tag), "'", "''") & "' ")
+            StrKodOrder = "xxx" : PEnableLife = False
+            Using frm As New frmArrivalOutlay
+                frm.ShowDialog(Me)
+            End Using
+            strKodArrivalOutlay = StrKodArrivalOutlayF
+        End If
+    End Sub
+
+    ' Требование М-11 по выбранным записям движения (как приходный ордер, MenuItem41).
+    Private Sub MenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
+        If lsv1.SelectedItems.Count > 0 Then
+            Kod_Form = "1" : Kod_S = "1"
+            K_Motion = lsv1.SelectedItems.Count
+            For k As Integer = 0 To lsv1.SelectedItems.Count - 1
+                Arr_Motion(k) = lsv1.SelectedItems.Item(k).Tag
+            Next
+            Using frm As New frmArrivalDemand
+                frm.ShowDialog(Me)
+            End Using
+            Kod_Motion = ""
+        End If
+    End Sub
+
+    Private Sub lsv1_ItemMouseHover(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemMouseHoverEventArgs) Handles lsv1.ItemMouseHover
         setToolTip(Me.ToolTip2, lsv1, e)
     End Sub
     Public Sub setToolTip1(ByRef tool As ToolTip, ByRef lsv As ListView)

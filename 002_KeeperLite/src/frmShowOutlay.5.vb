@@ -1,7 +1,7 @@
 Partial Public Class frmShowOutlay
     Inherits Parent
 
-    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         ' Both submenus are cleared first so that reopening the menu does not add a second copy of
         ' the templates.
         MenuItem23.DropDownItems.Clear()
@@ -52,6 +52,13 @@ Partial Public Class frmShowOutlay
 
         End If
 
+    End Sub
+
+    ' Печать: строки движения по последнему запросу списка (refr или refr1: тот же текст и те же
+    ' параметры sdaMotion) в таблицу tblOut.
+    Private Sub fill_ds()
+        Try : ds.Tables("tblOut").Rows.Clear() : Catch ex As Exception : End Try
+        sdaMotion.Fill(ds, "tblOut")
     End Sub
 
 End Class

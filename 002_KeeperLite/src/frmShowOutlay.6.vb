@@ -2,7 +2,7 @@ Partial Public Class frmShowOutlay
     Inherits KeeperLite.Parent
 
 #Region "Выбрать устройство"
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ' Reset before the dialog so that a True left over from an earlier search cannot count as
         ' a new pick.
         enable_Device = False
@@ -27,26 +27,26 @@ Partial Public Class frmShowOutlay
     End Sub
 #End Region
 #Region "Поиск по фамилии"
-    Private Sub TextBoxName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TextBoxName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBoxName.KeyDown
         If e.KeyCode = Keys.Enter Then
             seek_InTrv(TextBoxName, trv2, CheckBox1)
         End If
     End Sub
 #End Region
 #Region "Поиск по подразделениям"
-    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub TextBox1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextBox1.KeyDown
         If e.KeyCode = Keys.Enter Then
             seek_InTrv(TextBox1, trv1, CheckBox2)
         End If
     End Sub
 #End Region
 #Region "Help"
-    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
         showHTM("\f1\outl.htm")
     End Sub
 #End Region
 #Region "Удаление"
-    Private Sub lsv1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub lsv1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lsv1.KeyDown
         If e.KeyCode = Keys.Delete Then
             ' Delete acts only while fff is True.
             If fff Then

@@ -344,48 +344,138 @@ Partial Public Class frmShowPlanService
 
     End Sub
 
-    Private Sub txtD1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtD1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtD1.ValueChanged
         txt1.Text = txtD1.Value.ToShortDateString
 
     End Sub
 
-    Private Sub txtD2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtD2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtD2.ValueChanged
         txt2.Text = txtD2.Value.ToShortDateString
     End Sub
 
 
-    Private Sub txtPrice_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPrice_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrice.Leave
         test_int(txtPrice)
     End Sub
 
 
-    Private Sub txtPrice1_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtPrice1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrice1.Leave
         test_int(txtPrice1)
     End Sub
 
 
-    Private Sub txtTime_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtTime_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTime.Leave
         test_int(txtTime)
     End Sub
 
-    Private Sub lsv1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lsv1_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsv1.ColumnClick
         ' Assigning ListViewItemSorter re-sorts the list at once. A new comparer per click sorts
         ' by the clicked column.
         lsv1.ListViewItemSorter = New MListViewItemComparer(e.Column)
         Mset_header(e.Column, CType(sender, ListView))
     End Sub
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         Me.Cursor = Cursors.WaitCursor
         ' cmbService is passed with arr_Service, whose index i holds the code for combo item i.
         ShowSprX("tblSprService", "fldKodService", "fldNameService", Me, cmbService, arr_Service)
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button2.Click
         Me.Cursor = Cursors.WaitCursor
         ' cmbSupp is passed with arr_Supp, whose index i holds the code for combo item i.
         ShowSprX("tblSprSupplier", "fldKodSupplier", "fldName", Me, cmbSupp, arr_Supp)
         Me.Cursor = Cursors.Default
 
+    End Sub
+    Public Sub New()
+        InitializeComponent()
+        ' Тексты по-русски; при Lang = "2" init_comp заменяет их английскими.
+        s1 = "Все"
+        s2 = "Внимание ..."
+        s3 = "Дата, время начала"
+        s4 = "Дата, время окончания"
+        s5 = "Продолжительность"
+        s6 = "Вид работ"
+        s7 = "Описание работ"
+        s8 = "Исполнитель"
+        s9 = "Организация"
+        s10 = "Подразделение"
+        s11 = "Участок"
+        s12 = "Склад"
+        s13 = "Рабочее место/сотрудник"
+        s14 = "Устройство"
+        s15 = "Стоимость"
+        s16 = "Стоимость1"
+        s17 = "Примечание"
+        s18 = "Вы не указали объект работ." & Chr(13) & "Выберите устройство, рабочее место, или сотрудника."
+        s19 = "Запись будет удалена. Вы уверены?"
+        s20 = "Запись не найдена, возможно, она была удалена другим сотрудником по сети."
+        s21 = "Вы хотите сохранить изменения данных?"
+        s22 = " сер.№ "
+        s23 = " инв.№ "
+        s24 = "Сотрудник"
+        s25 = "Оплата"
+        s26 = "Оплата1"
+        s27 = "Вы не выбрали сотрудника."
+        s68 = "Выполненных работ нет." & Chr(13) & "Будете заводить новые?"
+        s69 = "По Вашему запросу данные не найдены."
+        s71 = "Заявки нет. Будете выбирать новую?"
+        s72 = "Перенести работу в выполненные?"
+        ds = New DataSet
+        ' Codes run parallel to the combo items, as in the other lists (20001 entries).
+        ReDim arr_Service(20000), arr_Supp(20000), arr_Service1(20000), arr_Supp1(20000)
+        ' The callers set these shared codes before they create the form ("xxx" = none).
+        strKodPlaceF = strKodPlace
+        strKodPeopleF = strKodPeople
+        strKodDeviceF = strKodDevice
+        strKodPlanServiceF = strKodPlanService
+        strKodOrderF = StrKodOrder
+        init_comp()
+    End Sub
+
+    ''' <summary>
+    ''' Chooses the object of the work by the radio buttons: a workplace (MaxLength 200), an
+    ''' employee (300) or a device (400), as saveJ reads them.
+    ''' </summary>
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        If rPlace.Checked Then
+            If txtPlace.Tag <> "xxx" And txtPlace.MaxLength = 200 Then strKodPlace = txtPlace.Tag
+            Using f As New frmShowPlace
+                f.ShowDialog(Me)
+            End Using
+            If enable_SelectPlace And strKodPlace <> "xxx" Then
+                txtPlace.Text = strTextPlace
+                txtPlace.Tag = strKodPlace
+                txtPlace.MaxLength = 200
+            End If
+        ElseIf rPeople.Checked Then
+            If txtPlace.Tag <> "xxx" And txtPlace.MaxLength = 300 Then strKodPeople = txtPlace.Tag
+            Using f As New frmShowPeople
+                f.ShowDialog(Me)
+            End Using
+            If enable_SelectPeople And strKodPeople <> "xxx" Then
+                txtPlace.Text = strTextPeople
+                txtPlace.Tag = strKodPeople
+                txtPlace.MaxLength = 300
+            End If
+        Else
+            enable_Device = False
+            strKodDevice = "xxx"
+            EnableSeekDevice = True
+            EnableTestRas = False
+            Using f As New frmSeek
+                f.ShowDialog(Me)
+            End Using
+            If enable_Device And strKodDevice <> "xxx" Then
+                txtPlace.Tag = strKodDevice
+                Dim cmd As New OleDbCommand("SELECT tblSprType.fldNameType+' ( '+tblSprModel.fldNameModel+' )" & s22 & "'+tblDevice.fldSerNom+'" & s23 & "'+tblDevice.fldInvNom FROM tblDevice, tblSprType, tblSprModel WHERE tblDevice.fldKodType=tblSprType.fldKodType AND tblDevice.fldKodModel=tblSprModel.fldKodModel AND tblDevice.fldKodDevice=? ", c)
+                cmd.Parameters.AddWithValue("fldKodDevice", strKodDevice)
+                If c.State = ConnectionState.Closed Then c.Open()
+                txtPlace.Text = Convert.ToString(cmd.ExecuteScalar())
+                c.Close()
+                txtPlace.MaxLength = 400
+            End If
+        End If
     End Sub
 End Class

@@ -140,7 +140,7 @@ Partial Public Class frmShowPlanService
             End If
         End If
     End Sub
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         saveJ()
     End Sub
     ''' <summary>
@@ -148,7 +148,7 @@ Partial Public Class frmShowPlanService
     ''' 140 minutes, and 140 / 60 = 2.333 is shown as 2.33. An end before the start gives 0 instead
     ''' of a negative value.
     ''' </summary>
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         Dim timex As Double = 0
         timex = Math.Round(txtD2.Value.Subtract(txtD1.Value).TotalMinutes / 60, 2)
         If timex >= 0 Then
@@ -194,16 +194,16 @@ Partial Public Class frmShowPlanService
             End If
         End If
     End Sub
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         deleJ()
     End Sub
-    Private Sub lsv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lsv1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsv1.DoubleClick
         ShowJob()
     End Sub
-    Private Sub lsv1_ItemMouseHover(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemMouseHoverEventArgs)
+    Private Sub lsv1_ItemMouseHover(ByVal sender As Object, ByVal e As System.Windows.Forms.ListViewItemMouseHoverEventArgs) Handles lsv1.ItemMouseHover
         setToolTip(ToolTip2, lsv1, e)
     End Sub
-    Private Sub lsv1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub lsv1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles lsv1.KeyDown
         ' The Insert and Delete keys act only while fff is True.
         If fff = True Then
             If e.KeyCode = Keys.Insert Then
@@ -219,7 +219,7 @@ Partial Public Class frmShowPlanService
     ''' Loads the selected plan into the edit fields and rebuilds its people list. With no selection
     ''' nothing is touched.
     ''' </summary>
-    Private Sub lsv1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lsv1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsv1.SelectedIndexChanged
         If lsv1.SelectedItems.Count > 0 Then
             Try
                 ds.Clear()
@@ -307,10 +307,102 @@ Partial Public Class frmShowPlanService
         End If
     End Sub
 
-    Private Sub lsv2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
+    Private Sub lsv2_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsv2.ColumnClick
         ' A new comparer is set on every click so sorting follows the clicked column.
         lsv2.ListViewItemSorter = New MListViewItemComparer(e.Column)
         Mset_header(e.Column, CType(sender, ListView))
     End Sub
 
+    ''' <summary>
+    ''' Adds a scheduled work from the edit fields for the chosen device, workplace or employee
+    ''' (txtPlace.MaxLength 400, 200 or 300, as in saveJ), then reads it back through the list's
+    ''' joins and selects its new line.
+    ''' </summary>
+    Private Sub AddJ()
+        If txtPlace.Tag = "xxx" Then
+            MsgShow(Me, s18, 0, s2)
+            Button8.Select()
+            Return
+        End If
+        ds.Clear()
+        Dim r As DataRow = ds.Tables("tblPlanService").NewRow
+        add_tmp(r, "fldKodPlan")
+        r.Item("fldD1") = txtD1.Value
+        r.Item("fldD2") = txtD2.Value
+        r.Item("fldTime") = txtTime.Text
+        r.Item("fldHar") = txtHar.Text
+        r.Item("fldNote") = txtNote.Text
+        r.Item("fldPrice") = txtPrice.Text
+        r.Item("fldPrice1") = txtPrice1.Text
+        r.Item("fldOk") = False
+        r.Item("fldKodPlace") = "xxx"
+        r.Item("fldKodPeople") = "xxx"
+        r.Item("fldKodDevice") = "xxx"
+        If txtPlace.MaxLength = 200 Then r.Item("fldKodPlace") = txtPlace.Tag
+        If txtPlace.MaxLength = 300 Then r.Item("fldKodPeople") = txtPlace.Tag
+        If txtPlace.MaxLength = 400 Then r.Item("fldKodDevice") = txtPlace.Tag
+        r.Item("fldKodServiceP") = arr_Service(cmbService.SelectedIndex)
+        r.Item("fldKodSupplierP") = arr_Supp(cmbSupp.SelectedIndex)
+        r.Item("fldKodOrder") = strKodOrderF
+        r.Item("fldOperator") = user_fio
+        add_Row(ds, r, "tblPlanService", "fldKodPlan")
+        If TypeOfVersion = "0" Then
+            update_table(ds, da, "tblPlanService", "fldKodPlan", r, True, 1)
+        End If
+        Try
+            ds.Tables("tblPlanService1").Rows.Clear()
+        Catch ex As Exception
+        End Try
+        ' The same five branches as saveJ, with the new key as a parameter of each.
+        Dim daR As New OleDbDataAdapter("select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, ' ' as fldNameType, ' ' as fldNameModel, ' ' as fldSerNom, ' ' as fldInvNom, ' ' as fldNameDepot, tblSprPlace.fldName as fldNamePLace, tblSprPlace.fldHar as fldHarPlace, tblSprPlace.fldAdr as fldAdr, tblSprPlace.fldNetName as fldNet, tblPlanService.fldKodDevice, tblPlanService.fldKodServiceP, tblPlanService.fldD1, tblPlanService.fldD2, tblPlanService.fldTime, tblPlanService.fldHar, tblPlanService.fldPrice, tblPlanService.fldPrice1, tblPlanService.fldKodPlan, tblPlanService.fldNote, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite from tblPlanService, tblSprPlace,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite where tblPlanService.fldKodServiceP=tblSprService.fldKodService and tblPlanService.fldKodSupplierP=tblSprSupplier.fldKodSupplier and tblPlanService.fldKodPlace=tblSprPlace.fldKodPlace and tblSprPlace.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblPlanService.fldKodPlan=? ", c)
+        daR.SelectCommand.CommandText &= " UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, ' ' as fldNameType, ' ' as fldNameModel, ' ' as fldSerNom, ' ' as fldInvNom, ' ' as fldNameDepot, tblSprPeople.fldFio as fldNamePLace, tblSprPeople.fldDol as fldHarPlace, tblSprPeople.fldAdr as fldAdr, tblSprPeople.fldPhone as fldNet, tblPlanService.fldKodDevice, tblPlanService.fldKodServiceP, tblPlanService.fldD1, tblPlanService.fldD2, tblPlanService.fldTime, tblPlanService.fldHar, tblPlanService.fldPrice, tblPlanService.fldPrice1, tblPlanService.fldKodPlan, tblPlanService.fldNote, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite from tblPlanService, tblSprPeople,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite where tblPlanService.fldKodServiceP=tblSprService.fldKodService and tblPlanService.fldKodSupplierP=tblSprSupplier.fldKodSupplier and tblPlanService.fldKodPeople=tblSprPeople.fldKodPeople and tblSprPeople.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblPlanService.fldKodPlan=? "
+        daR.SelectCommand.CommandText &= " UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, ' ' as fldNameDepot, tblSprPeople.fldFio as fldNamePLace, tblSprPeople.fldDol as fldHarPlace, tblSprPeople.fldAdr as fldAdr, tblSprPeople.fldPhone as fldNet, tblPlanService.fldKodDevice, tblPlanService.fldKodServiceP, tblPlanService.fldD1, tblPlanService.fldD2, tblPlanService.fldTime, tblPlanService.fldHar, tblPlanService.fldPrice, tblPlanService.fldPrice1, tblPlanService.fldKodPlan, tblPlanService.fldNote, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite from tblPlanService, tblSprPeople,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite, tblDevice, tblSprType, tblSprModel where tblPlanService.fldKodServiceP=tblSprService.fldKodService and tblPlanService.fldKodSupplierP=tblSprSupplier.fldKodSupplier and tblPlanService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodPeople=tblSprPeople.fldKodPeople and tblSprPeople.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblPlanService.fldKodPlan=? "
+        daR.SelectCommand.CommandText &= " UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, ' ' as fldNameDepot, tblSprPlace.fldName as fldNamePLace, tblSprPlace.fldHar as fldHarPlace, tblSprPlace.fldAdr as fldAdr, tblSprPlace.fldNetName as fldNet, tblPlanService.fldKodDevice, tblPlanService.fldKodServiceP, tblPlanService.fldD1, tblPlanService.fldD2, tblPlanService.fldTime, tblPlanService.fldHar, tblPlanService.fldPrice, tblPlanService.fldPrice1, tblPlanService.fldKodPlan, tblPlanService.fldNote, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, tblSprFirm.fldName as fldNameFirm, tblSprShop.fldName as fldNameShop, tblSite.fldNameSite as fldNameSite from tblPlanService, tblSprPlace,tblSprService, tblSprSupplier, tblSprFirm, tblSprShop, tblSite, tblDevice, tblSprType, tblSprModel where tblPlanService.fldKodServiceP=tblSprService.fldKodService and tblPlanService.fldKodSupplierP=tblSprSupplier.fldKodSupplier and tblPlanService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodPlace=tblSprPlace.fldKodPlace and tblSprPlace.fldKodSite=tblSite.fldKodSite and tblSite.fldKodShop=tblSprShop.fldKodShop and tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm and tblPlanService.fldKodPlan=? "
+        daR.SelectCommand.CommandText &= " UNION ALL  select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, tblSprType.fldNameType as fldNameType, tblSprModel.fldNameModel as fldNameModel, tblDevice.fldSerNom as fldSerNom, tblDevice.fldInvNom as fldInvNom, tblSprDepot.fldName as fldNameDepot, ' ' as fldNamePLace, ' ' as fldHarPlace, ' ' as fldAdr, ' ' as fldNet, tblPlanService.fldKodDevice, tblPlanService.fldKodServiceP, tblPlanService.fldD1, tblPlanService.fldD2, tblPlanService.fldTime, tblPlanService.fldHar, tblPlanService.fldPrice, tblPlanService.fldPrice1, tblPlanService.fldKodPlan, tblPlanService.fldNote, tblSprService.fldNameService, tblSprSupplier.fldName as fldNameSupplier, ' ' as fldNameFirm, ' ' as fldNameShop, ' ' as fldNameSite from tblPlanService, tblSprDepot,tblSprService, tblSprSupplier, tblDevice, tblSprType, tblSprModel where tblPlanService.fldKodServiceP=tblSprService.fldKodService and tblPlanService.fldKodSupplierP=tblSprSupplier.fldKodSupplier and tblPlanService.fldKodDevice=tblDevice.fldKodDevice and tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodDepot=tblSprDepot.fldKodDepot and tblPlanService.fldKodPlan=? "
+        For k As Integer = 0 To 4
+            daR.SelectCommand.Parameters.AddWithValue("fldKodPlan" & k, r("fldKodPlan"))
+        Next
+        daR.Fill(ds, "tblPlanService1")
+        If ds.Tables("tblPlanService1").Rows.Count > 0 Then
+            Dim rDat As DataRow = ds.Tables("tblPlanService1").Rows(0)
+            Dim arr(14) As String
+            arr(0) = loadText(rDat, "fldD1")
+            arr(1) = loadText(rDat, "fldD2")
+            arr(2) = loadText(rDat, "fldTime")
+            arr(3) = loadText(rDat, "fldNameService")
+            arr(4) = loadText(rDat, "fldHar")
+            arr(5) = loadText(rDat, "fldNameSupplier")
+            arr(6) = loadText(rDat, "fldNameFirm")
+            arr(7) = loadText(rDat, "fldNameShop")
+            arr(8) = loadText(rDat, "fldNameSite")
+            arr(9) = loadText(rDat, "fldNameDepot")
+            If rDat("fldNamePlace").ToString.Trim <> "" Then
+                arr(10) = loadText(rDat, "fldNamePlace") + ", " + loadText(rDat, "fldHarPlace") + ", " + loadText(rDat, "fldAdr") + ", " + loadText(rDat, "fldNet")
+            Else
+                arr(10) = " "
+            End If
+            If rDat("fldKodDevice") <> "xxx" Then
+                arr(11) = loadText(rDat, "fldNameType") + " ( " + loadText(rDat, "fldNameModel") + " )" + s22 + loadText(rDat, "fldSerNom") + s23 + loadText(rDat, "fldInvNom")
+            Else
+                arr(11) = " "
+            End If
+            arr(12) = loadText(rDat, "fldPrice")
+            arr(13) = loadText(rDat, "fldPrice1")
+            arr(14) = loadText(rDat, "fldNote")
+            Dim lst As New ListViewItem(arr, 0)
+            lst.Tag = rDat("fldKodPlan")
+            If rDat("fldColor") = True Then
+                lst.BackColor = Color.FromArgb(CInt(rDat("fldR")), CInt(rDat("fldG")), CInt(rDat("fldB")))
+            End If
+            lsv1.Items.Add(lst)
+            lsv1.SelectedItems.Clear()
+            lst.Selected = True
+            lsv1.TopItem = lst
+        End If
+        lsv1.Select()
+    End Sub
+
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        AddJ()
+    End Sub
 End Class

@@ -46,12 +46,12 @@ Partial Class frmShowPlanService
         End If
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         ' Добавление People
         addP()
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' The current person is passed to the picker as its starting choice.
         If ttPeople.Tag <> "xxx" Then strKodPeople = ttPeople.Tag
         Using f As New frmShowPeople
@@ -65,10 +65,10 @@ Partial Class frmShowPlanService
         End If
     End Sub
 
-    Private Sub ttPay_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ttPay_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ttPay.Leave
         test_int(ttPay)
     End Sub
-    Private Sub ttPay1_Leave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ttPay1_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ttPay1.Leave
         test_int(ttPay1)
     End Sub
 
@@ -112,7 +112,7 @@ Partial Class frmShowPlanService
         End If
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         saveP()
     End Sub
 
@@ -137,11 +137,11 @@ Partial Class frmShowPlanService
         End If
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         deleP()
     End Sub
 
-    Private Sub lsv2_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs)
+    Private Sub lsv2_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles lsv2.KeyDown
         ' The Insert and Delete shortcuts act only while fff1 is True.
         If fff1 Then
             If e.KeyCode = Keys.Insert Then addP()
@@ -149,7 +149,7 @@ Partial Class frmShowPlanService
         End If
     End Sub
 
-    Private Sub lsv2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub lsv2_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles lsv2.SelectedIndexChanged
         If lsv2.SelectedItems.Count > 0 Then
             ds.Clear()
             daPlan.SelectCommand.CommandText = "select * from tblPlanServicePeople where fldKodPlanServicePeople='" & _
@@ -197,19 +197,19 @@ Partial Class frmShowPlanService
         Return EmptyString
     End Function
 
-    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
         Cursor = Cursors.WaitCursor
         ShowSprX("tblSprService", "fldKodService", "fldNameService", Me, cmbSer, arr_Service1)
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
         Cursor = Cursors.WaitCursor
         ShowSprX("tblSprSupplier", "fldKodSupplier", "fldName", Me, cmbSu, arr_Supp1)
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub frmShowPlanService_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmShowPlanService_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Cursor = Cursors.WaitCursor
         ' Layouts are saved before the list views are disposed, because saving reads them.
         SaveLsv(Me, lsv1)
@@ -223,7 +223,7 @@ Partial Class frmShowPlanService
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub frmShowPlanService_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmShowPlanService_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 End Class

@@ -155,19 +155,19 @@ Partial Public Class frmShowPlanService
         ClearPgr()
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         saveJ()
     End Sub
 
-    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         AddJ()
     End Sub
 
-    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         deleJ()
     End Sub
 
-    Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
         ' The submenus are rebuilt each time the menu opens; without clearing, every opening would
         ' add the items again.
         Me.MenuItem23.DropDownItems.Clear()
@@ -209,7 +209,7 @@ Partial Public Class frmShowPlanService
                     frmLine.Show(Me)
                 End If
             Else
-                MsgShow(Me, s69, , s2)
+                MsgShow(Me, s69, 0, s2)
             End If
         End If
     End Sub

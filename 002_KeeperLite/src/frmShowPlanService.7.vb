@@ -133,7 +133,7 @@ Partial Public Class frmShowPlanService
 
 
     '//Jobs
-    Private Sub MenuItem20_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem20_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
         ShowJob()
     End Sub
 
@@ -184,19 +184,19 @@ Partial Public Class frmShowPlanService
     End Sub
 
 
-    Private Sub MenuItem31_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem31_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
         saveP()
     End Sub
 
-    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem32_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         addP()
     End Sub
 
-    Private Sub MenuItem33_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem33_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         deleP()
     End Sub
 
-    Private Sub MenuItem25_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem25_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         Dim b_ins As Boolean = False : Dim s As String = "xxx" : Dim ss As String = ""
         If lsv1.SelectedItems.Count <= 0 Then Return
         Me.Cursor = Cursors.WaitCursor : Me.Refresh()
@@ -240,11 +240,11 @@ Partial Public Class frmShowPlanService
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub Button17_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Button17_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button17.Click
         showHTM("\f1\planser.htm")
     End Sub
 
-    Private Sub cOk_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cOk_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cOk.CheckedChanged
         ' Only checking the box reacts, and only while cOkChanged is True. Unchecking does
         ' nothing.
         If cOk.Checked = False Or cOkChanged = False Then Return

@@ -500,4 +500,173 @@ ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv1.AfterSelect
         showPct(dr)
     End Sub
 
+    Private Sub Button10_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button10.Click
+        setP(txtFioSFirm)
+    End Sub
+
+    Private Sub Button11_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button11.Click
+        setP(txtFioRFirm)
+    End Sub
+
+    Private Sub Button12_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button12.Click
+        setP(txtFioBShop)
+    End Sub
+
+    Private Sub Button13_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button13.Click
+        setP(txtFioBSite)
+    End Sub
+
+    Private Sub Button25_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button25.Click
+        setP(txtPeopleP)
+    End Sub
+
+    Private Sub Button51_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button51.Click
+        setP(txtPeopleD)
+    End Sub
+
+    ''' <summary>
+    ''' Кнопки "Нет сотрудника" / "Нет раб.места": поле очищается, а в Tag ставится "xxx", который
+    ''' setInfo*1 записывает как код.
+    ''' </summary>
+    Private Sub clearP(ByRef txt As TextBox)
+        txt.Text = EmptyString
+        txt.Tag = "xxx"
+    End Sub
+
+    Private Sub Button39_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button39.Click
+        clearP(txtFioBFirm)
+    End Sub
+
+    Private Sub Button40_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button40.Click
+        clearP(txtFioSFirm)
+    End Sub
+
+    Private Sub Button41_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button41.Click
+        clearP(txtFioRFirm)
+    End Sub
+
+    Private Sub Button42_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button42.Click
+        clearP(txtFioBShop)
+    End Sub
+
+    Private Sub Button47_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button47.Click
+        clearP(txtFioBSite)
+    End Sub
+
+    Private Sub Button48_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button48.Click
+        clearP(txtPlaceS)
+    End Sub
+
+    Private Sub Button49_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button49.Click
+        clearP(txtPeopleP)
+    End Sub
+
+    Private Sub Button50_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button50.Click
+        clearP(txtPeopleD)
+    End Sub
+
+    Private Sub Button14_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button14.Click
+        ' Должность выбирается из справочника должностей tblSprPost.
+        Dim s As String = txtDolS.Text
+        ShowSprXX("tblSprPost", "fldKodPost", "fldName", Me, s)
+        txtDolS.Text = s
+    End Sub
+
+    ''' <summary>
+    ''' Добавляет ответственного (M) или обслуживающего (V) сотрудника к выбранному сотруднику или
+    ''' рабочему месту: строка tblMolPeople / tblServicePeople пишется сразу, узел - в trv.
+    ''' </summary>
+    Private Sub addMolService(ByVal kind As String, ByRef trv As TreeView)
+        If trv1.SelectedNode Is Nothing Then Exit Sub
+        Dim m As MTr = trv1.SelectedNode
+        Dim sTbl As String = IIf(kind = "M", "tblMolPeople", "tblServicePeople")
+        Dim sKey As String = IIf(kind = "M", "fldKodMolPeople", "fldKodServicePeople")
+        Dim sPeople As String = IIf(kind = "M", "fldKodPeopleM", "fldKodPeopleV")
+        enable_SelectPeople = False
+        strKodPeople = "xxx"
+        Using f As New frmShowPeople
+            f.ShowDialog(Me)
+        End Using
+        Me.Refresh()
+        If enable_SelectPeople And strKodPeople <> "xxx" Then
+            ' Один и тот же сотрудник закрепляется один раз.
+            If hasRow("select " & sKey & " from " & sTbl & " where " & sPeople & "=? and fldKodPeople=? and fldKodPlace=? ", strKodPeople, m.KodPeople, m.KodPlace) Then
+                enable_SelectPeople = False
+                Exit Sub
+            End If
+            Try
+                ds.Tables(sTbl).Rows.Clear()
+            Catch ex As Exception
+            End Try
+            Dim r As DataRow = ds.Tables(sTbl).NewRow
+            add_tmp(r, sKey)
+            r("fldKodPeople") = m.KodPeople
+            r("fldKodPlace") = m.KodPlace
+            r(sPeople) = strKodPeople
+            add_Row(ds, r, sTbl, sKey)
+            If TypeOfVersion = "0" Then
+                If kind = "M" Then
+                    update_table(ds, daMol, sTbl, sKey, r, True, 1)
+                Else
+                    update_table(ds, daService, sTbl, sKey, r, True, 1)
+                End If
+            End If
+            Dim MT As New MTr
+            MT.KodPeople = strKodPeople
+            If kind = "M" Then MT.KodPeopleM = strKodPeople Else MT.KodPeopleV = strKodPeople
+            MT.Tag = r(sKey)
+            MT.Text = strTextPeople
+            MT.ImageIndex = 0 : MT.SelectedImageIndex = 0
+            trv.Nodes.Add(MT)
+            trv.SelectedNode = MT
+        End If
+        enable_SelectPeople = False
+        trv.Select()
+    End Sub
+
+    Private Sub delMolService(ByVal kind As String, ByRef trv As TreeView)
+        If trv.SelectedNode Is Nothing Then Exit Sub
+        If MsgShow(Me, s5, 1, s2) Then
+            If kind = "M" Then
+                execSql("delete from tblMolPeople where fldKodMolPeople=? ", CStr(trv.SelectedNode.Tag))
+            Else
+                execSql("delete from tblServicePeople where fldKodServicePeople=? ", CStr(trv.SelectedNode.Tag))
+            End If
+            trv.SelectedNode.Remove()
+            trv.Select()
+        End If
+    End Sub
+
+    Private Sub Button46_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button46.Click
+        addMolService("M", trvMolS)
+    End Sub
+
+    Private Sub Button45_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button45.Click
+        delMolService("M", trvMolS)
+    End Sub
+
+    Private Sub Button44_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button44.Click
+        addMolService("V", trvServiceS)
+    End Sub
+
+    Private Sub Button43_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button43.Click
+        delMolService("V", trvServiceS)
+    End Sub
+
+    Private Sub Button35_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button35.Click
+        addMolService("M", trvMolP)
+    End Sub
+
+    Private Sub Button36_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button36.Click
+        delMolService("M", trvMolP)
+    End Sub
+
+    Private Sub Button38_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button38.Click
+        addMolService("V", trvServiceP)
+    End Sub
+
+    Private Sub Button37_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button37.Click
+        delMolService("V", trvServiceP)
+    End Sub
+
 End Class

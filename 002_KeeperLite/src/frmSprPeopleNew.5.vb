@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Data.OleDb
 Partial Public Class frmSprPeopleNew
     Inherits KeeperLite.Parent
     ''' <summary>
@@ -487,7 +488,7 @@ Partial Public Class frmSprPeopleNew
         End If
 
     End Sub
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click, MenuItem26.Click
         save_data()
         ' IsChange is cleared once save_data returns, whether or not the user confirmed the
         ' prompt.
@@ -544,6 +545,199 @@ Partial Public Class frmSprPeopleNew
         dr("fldFax") = txtFaxSite.Text
         dr("fldPhoneB") = txtPhoneBSite.Text
         dr("fldKodPeopleB") = txtFioBSite.Tag
+    End Sub
+
+    Private Sub setInfoPe1(ByRef dr As DataRow)
+        dr("fldFio") = txtFioS.Text
+        dr("fldAdr") = txtAdrS.Text
+        dr("fldPhone") = txtPhoneS.Text
+        dr("fldRoom") = txtRoomS.Text
+        dr("fldFloor") = txtFloorS.Text
+        dr("fldFaxS") = txtFaxS.Text
+        dr("fldEmailS") = txtEMailS.Text
+        dr("fldSot") = txtSotS.Text
+        dr("fldPad") = txtPadS.Text
+        dr("fldNetName") = txtNetNameS.Text
+        dr("fldTn") = txtTnS.Text
+        dr("fldDatePr") = Add_RecDate(txtDatePr)
+        dr("fldDateUv") = Add_RecDate(txtDateUv)
+        dr("fldNFile") = txtNFileS.Text
+        dr("fldNFileI") = txtNFileIS.Text
+        dr("fldNote") = txtNoteS.Text
+        dr("fldMol") = cMol.Checked
+        dr("fldService") = cService.Checked
+        dr("fldE") = cPeopleI.Checked
+        dr("fldDol") = txtDolS.Text
+        ' Позиция в списке доменов переводится в код через параллельный массив arrDS.
+        If cmbDomainS.SelectedIndex >= 0 Then dr("fldKodDomain") = arrDS(cmbDomainS.SelectedIndex)
+        ' Код рабочего места хранится в Tag, его ставят ret_NamePlace и setPP.
+        dr("fldKodPlace") = txtPlaceS.Tag
+    End Sub
+
+    Private Sub setInfoPP1(ByRef dr As DataRow)
+        dr("fldName") = txtNameP.Text
+        dr("fldHar") = txtHarP.Text
+        dr("fldAdr") = txtAdrP.Text
+        dr("fldPhoneP") = txtPhoneP.Text
+        dr("fldFaxP") = txtFaxP.Text
+        dr("fldRoom") = txtRoomP.Text
+        dr("fldFloor") = txtFloorP.Text
+        dr("fldEmailP") = txtEMailP.Text
+        dr("fldNetName") = txtNetNameP.Text
+        dr("fldNFile") = txtNFileP.Text
+        dr("fldNFileI") = txtNFileIP.Text
+        dr("fldNote") = txtNoteP.Text
+        dr("fldE") = cPlaceI.Checked
+        If cmbDomainP.SelectedIndex >= 0 Then dr("fldKodDomain") = arrDP(cmbDomainP.SelectedIndex)
+        dr("fldKodPeople") = txtPeopleP.Tag
+    End Sub
+
+    ''' <summary>
+    ''' Insert, Button3 и MenuItem27: добавляет запись того же уровня, что и выбранный узел, через
+    ''' пункт меню добавления этого уровня (пункт скрыт, если нет прав).
+    ''' </summary>
+    Private Sub add_data()
+        If trv1.SelectedNode Is Nothing Then Exit Sub
+        Dim mt As MTr = trv1.SelectedNode
+        If mt.KodFirm <> "xxx" And MenuItem1.Available Then MenuItem1_Click(MenuItem1, EventArgs.Empty)
+        If mt.KodShop <> "xxx" And MenuItem2.Available Then MenuItem2_Click(MenuItem2, EventArgs.Empty)
+        If mt.KodSite <> "xxx" And MenuItem3.Available Then MenuItem3_Click(MenuItem3, EventArgs.Empty)
+        If mt.KodPeople <> "xxx" And MenuItem4.Available Then MenuItem4_Click(MenuItem4, EventArgs.Empty)
+        If mt.KodPlace <> "xxx" And MenuItem5.Available Then MenuItem5_Click(MenuItem5, EventArgs.Empty)
+        If mt.KodDepot <> "xxx" And MenuItem10.Available Then MenuItem10_Click(MenuItem10, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>
+    ''' Delete, Button2 и MenuItem28: удаляет запись выбранного узла после подтверждения (s5).
+    ''' Запись не удаляется, пока под ней есть записи, устройства или материалы (s6 - s36).
+    ''' </summary>
+    Private Sub delete_data()
+        If Not Button2.Visible Then Exit Sub
+        If trv1.SelectedNode Is Nothing Then Exit Sub
+        Dim mt As MTr = trv1.SelectedNode
+        Dim sTbl As String = "", sKey As String = "", sKod As String = "", sErr As String = ""
+        If mt.KodFirm <> "xxx" Then
+            sTbl = "tblSprFirm" : sKey = "fldKodFirm" : sKod = mt.KodFirm
+            If tblCommand1("select count(fldKodFirm) as k from tblSprFirm ") <= 1 Then
+                sErr = s6
+            ElseIf hasRow("select top 1 fldKodDevice from tblDevice where fldKodPayer=? ", sKod) Then
+                sErr = s7
+            ElseIf hasRow("select top 1 fldKodShop from tblSprShop where fldKodFirm=? ", sKod) Then
+                sErr = s8
+            End If
+        End If
+        If mt.KodShop <> "xxx" Then
+            sTbl = "tblSprShop" : sKey = "fldKodShop" : sKod = mt.KodShop
+            If hasRow("select top 1 fldKodSite from tblSite where fldKodShop=? ", sKod) Then sErr = s11
+        End If
+        If mt.KodSite <> "xxx" Then
+            sTbl = "tblSite" : sKey = "fldKodSite" : sKod = mt.KodSite
+            If hasRow("select top 1 fldKodPeople from tblSprPeople where fldKodSite=? ", sKod) Then
+                sErr = s13
+            ElseIf hasRow("select top 1 fldKodPlace from tblSprPlace where fldKodSite=? ", sKod) Then
+                sErr = s14
+            End If
+        End If
+        If mt.KodPeople <> "xxx" Then
+            sTbl = "tblSprPeople" : sKey = "fldKodPeople" : sKod = mt.KodPeople
+            If hasRow("select top 1 fldKodMotion from tblMotionOutlay where fldKodPeople=? ", sKod) Then
+                sErr = s24
+            ElseIf hasRow("select top 1 fldKodDevice from tblDevice where fldKodPeople=? ", sKod) Then
+                sErr = s27
+            End If
+        End If
+        If mt.KodPlace <> "xxx" Then
+            sTbl = "tblSprPlace" : sKey = "fldKodPlace" : sKod = mt.KodPlace
+            If hasRow("select top 1 fldKodMotion from tblMotionOutlay where fldKodPlace=? ", sKod) Then
+                sErr = s32
+            ElseIf hasRow("select top 1 fldKodDevice from tblDevice where fldKodPlace=? ", sKod) Then
+                sErr = s33
+            End If
+        End If
+        If mt.KodDepot <> "xxx" Then
+            sTbl = "tblSprDepot" : sKey = "fldKodDepot" : sKod = mt.KodDepot
+            If hasRow("select top 1 fldKodMotion from tblMotionOutlay where fldKodDepot=? ", sKod) Then
+                sErr = s35
+            ElseIf hasRow("select top 1 fldKodDevice from tblDevice where fldKodDepot=? ", sKod) Then
+                sErr = s36
+            End If
+        End If
+        If sTbl = "" Then Exit Sub
+        If sErr <> "" Then
+            MsgShow(Me, sErr, 0, s2)
+            Exit Sub
+        End If
+        If MsgShow(Me, s5, 1, s2) Then
+            execSql("delete from " & sTbl & " where " & sKey & "=? ", sKod)
+            ' Сетевые данные принадлежат карточке сотрудника или рабочего места.
+            If mt.KodPeople <> "xxx" Then execSql("delete from tblAddNet where fldKodPeople=? ", sKod)
+            If mt.KodPlace <> "xxx" Then execSql("delete from tblAddNet where fldKodPlace=? ", sKod)
+            ' Без сброса BeforeSelect при выборе соседнего узла сохранял бы удалённую запись.
+            IsChange = False
+            mt.Remove()
+            trv1.Select()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Есть ли хотя бы одна строка по запросу; значения идут параметрами "?" по порядку.
+    ''' </summary>
+    Private Function hasRow(ByVal sql As String, ByVal ParamArray v() As Object) As Boolean
+        Dim r As Object = execScalar(sql, v)
+        Return Not (r Is Nothing OrElse IsDBNull(r))
+    End Function
+
+    Private Function execScalar(ByVal sql As String, ByVal ParamArray v() As Object) As Object
+        Dim cmd As New OleDbCommand(sql, New OleDbConnection(S_Con))
+        For Each x As Object In v
+            cmd.Parameters.AddWithValue("?", x)
+        Next
+        cmd.Connection.Open()
+        Dim r As Object = cmd.ExecuteScalar()
+        cmd.Connection.Close()
+        Return r
+    End Function
+
+    Private Sub execSql(ByVal sql As String, ByVal ParamArray v() As Object)
+        Dim cmd As New OleDbCommand(sql, New OleDbConnection(S_Con))
+        For Each x As Object In v
+            cmd.Parameters.AddWithValue("?", x)
+        Next
+        cmd.Connection.Open()
+        cmd.ExecuteNonQuery()
+        cmd.Connection.Close()
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click, MenuItem27.Click
+        add_data()
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click, MenuItem28.Click
+        delete_data()
+    End Sub
+
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
+        ' Рисунок выбирается только из папки рисунков User_Pictures.
+        open_Nfile(txtNFile1)
+        Show_NPict1(txtNFile1, pNFile1, GroupBox1)
+    End Sub
+
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
+        Dim f As String = User_Pictures & "\" & txtNFile1.Text.Trim
+        If System.IO.File.Exists(f) Then
+            ShowPicture = f
+            Using frm As New frmPict
+                frm.ShowDialog(Me)
+            End Using
+            ShowPicture = ""
+        Else
+            MsgShow(Me, s9, 0, s2)
+        End If
+    End Sub
+
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
+        txtNFile1.Text = EmptyString
+        Show_NPict1(txtNFile1, pNFile1, GroupBox1)
     End Sub
 
 End Class

@@ -668,4 +668,298 @@ Partial Public Class frmSprPeopleNew
         moveX(1)
     End Sub
 
+    Private Sub MenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+        Dim row As DataRow
+        Dim tr As MTr
+        ' Организация не зависит от выбранного узла и встаёт в корень дерева.
+        Try
+            ds.Clear()
+        Catch ex As Exception
+        End Try
+        row = ds.Tables("tblSprFirm").NewRow
+        add_tmp(row, "fldKodFirm")
+        row("fldName") = EmptyString
+        row("fldAdr") = EmptyString
+        row("fldUAdr") = EmptyString
+        row("fldPhone") = EmptyString
+        row("fldNote") = EmptyString
+        row("fldEmail") = EmptyString
+        row("fldRoom") = EmptyString
+        row("fldFloor") = EmptyString
+        row("fldFax") = EmptyString
+        row("fldPhoneS") = EmptyString
+        row("fldPhoneB") = EmptyString
+        row("fldPhoneR") = EmptyString
+        row("fldKodPeopleB") = "xxx"
+        row("fldKodPeopleS") = "xxx"
+        row("fldKodPeopleR") = "xxx"
+        row("fldNFile1") = EmptyString
+        row("fldOperator") = user_fio
+        add_Row(ds, row, "tblSprFirm", "fldKodFirm")
+        If TypeOfVersion = "0" Then update_table(ds, sdaFirm, "tblSprFirm", "fldKodFirm", row, True, 1)
+
+        tr = New MTr
+        tr.KodFirm = row("fldKodFirm")
+        tr.SetString(row)
+        tr.Tag = row("fldKodFirm")
+        tr.ImageIndex = 0
+        tr.SelectedImageIndex = 0
+        Me.trv1.Nodes.Add(tr)
+        Me.trv1.SelectedNode = tr
+        Me.trv1.Select()
+    End Sub
+
+    Private Sub MenuItem2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
+        Dim row As DataRow
+        Dim tr As MTr
+        Dim trr As MTr = Nothing
+        If Me.trv1.SelectedNode Is Nothing Then Exit Sub
+        tr = CType(trv1.SelectedNode, MTr)
+        ' Подразделение добавляется в организацию выбранного узла (склад организации не имеет).
+        Do While Not tr Is Nothing
+            If tr.KodFirm <> "xxx" Then trr = tr
+            tr = CType(tr.Parent, MTr)
+        Loop
+        If trr Is Nothing Then Exit Sub
+        Try
+            ds.Clear()
+        Catch ex As Exception
+        End Try
+        row = ds.Tables("tblSprShop").NewRow
+        add_tmp(row, "fldKodShop")
+        row("fldKodFirm") = trr.KodFirm
+        row("fldName") = EmptyString
+        row("fldAdr") = EmptyString
+        row("fldUAdr") = EmptyString
+        row("fldPhone") = EmptyString
+        row("fldNote") = EmptyString
+        row("fldEmail") = EmptyString
+        row("fldRoom") = EmptyString
+        row("fldFloor") = EmptyString
+        row("fldFax") = EmptyString
+        row("fldPhoneB") = EmptyString
+        row("fldKodPeopleB") = "xxx"
+        row("fldNFile1") = EmptyString
+        row("fldOperator") = user_fio
+        add_Row(ds, row, "tblSprShop", "fldKodShop")
+        If TypeOfVersion = "0" Then update_table(ds, sdaShop, "tblSprShop", "fldKodShop", row, True, 1)
+
+        tr = New MTr
+        tr.KodShop = row("fldKodShop")
+        tr.SetString(row)
+        tr.Tag = row("fldKodShop")
+        tr.ImageIndex = 1
+        tr.SelectedImageIndex = 1
+        trr.Nodes.Add(tr)
+        Me.trv1.SelectedNode = tr
+        Me.trv1.Select()
+    End Sub
+
+    Private Sub MenuItem3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
+        Dim row As DataRow
+        Dim tr As MTr
+        Dim trr As MTr = Nothing
+        Dim trr1 As MTr = Nothing
+        If Me.trv1.SelectedNode Is Nothing Then Exit Sub
+        tr = CType(trv1.SelectedNode, MTr)
+        ' Отдел добавляется в подразделение выбранного узла; у организации - в её первое
+        ' подразделение, как у сотрудника и рабочего места.
+        If tr.KodFirm <> "xxx" And tr.GetNodeCount(False) > 0 Then tr = CType(tr.Nodes(0), MTr)
+        Do While Not tr Is Nothing
+            If tr.KodShop <> "xxx" Then trr1 = tr
+            If tr.KodFirm <> "xxx" Then trr = tr
+            tr = CType(tr.Parent, MTr)
+        Loop
+        If trr Is Nothing Or trr1 Is Nothing Then Exit Sub
+        Try
+            ds.Clear()
+        Catch ex As Exception
+        End Try
+        row = ds.Tables("tblSite").NewRow
+        add_tmp(row, "fldKodSite")
+        row("fldKodFirm") = trr.KodFirm
+        row("fldKodShop") = trr1.KodShop
+        row("fldNameSite") = EmptyString
+        row("fldAdr") = EmptyString
+        row("fldUAdr") = EmptyString
+        row("fldPhone") = EmptyString
+        row("fldNote") = EmptyString
+        row("fldEmail") = EmptyString
+        row("fldRoom") = EmptyString
+        row("fldFloor") = EmptyString
+        row("fldFax") = EmptyString
+        row("fldPhoneB") = EmptyString
+        row("fldKodPeopleB") = "xxx"
+        row("fldNFile1") = EmptyString
+        row("fldOperator") = user_fio
+        add_Row(ds, row, "tblSite", "fldKodSite")
+        If TypeOfVersion = "0" Then update_table(ds, sdaSite, "tblSite", "fldKodSite", row, True, 1)
+
+        tr = New MTr
+        tr.KodSite = row("fldKodSite")
+        tr.SetString(row)
+        tr.Tag = row("fldKodSite")
+        tr.ImageIndex = 2
+        tr.SelectedImageIndex = 2
+        trr1.Nodes.Add(tr)
+        Me.trv1.SelectedNode = tr
+        Me.trv1.Select()
+    End Sub
+
+    ''' <summary>
+    ''' Insert и MenuItem11: новое устройство по модели, выбранной в frmSprModelNew, у сотрудника,
+    ''' на рабочем месте или складе выбранного узла; затем открывается карточка устройства.
+    ''' </summary>
+    Private Sub addDev()
+        If trv1.SelectedNode Is Nothing Then Exit Sub
+        Dim t As MTr = trv1.SelectedNode
+        If t.KodPeople = "xxx" And t.KodPlace = "xxx" And t.KodDepot = "xxx" Then Exit Sub
+        enable_SelectModel = False
+        enable_Model = True
+        strKodType = "xxx"
+        strKodModel = "xxx"
+        Using f As New frmSprModelNew
+            f.ShowDialog(Me)
+        End Using
+        Me.Refresh()
+        enable_Model = False
+        If Not enable_SelectModel Then
+            MsgShow(Me, s63, 0, s2)
+            Exit Sub
+        End If
+        enable_SelectModel = False
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            dsDev.Clear()
+        Catch ex As Exception
+        End Try
+        Dim rk As DataRow = dsDev.Tables("tblDevice").NewRow
+        add_tmp(rk, "fldKodDevice")
+        rk("fldKodType") = strKodType
+        rk("fldKodModel") = strKodModel
+        rk("fldKodPlace") = t.KodPlace
+        rk("fldKodPeople") = t.KodPeople
+        rk("fldKodDepot") = t.KodDepot
+        ' Ссылки на справочники берутся по первой записи, карточка устройства их меняет.
+        rk("fldKodSupplier") = setZn("select top 1 fldKodSupplier from tblSprSupplier ")
+        rk("fldKodPayer") = setZn("select top 1 fldKodFirm from tblSprFirm ")
+        rk("fldKodAdd") = setZn("select top 1 fldKodAdd from tblSprDop ")
+        rk("fldKodPlacing") = setZn("select top 1 fldKodPlacing from tblSprPlacing ")
+        rk("fldKodState") = setZn("select top 1 fldKodState from tblSprState ")
+        rk("fldKodDriver") = setZn("select top 1 fldKodDriver from tblSprDriver ")
+        rk("fldKodLiquidate") = setZn("select top 1 fldKodLiquidate from tblSprLiquidate ")
+        rk("fldSerNom") = EmptyString
+        If P_InvNom = False Then
+            rk("fldInvNom") = EmptyString
+        Else
+            rk("fldInvNom") = getInvNomNew("1")
+        End If
+        rk("fldWayBillNom") = EmptyString
+        rk("fldWayBillDate") = EmptyString
+        rk("fldBillNom") = EmptyString
+        rk("fldBillDate") = EmptyString
+        rk("fldDatePost") = Today
+        rk("fldPayNom") = EmptyString
+        rk("fldPayDate") = EmptyString
+        rk("fldGarNom") = EmptyString
+        rk("fldGarDate") = EmptyString
+        rk("fldGarPeriod") = EmptyString
+        rk("fldGarTo") = Today
+        rk("fldPrice") = 0
+        rk("fldPrice2") = 0
+        rk("fldPrice3") = 0
+        rk("fldMakeDate") = EmptyString
+        rk("fldLiquidate") = EmptyString
+        rk("fldKompl") = False
+        rk("fldDatePlacing") = Today
+        rk("fldFioPlacing") = EmptyString
+        rk("fldProf") = EmptyString
+        rk("fldHistoryProf") = False
+        rk("fldHistoryMove") = False
+        rk("fldKodDevice1") = "xxx"
+        rk("fldNote") = EmptyString
+        rk("fldRas") = False
+        rk("fldKodDeviceOld") = "xxx"
+        rk("fldCourseU") = 0
+        rk("fldPriceU") = 0
+        rk("fldKodOrder") = strKodOrderF
+        rk("fldOperator") = user_fio
+        add_Row(dsDev, rk, "tblDevice", "fldKodDevice")
+        If TypeOfVersion = "0" Then update_table(dsDev, daDev, "tblDevice", "fldKodDevice", rk, True, 1)
+        StrKodDeviceDev = rk("fldKodDevice")
+        SelDev = Nothing
+        refr_devv()
+        Me.Cursor = Cursors.Default
+        If trv1dev.SelectedNode IsNot Nothing Then ViewDevice()
+    End Sub
+
+    ''' <summary>
+    ''' Двойной щелчок и "Подробно": карточка frmDetailsDevice выбранного устройства; после
+    ''' сохранения (enable_Device) дерево устройств перечитывается.
+    ''' </summary>
+    Private Sub ViewDevice()
+        If trv1dev.SelectedNode Is Nothing Then Exit Sub
+        Dim kod As String = CStr(trv1dev.SelectedNode.Tag)
+        Dim dt As New DataSet
+        Dim da As New OleDbDataAdapter("select tblDevice.fldKodType, tblDevice.fldKodModel, tblSprType.fldNameType, tblSprModel.fldNameModel from tblDevice, tblSprType, tblSprModel where tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel and tblDevice.fldKodDevice=? ", odc)
+        da.SelectCommand.Parameters.AddWithValue("@fldKodDevice", kod)
+        da.Fill(dt, "tblDeviceS")
+        If dt.Tables("tblDeviceS").Rows.Count = 0 Then
+            lsv1dev.Items.Clear()
+            addMessage(trv1dev.SelectedNode.Text & s62, kod)
+            Exit Sub
+        End If
+        Dim r As DataRow = dt.Tables("tblDeviceS").Rows(0)
+        strKodDevice = kod
+        strTextType = r("fldNameType")
+        strTextModel = r("fldNameModel")
+        strKodType = r("fldKodType")
+        strKodModel = r("fldKodModel")
+        enable_Device = False
+        Using f As New frmDetailsDevice
+            f.ShowDialog(Me)
+        End Using
+        Me.Refresh()
+        If enable_Device Then
+            StrKodDeviceDev = kod
+            SelDev = Nothing
+            refr_devv()
+        End If
+        enable_Device = False
+    End Sub
+
+    Private Sub seekDev()
+        seek_InTrv(TextBox1, trv1dev, CheckBox2)
+    End Sub
+
+    Private Sub Button63_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button63.Click
+        seek_InTrvNext(TextBox1, trv1dev, CheckBox2)
+    End Sub
+
+    Private Sub Button60_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button60.Click
+        If trv1dev.SelectedNode IsNot Nothing Then StrKodDeviceDev = CStr(trv1dev.SelectedNode.Tag)
+        SelDev = Nothing
+        refr_devv()
+    End Sub
+
+    Private Sub Button58_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button58.Click
+        trv1dev.Hide()
+        trv1dev.ExpandAll()
+        trv1dev.Show()
+    End Sub
+
+    Private Sub Button62_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button62.Click
+        trv1dev.Hide()
+        trv1dev.CollapseAll()
+        trv1dev.Show()
+    End Sub
+
+    Private Sub MenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
+        addDev()
+    End Sub
+
+    Private Sub Item_Details_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Item_Details.Click
+        ViewDevice()
+    End Sub
+
 End Class

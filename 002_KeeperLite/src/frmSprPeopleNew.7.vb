@@ -591,4 +591,168 @@ Partial Public Class frmSprPeopleNew
         End If
     End Sub
 
+    ''' <summary>
+    ''' MenuItem25 "Переместить": подразделение в другую организацию, отдел в другое подразделение,
+    ''' сотрудник или рабочее место в другой отдел. Цель выбирается в frmMoving (MMt - что
+    ''' переносим, MMt1 - куда); коды переписываются у записи и у всех записей под ней.
+    ''' </summary>
+    Private Sub MenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
+        If trv1.SelectedNode Is Nothing Then Exit Sub
+        testChanges()
+        IsChange = False
+        Dim t As MTr = trv1.SelectedNode
+        MMt = t
+        Using f As New frmMoving
+            f.ShowDialog(Me)
+        End Using
+        Me.Refresh()
+        Dim p As MTr = MMt1
+        MMt = Nothing
+        MMt1 = Nothing
+        If p Is Nothing Then Exit Sub
+        Dim kF, kSh, kS As String
+        Me.Cursor = Cursors.WaitCursor
+        If t.KodShop <> "xxx" Then
+            kF = p.KodFirm
+            execSql("update tblSprShop set fldKodFirm=? where fldKodShop=? ", kF, t.KodShop)
+            execSql("update tblSite set fldKodFirm=? where fldKodShop=? ", kF, t.KodShop)
+            execSql("update tblSprPeople set fldKodFirm=? where fldKodShop=? ", kF, t.KodShop)
+            execSql("update tblSprPlace set fldKodFirm=? where fldKodShop=? ", kF, t.KodShop)
+        End If
+        If t.KodSite <> "xxx" Then
+            kSh = p.KodShop
+            kF = execScalar("select fldKodFirm from tblSprShop where fldKodShop=? ", kSh)
+            execSql("update tblSite set fldKodFirm=?, fldKodShop=? where fldKodSite=? ", kF, kSh, t.KodSite)
+            execSql("update tblSprPeople set fldKodFirm=?, fldKodShop=? where fldKodSite=? ", kF, kSh, t.KodSite)
+            execSql("update tblSprPlace set fldKodFirm=?, fldKodShop=? where fldKodSite=? ", kF, kSh, t.KodSite)
+        End If
+        If t.KodPeople <> "xxx" Or t.KodPlace <> "xxx" Then
+            kS = p.KodSite
+            kF = execScalar("select fldKodFirm from tblSite where fldKodSite=? ", kS)
+            kSh = execScalar("select fldKodShop from tblSite where fldKodSite=? ", kS)
+            If t.KodPeople <> "xxx" Then execSql("update tblSprPeople set fldKodFirm=?, fldKodShop=?, fldKodSite=? where fldKodPeople=? ", kF, kSh, kS, t.KodPeople)
+            If t.KodPlace <> "xxx" Then execSql("update tblSprPlace set fldKodFirm=?, fldKodShop=?, fldKodSite=? where fldKodPlace=? ", kF, kSh, kS, t.KodPlace)
+        End If
+        ' Узел переносится под узел цели этого же дерева.
+        Dim n As MTr = findMTr(trv1.Nodes, p)
+        If n IsNot Nothing Then
+            t.Remove()
+            n.Nodes.Add(t)
+            trv1.SelectedNode = t
+        End If
+        trv1.Select()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Function findMTr(ByVal nodes As TreeNodeCollection, ByVal p As MTr) As MTr
+        For Each n As MTr In nodes
+            If (p.KodFirm <> "xxx" And n.KodFirm = p.KodFirm) Or (p.KodShop <> "xxx" And n.KodShop = p.KodShop) Or (p.KodSite <> "xxx" And n.KodSite = p.KodSite) Then Return n
+            Dim c As MTr = findMTr(n.Nodes, p)
+            If c IsNot Nothing Then Return c
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' "Переместить в контейнер": отмеченные устройства верхнего уровня становятся комплектующими
+    ''' выбранного устройства (fldKodDevice1); отметка о перемещении берётся из frmShowPlacing,
+    ''' как при выводе из контейнера.
+    ''' </summary>
+    Private Sub item_move_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles item_move.Click
+        Me.lsv1dev.Items.Clear()
+        If trv1dev.SelectedNode Is Nothing Then
+            addMessage(s59, "xxx")
+            Exit Sub
+        End If
+        Dim kont As MDev = trv1dev.SelectedNode
+        If Not kont.SKompl Then
+            addMessage(kont.Text & s56, kont.KodDevice)
+            Exit Sub
+        End If
+        ' Контейнер не может сам (или вместе с тем, в чём он лежит) быть отмечен на перенос.
+        Dim pn As TreeNode = kont
+        Do While pn IsNot Nothing
+            If pn.Checked Then
+                addMessage(kont.Text & s58, kont.KodDevice)
+                Exit Sub
+            End If
+            pn = pn.Parent
+        Loop
+        Dim lst As New List(Of MDev)
+        For Each tn As MDev In trv1dev.Nodes
+            If tn.Checked Then lst.Add(tn)
+        Next
+        If lst.Count = 0 Then
+            addMessage(s57, "xxx")
+            Exit Sub
+        End If
+        Dim startP As Boolean = False
+        Dim row As DataRow
+        For Each tn As MDev In lst
+            Try
+                dsDev.Clear()
+            Catch ex As Exception
+            End Try
+            If TypeOfVersion = "0" Then
+                daDev.SelectCommand.CommandText = "select * from tblDevice where fldKodDevice=? "
+                daDev.SelectCommand.Parameters.Clear()
+                daDev.SelectCommand.Parameters.AddWithValue("@fldKodDevice", If(tn.KodDevice, String.Empty))
+                daDev.Fill(dsDev, "tblDevice")
+                daDev.SelectCommand.Parameters.Clear()
+            End If
+            If dsDev.Tables("tblDevice").Rows.Count > 0 Then
+                row = dsDev.Tables("tblDevice").Rows(0)
+                If startP = False Then
+                    StrShowDatePlacing = row("fldDatePlacing")
+                    StrShowFioPlacing = row("fldFioPlacing")
+                    StrShowKodPlacing = row("fldKodPlacing")
+                    StrShowKodState = row("fldKodState")
+                    StrShowLiquidate = row("fldLiquidate")
+                    StrShowKodLiquidate = row("fldKodLiquidate")
+                    StrShowNote = row("fldNote")
+                    startP = True
+                    Using d As frmShowPlacing = New frmShowPlacing
+                        d.ShowDialog(Me)
+                    End Using
+                    Me.Refresh()
+                    Me.Cursor = Cursors.WaitCursor
+                    StrShowDatePlacingF = StrShowDatePlacing
+                    StrShowFioPlacingF = StrShowFioPlacing
+                    StrShowKodPlacingF = StrShowKodPlacing
+                    StrShowKodStateF = StrShowKodState
+                    StrShowLiquidateF = StrShowLiquidate
+                    StrShowKodLiquidateF = StrShowKodLiquidate
+                    StrShowNoteF = StrShowNote
+                    EShowDatePlacingF = EShowDatePlacing
+                    EShowFioPlacingF = EShowFioPlacing
+                    EShowKodPlacingF = EShowKodPlacing
+                    EShowKodStateF = EShowKodState
+                    EShowLiquidateF = EShowLiquidate
+                    EShowKodLiquidateF = EShowKodLiquidate
+                    EShowNoteF = EShowNote
+                End If
+                row("fldKodDevice1") = kont.KodDevice
+                If EShowDatePlacingF = True Then row("fldDatePlacing") = StrShowDatePlacingF
+                If EShowFioPlacingF = True Then row("fldFioPlacing") = StrShowFioPlacingF
+                If EShowKodPlacingF = True Then row("fldKodPlacing") = StrShowKodPlacingF
+                If EShowKodStateF = True Then row("fldKodState") = StrShowKodStateF
+                If EShowLiquidateF = True Then row("fldLiquidate") = StrShowLiquidateF
+                If EShowKodLiquidateF = True Then row("fldKodLiquidate") = StrShowKodLiquidateF
+                If EShowNoteF = True Then row("fldNote") = StrShowNoteF
+                If TypeOfVersion = "0" Then update_table(dsDev, daDev, "tblDevice", "fldKodDevice", row, True, 1)
+                tn.Remove()
+                tn.Checked = False
+                tn.SKodDevice1 = kont.KodDevice
+                kont.Nodes.Add(tn)
+            Else
+                addMessage(tn.Text & s62, tn.KodDevice)
+                tn.Remove()
+            End If
+        Next
+        kont.Expand()
+        trv1dev.SelectedNode = kont
+        trv1dev.Select()
+        Me.Cursor = Cursors.Default
+    End Sub
+
 End Class

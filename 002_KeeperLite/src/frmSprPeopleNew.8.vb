@@ -273,4 +273,79 @@ Partial Public Class frmSprPeopleNew
         Next
     End Sub
 
+    ''' <summary>
+    ''' "Клонировать": n копий (frmCopysOfClone, от 1 до 10) выбранного устройства верхнего уровня
+    ''' вместе с его комплектующими; копии остаются там же, где оригинал.
+    ''' </summary>
+    Private Sub item_clone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles item_clone.Click
+        If trv1dev.SelectedNode Is Nothing Then
+            lsv1dev.Items.Clear()
+            addMessage(s55, "xxx")
+            Exit Sub
+        End If
+        Dim k As MDev = CType(trv1dev.SelectedNode, MDev)
+        If k.SKodDevice1 <> "xxx" Then
+            MsgShow(Me, s61, 0, s2)
+            Exit Sub
+        End If
+        Using f As New frmCopysOfClone
+            f.ShowDialog(Me)
+        End Using
+        Me.Refresh()
+        If Not enable_Clone Then Exit Sub
+        enable_Clone = False
+        If n_Copy < 1 Or n_Copy > 10 Then
+            MsgShow(Me, s60, 0, s2)
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        For i As Integer = 1 To n_Copy
+            cloneDev(k, "xxx")
+        Next
+        StrKodDeviceDev = k.KodDevice
+        SelDev = Nothing
+        refr_devv()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Копирует запись устройства под новым кодом в контейнер kod1 ("xxx" - верхний уровень) и
+    ''' затем его комплектующие в новую запись.
+    ''' </summary>
+    Private Sub cloneDev(ByVal t As MDev, ByVal kod1 As String)
+        Dim cc, rk As DataRow
+        Try
+            dsDev.Clear()
+        Catch ex As Exception
+        End Try
+        If TypeOfVersion = "0" Then
+            daDev.SelectCommand.CommandText = "select * from tblDevice where fldKodDevice=? "
+            daDev.SelectCommand.Parameters.Clear()
+            daDev.SelectCommand.Parameters.AddWithValue("@fldKodDevice", If(t.KodDevice, String.Empty))
+            daDev.Fill(dsDev, "tblDevice")
+            daDev.SelectCommand.Parameters.Clear()
+        End If
+        If dsDev.Tables("tblDevice").Rows.Count = 0 Then
+            addMessage(t.Text & s62, t.KodDevice)
+            Exit Sub
+        End If
+        cc = dsDev.Tables("tblDevice").Rows(0)
+        rk = dsDev.Tables("tblDevice").NewRow
+        For Each col As DataColumn In dsDev.Tables("tblDevice").Columns
+            rk(col.ColumnName) = cc(col.ColumnName)
+        Next
+        add_tmp(rk, "fldKodDevice")
+        If P_InvNom = True Then rk("fldInvNom") = getInvNomNew("1")
+        rk("fldKodDevice1") = kod1
+        rk("fldKodDeviceOld") = cc("fldKodDevice")
+        rk("fldKodOrder") = strKodOrderF
+        rk("fldOperator") = user_fio
+        add_Row(dsDev, rk, "tblDevice", "fldKodDevice")
+        If TypeOfVersion = "0" Then update_table(dsDev, daDev, "tblDevice", "fldKodDevice", rk, True, 1)
+        Dim kk As String = CStr(rk("fldKodDevice"))
+        For Each tt As MDev In t.Nodes
+            cloneDev(tt, kk)
+        Next
+    End Sub
+
 End Class

@@ -427,4 +427,300 @@ l1:     If b = True Then
     Private Sub Button5_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         showHTM("\f1\equipment.htm")
     End Sub
+    ''' <summary>
+    ''' Акты по отмеченным устройствам верхнего уровня (как MenuItem22 для М-11): коды идут в
+    ''' Arr_Motion, их число в K_Motion.
+    ''' </summary>
+    Private Function setMotion() As Integer
+        Dim i As Integer = 0
+        For Each t As TreeNode In trv1dev.Nodes
+            If t.Checked = True Then
+                Arr_Motion(i) = t.Tag
+                i = i + 1
+            End If
+        Next
+        K_Motion = i
+        Return i
+    End Function
+
+    Private Sub MenuItem21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
+        ' Приходный ордер по отмеченным устройствам.
+        If setMotion() > 0 Then
+            Kod_S = "1"
+            Kod_Form = "2"
+            Using frmArrivalOrder As New frmArrivalOrder
+                frmArrivalOrder.ShowDialog(Me)
+            End Using
+            Kod_Motion = ""
+        End If
+    End Sub
+
+    Private Sub MenuItem19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem19.Click
+        ' Акт ввода ОС-1 по выбранному устройству.
+        If trv1dev.SelectedNode Is Nothing Then Exit Sub
+        strKodDevice = trv1dev.SelectedNode.Tag
+        Using f As New repo_SeleCertificateInput1
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub MenuItem20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
+        ' Акт списания ОС-4 по выбранному устройству.
+        If trv1dev.SelectedNode Is Nothing Then Exit Sub
+        strKodDevice = trv1dev.SelectedNode.Tag
+        Using f As New repo_SeleDeactivating
+            f.ShowDialog(Me)
+        End Using
+    End Sub
+
+    Private Sub MenuItem17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
+        If trv1dev.SelectedNode Is Nothing Then Exit Sub
+        strKodDevice = trv1dev.SelectedNode.Tag
+        If hasRow("select fldKodDevice from tblDevice where fldKodDevice=? ", strKodDevice) Then
+            Using p As New repo_SeleHarDevice
+                p.ShowDialog(Me)
+            End Using
+        End If
+    End Sub
+
+    Private Sub item_showOutlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles item_showOutlay.Click
+        If trv1dev.SelectedNode Is Nothing Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        If hasRow("SELECT fldKodMotion FROM tblMotionOutlay WHERE fldKodDevice=? ", CStr(trv1dev.SelectedNode.Tag)) Then
+            strKodDevice = trv1dev.SelectedNode.Tag
+            strKodPlace = "xxx"
+            strKodPeople = "xxx"
+            strKodDepot = "xxx"
+            strKodArrivalOutlay = "xxx"
+            Using f As New frmShow
+                f.ShowDialog(Me)
+            End Using
+        Else
+            MsgShow(Me, s66, 0, s2)
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
+        ' Программы сотрудника или рабочего места.
+        If trv1.SelectedNode Is Nothing Then Exit Sub
+        Dim t As MTr = CType(trv1.SelectedNode, MTr)
+        If t.KodPeople = "xxx" And t.KodPlace = "xxx" Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        Dim b As Boolean = hasRow("select fldKodProg from tblProgramms where fldKodPeople=? and fldKodPlace=? ", t.KodPeople, t.KodPlace)
+        If Not b Then b = MsgShow(Me, s64, 1, s2)
+        If b Then
+            strKodPeople = t.KodPeople
+            strKodPlace = t.KodPlace
+            StrKodOrder = "xxx"
+            StrKodLicense = "xxx"
+            PEnableProg = False
+            Using f As New frmShowPrograms
+                f.ShowDialog(Me)
+            End Using
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
+        ' Пункты сотрудника/рабочего места (и склада) доступны только на таких узлах.
+        Dim t As MTr = Nothing
+        If trv1.SelectedNode IsNot Nothing Then t = CType(trv1.SelectedNode, MTr)
+        Dim pp As Boolean = t IsNot Nothing AndAlso (t.KodPeople <> "xxx" Or t.KodPlace <> "xxx")
+        Dim pd As Boolean = pp OrElse (t IsNot Nothing AndAlso t.KodDepot <> "xxx")
+        MenuItem7.Enabled = pp
+        MenuItem30.Enabled = pp
+        MenuItem31.Enabled = pp
+        MenuItem40.Enabled = pd
+        MenuItem32.Enabled = pd
+        MenuItem26.Enabled = t IsNot Nothing
+        MenuItem27.Enabled = t IsNot Nothing
+        MenuItem28.Enabled = t IsNot Nothing
+    End Sub
+
+    ' Сетевые данные (tblAddNet) сотрудника - lsvNetS, рабочего места - lsvP.
+
+    Private Sub lsvNetS_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvNetS.SelectedIndexChanged
+        If lsvNetS.SelectedItems.Count > 0 Then
+            Dim it As ListViewItem = lsvNetS.SelectedItems(0)
+            txtIPS.Text = it.SubItems(0).Text : txtMS.Text = it.SubItems(1).Text
+            txtShS.Text = it.SubItems(2).Text : txtDNS1S.Text = it.SubItems(3).Text
+            txtDNS2S.Text = it.SubItems(4).Text : txtMACS.Text = it.SubItems(5).Text
+            txtParS.Text = it.SubItems(6).Text : txtDopIS.Text = it.SubItems(7).Text
+        End If
+    End Sub
+
+    Private Sub lsvP_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lsvP.SelectedIndexChanged
+        If lsvP.SelectedItems.Count > 0 Then
+            Dim it As ListViewItem = lsvP.SelectedItems(0)
+            txtIpP.Text = it.SubItems(0).Text : txtMP.Text = it.SubItems(1).Text
+            txtShP.Text = it.SubItems(2).Text : txtDNS1P.Text = it.SubItems(3).Text
+            txtDNS2P.Text = it.SubItems(4).Text : txtMACP.Text = it.SubItems(5).Text
+            txtParP.Text = it.SubItems(6).Text : txtDopIP.Text = it.SubItems(7).Text
+        End If
+    End Sub
+
+    Private Sub lsvNetS_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsvNetS.ColumnClick
+        lsvNetS.ListViewItemSorter = New MListViewItemComparer(e.Column)
+        Mset_header(e.Column, CType(sender, ListView))
+    End Sub
+
+    Private Sub lsvP_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lsvP.ColumnClick
+        lsvP.ListViewItemSorter = New MListViewItemComparer(e.Column)
+        Mset_header(e.Column, CType(sender, ListView))
+    End Sub
+
+    ''' <summary>
+    ''' Добавление (kod = "xxx") или сохранение строки tblAddNet из восьми полей ввода v; строка
+    ''' списка lsv получает те же значения в порядке его колонок.
+    ''' </summary>
+    Private Sub saveNet(ByVal kod As String, ByRef lsv As ListView, ByVal v() As String)
+        If trv1.SelectedNode Is Nothing Then Exit Sub
+        Dim m As MTr = trv1.SelectedNode
+        Dim r As DataRow
+        ds.Tables("tblAddNet").Rows.Clear()
+        If kod = "xxx" Then
+            r = ds.Tables("tblAddNet").NewRow
+            add_tmp(r, "fldKodAddNet")
+            r("fldKodPeople") = m.KodPeople
+            r("fldKodPlace") = m.KodPlace
+        Else
+            If TypeOfVersion = "0" Then
+                daNet.SelectCommand.CommandText = "select * from tblAddNet where fldKodAddNet=? "
+                daNet.SelectCommand.Parameters.Clear()
+                daNet.SelectCommand.Parameters.AddWithValue("@fldKodAddNet", kod)
+                daNet.Fill(ds, "tblAddNet")
+                daNet.SelectCommand.Parameters.Clear()
+            End If
+            If ds.Tables("tblAddNet").Rows.Count = 0 Then Exit Sub
+            r = ds.Tables("tblAddNet").Rows(0)
+        End If
+        r("fldIp") = v(0) : r("fldM") = v(1) : r("fldSh") = v(2) : r("fldDns1") = v(3)
+        r("fldDns2") = v(4) : r("fldMac") = v(5) : r("fldPar") = v(6) : r("fldDopI") = v(7)
+        If kod = "xxx" Then add_Row(ds, r, "tblAddNet", "fldKodAddNet")
+        If TypeOfVersion = "0" Then update_table(ds, daNet, "tblAddNet", "fldKodAddNet", r, True, 1)
+        If kod = "xxx" Then
+            Dim lvi As New ListViewItem(v, 0)
+            lvi.Tag = r("fldKodAddNet")
+            lsv.Items.Add(lvi)
+            lvi.Selected = True
+        Else
+            For i As Integer = 0 To 7
+                lsv.SelectedItems(0).SubItems(i).Text = v(i)
+            Next
+        End If
+    End Sub
+
+    Private Sub deleNet(ByRef lsv As ListView)
+        If lsv.SelectedItems.Count = 0 Then Exit Sub
+        If MsgShow(Me, s5, 1, s2) Then
+            execSql("delete from tblAddNet where fldKodAddNet=? ", CStr(lsv.SelectedItems(0).Tag))
+            lsv.SelectedItems(0).Remove()
+        End If
+    End Sub
+
+    Private Function netS() As String()
+        Return New String() {txtIPS.Text, txtMS.Text, txtShS.Text, txtDNS1S.Text, txtDNS2S.Text, txtMACS.Text, txtParS.Text, txtDopIS.Text}
+    End Function
+
+    Private Function netP() As String()
+        Return New String() {txtIpP.Text, txtMP.Text, txtShP.Text, txtDNS1P.Text, txtDNS2P.Text, txtMACP.Text, txtParP.Text, txtDopIP.Text}
+    End Function
+
+    Private Sub Button22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button22.Click
+        saveNet("xxx", lsvNetS, netS())
+    End Sub
+
+    Private Sub Button23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button23.Click
+        deleNet(lsvNetS)
+    End Sub
+
+    Private Sub Button24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button24.Click
+        If lsvNetS.SelectedItems.Count > 0 Then saveNet(CStr(lsvNetS.SelectedItems(0).Tag), lsvNetS, netS())
+    End Sub
+
+    Private Sub Button32_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button32.Click
+        saveNet("xxx", lsvP, netP())
+    End Sub
+
+    Private Sub Button33_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button33.Click
+        deleNet(lsvP)
+    End Sub
+
+    Private Sub Button34_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button34.Click
+        If lsvP.SelectedItems.Count > 0 Then saveNet(CStr(lsvP.SelectedItems(0).Tag), lsvP, netP())
+    End Sub
+
+    ' Файл конфигурации (*.cfk из Cfk_dir, без расширения) и файл импорта сотрудника и рабочего
+    ' места.
+
+    Private Sub showCfk(ByVal txt As TextBox)
+        If txt.Text.Trim = "" Or txt.Text = EmptyString Then
+            MsgShow(Me, s9, 0, s2)
+            Exit Sub
+        End If
+        ' frmShowCfk читает Cfk_dir\n_Comp.cfk, пока открыт.
+        n_Comp = txt.Text.Trim
+        Using f As New frmShowCfk
+            f.ShowDialog(Me)
+        End Using
+        n_Comp = ""
+    End Sub
+
+    Private Sub importData()
+        Using f As New frmImport
+            f.ShowDialog(Me)
+        End Using
+        Me.Refresh()
+        refr_devv()
+    End Sub
+
+    Private Sub Button17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button17.Click
+        open_NfileCfk(txtNFileS)
+    End Sub
+
+    Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
+        txtNFileS.Text = EmptyString
+    End Sub
+
+    Private Sub Button15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button15.Click
+        showCfk(txtNFileS)
+    End Sub
+
+    Private Sub Button20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button20.Click
+        open_NfileImport(txtNFileIS)
+    End Sub
+
+    Private Sub Button19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button19.Click
+        txtNFileIS.Text = EmptyString
+    End Sub
+
+    Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
+        importData()
+    End Sub
+
+    Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
+        open_NfileCfk(txtNFileP)
+    End Sub
+
+    Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button28.Click
+        txtNFileP.Text = EmptyString
+    End Sub
+
+    Private Sub Button30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button30.Click
+        showCfk(txtNFileP)
+    End Sub
+
+    Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
+        open_NfileImport(txtNFileIP)
+    End Sub
+
+    Private Sub Button29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button29.Click
+        txtNFileIP.Text = EmptyString
+    End Sub
+
+    Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
+        importData()
+    End Sub
+
 End Class
