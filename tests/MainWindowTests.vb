@@ -14,7 +14,7 @@ Public Class MainWindowTests
             c.Open()
             Using cmd As New SqliteCommand(sql, c)
                 For Each v In p
-                    cmd.Parameters.Add(New SqliteParameter(Nothing, v))
+                    cmd.Parameters.Add(New SqliteParameter(System.Data.DbType.DateTime, v))
                 Next
                 cmd.ExecuteNonQuery()
             End Using
@@ -115,6 +115,19 @@ Public Class MainWindowTests
             Dim lf As frmShowLog = f.OwnedForms.OfType(Of frmShowLog).Single
             Assert.Equal("4 01.01.2026 10:00:00 scan", lf.txtLog.Text)
             lf.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UserReports_SubmenuListsTemplatesOfUserXltDir()
+        Module_Main.UserXLT_Dir = Path.Combine(Path.GetTempPath(), "hmain_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Module_Main.UserXLT_Dir)
+        File.WriteAllText(Path.Combine(Module_Main.UserXLT_Dir, "my.xlt"), "")
+        File.WriteAllText(Path.Combine(Module_Main.UserXLT_Dir, "note.txt"), "")
+        Using f As New frmMain
+            f.MenuItem154.ShowDropDown()
+            f.MenuItem154.HideDropDown()
+            Assert.Equal(New String() {"my.xlt"}, f.MenuItem154.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray)
         End Using
     End Sub
 End Class

@@ -59,7 +59,6 @@ Public Class PeopleTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Console.WriteLine("DBG msgs=" & String.Join(" | ", Msgs) & " opened=" & String.Join(",", Opened) & " lsv=" & String.Join(" | ", CType(C("lsv1dev"), ListView).Items.Cast(Of ListViewItem).Select(Function(x) x.Text)))
         MsgAnswer = False
         f.Close()
         f.Dispose()
@@ -186,6 +185,18 @@ Public Class PeopleTests
         Call_(f, "delete_data")
         Assert.Equal(0, CInt(Db("select count(*) from tblSprPeople")))
         Assert.Null(p.TreeView)
+    End Sub
+
+    ' Job: an employee moved to another department through frmMoving.
+    <Fact>
+    Public Sub Tree_MoveEmployeeToAnotherDepartment()
+        Dim p As MTr = NewPerson()
+        Dim s2 As MTr = NewSite()
+        Answers("frmMoving") = Sub(w) MMt1 = New MTr With {.KodSite = s2.KodSite}
+        Trv.SelectedNode = p
+        Click("MenuItem25_Click")
+        Assert.Equal(s2.KodSite, Db("select fldKodSite from tblSprPeople where fldKodPeople=?", p.KodPeople))
+        Assert.Same(s2, p.Parent)
     End Sub
 
     ' Rule: the trial version (bool_reg False) refuses the 26th employee.

@@ -77,6 +77,7 @@ Public Class SoftwareTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         MsgAnswer = False
+        File.AppendAllText("/tmp/hsoft/msgs.txt", "MSGS: " & String.Join(" | ", Msgs) & " OPENED: " & String.Join(",", Opened) & vbLf)
         For Each w As Form In Forms
             w.Close()
             w.Dispose()
@@ -232,6 +233,7 @@ Public Class SoftwareTests
         Install(f)
         Assert.Equal(Str_(f, "s73"), Msgs.Last)
         Assert.Equal(2, CInt(Db("select count(*) from tblProgramms where fldKodLicense=?", kod)))
+        Lsv(f).SelectedItems.Clear()
         Lsv(f).Items(0).Selected = True
         Click(f, "Button6_Click")
         Assert.Equal(1.0, CDbl(Db("select fldRest from tblLicense where fldKodLicense=?", kod)))
@@ -265,6 +267,7 @@ Public Class SoftwareTests
         Dim f As frmShowPrograms = Open(Of frmShowPrograms)()
         Install(f)
         Answers("frmShowLicense") = Sub(w)
+                                         Click(w, "Button9_Click")
                                          Lsv(w).Items(0).Selected = True
                                          Click(w, "MenuItem5_Click")
                                      End Sub
@@ -291,6 +294,7 @@ Public Class SoftwareTests
         C(f, "txtNote").Text = "срочно"
         Click(f, "Button5_Click")
         Assert.Equal("срочно", Db("select fldNote from tblPlanService"))
+        CType(C(f, "TabControl1"), TabControl).SelectedIndex = 1
         Click(f, "Button3_Click")
         C(f, "ttPay").Text = "100"
         Click(f, "Button11_Click")
@@ -302,6 +306,8 @@ Public Class SoftwareTests
         Assert.Equal(People, Db("select fldKodPeopleS from tblHistoryServicePeople where fldKodHistory=?", hist))
 
         Dim h As frmShowHistoryService = Open(Of frmShowHistoryService)()
+        Click(h, "Button9_Click")
+        CType(C(h, "TabControl1"), TabControl).SelectedIndex = 1
         Assert.Equal(1, Lsv(h).Items.Count)
         Assert.Equal("Чистка", Lsv(h).Items(0).SubItems(4).Text)
         Assert.Equal(1, Lsv(h, "lsv2").Items.Count)
@@ -333,6 +339,7 @@ Public Class SoftwareTests
         Click(f, "Button8_Click")
         Click(f, "Button7_Click")
         Assert.Equal(People, Db("select fldKodPeople from tblPlanService"))
+        CType(C(f, "TabControl1"), TabControl).SelectedIndex = 1
         Click(f, "Button3_Click")
         Click(f, "Button11_Click")
         Click(f, "Button6_Click")
@@ -351,6 +358,7 @@ Public Class SoftwareTests
         C(h, "txtHar").Text = "Замена"
         Click(h, "Button7_Click")
         Assert.Equal(Place, Db("select fldKodPlace from tblHistoryService"))
+        CType(C(h, "TabControl1"), TabControl).SelectedIndex = 1
         Click(h, "Button3_Click")
         Click(h, "Button11_Click")
         C(h, "ttPay").Text = "7"

@@ -160,27 +160,40 @@ Public Class WizardTests
         tm.Start()
     End Sub
 
-    Private Shared Sub Dump(ByVal c As Control, ByVal ind As String)
-        Console.WriteLine(ind & c.GetType.FullName & " [" & c.Name & "] '" & c.Text & "'")
-        For Each x As Control In c.Controls
-            Dump(x, ind & "  ")
-        Next
+    ' Выбор файла в диалоге открытия (окно Mono) или ответ OK в MsgBox.
+    Private Shared Sub Answer(ByVal d As Form, ByVal fileName As String)
+        If fileName <> "" Then d.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "").Text = fileName
+        d.Controls.OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "OK").PerformClick()
     End Sub
 
+    ' Существующий пользовательский шаблон открывается в мастере, правится (сортировка ещё и по
+    ' модели) и сохраняется на месте.
     <Fact>
-    Public Sub Template_SavedAndOpenedBack()
+    Public Sub Template_OpenedEditedSaved()
         Using f As frmReports = Build()
             f.tNameFile.Text = "Devices"
             f.Button8.PerformClick()
         End Using
         Using f As New frmReports
             f.Show()
-            OnForm("FileDialog", Sub(d)
-                                     Dump(d, "")
-                                     d.Close()
-                                 End Sub)
+            OnForm("DialogForm", Sub(d) Answer(d, "Devices.xlt"))
             f.Button9.PerformClick()
+            Assert.Equal(Path.Combine(Dir, "Devices.xlt"), f.tNameFile.Text)
+            Assert.Equal("SUM(fldPrice) - Price", Node(f.trv2.Nodes, "SUM(fldPrice)").Text)
+            Assert.Equal("fldInvNom - InvNom", f.TS.Nodes(0).Text)
+            Assert.True(CType(f.TD.Nodes(0), frmReports.TNode).Checked)
+            Dim model As frmReports.TNode = Node(Node(f.trv1.Nodes, "tblSprModel").Nodes, "fldName")
+            Assert.True(model.Checked)
+            f.trv1.SelectedNode = model : f.MenuItem10.PerformClick() : f.TS.Nodes(1).Checked = True
+            OnForm("MessageBoxForm", Sub(m1)
+                                         Answer(m1, "")
+                                         OnForm("MessageBoxForm", Sub(m2) Answer(m2, ""))
+                                     End Sub)
+            f.Button8.PerformClick()
         End Using
+        Dim lines() As String = File.ReadAllLines(Path.Combine(Dir, "Devices.xlt"), Encoding.UTF8)
+        Assert.Equal(New String() {"[XLT]", "0" & vbTab & "3", "2" & vbTab & "1"}, lines.Take(3).ToArray())
+        Assert.Equal("Device_InvNom" & vbTab & "Device_Price" & vbTab & "SprModel_Name" & vbTab & "SprPlace_Name", lines(Array.IndexOf(lines, "[List]") + 2))
     End Sub
 
 End Class

@@ -462,6 +462,10 @@ Partial Module Module_Main
         set_Event(name288, P_InvNomOrder) : set_Event(name287, P_InvNumberOrder) : set_int(name286, P_TNumberOrder)
         ReadColor(name301, PDeviceNormColor) : ReadColor(name302, PDeviceCrVColor)
         ReadColor(name303, POutlayNormColor) : ReadColor(name304, POutlayCrVColor)
+        PRadioValue = GetSetting(MyName, MySection, name163, "0")
+        PDatePeriod1 = GetSetting(MyName, MySection, name164, PDatePeriod1)
+        PDatePeriod2 = GetSetting(MyName, MySection, name165, PDatePeriod2)
+        set_int(name166, PQuantityDay)
         TypeOfVersion = "0"
         set_Con()
         'проверка лицензии: без ключа программа работает в пробном режиме

@@ -648,19 +648,23 @@ Partial Public Class frmShowHistoryService
         If lsv1.SelectedItems.Count <= 0 Then Return
         If c.State = ConnectionState.Closed Then c.Open()
         For Each item As ListViewItem In lsv1.SelectedItems
-            Dim cmd As New OleDbCommand("UPDATE tblHistoryService SET fldPrice=(SELECT Nz(SUM(fldPrice),0) FROM tblWorks WHERE fldKodHistory=?), fldPrice1=(SELECT Nz(SUM(fldPrice1),0) FROM tblWorks WHERE fldKodHistory=?) WHERE fldKodHistory=?", c)
-            For k As Integer = 0 To 2
-                cmd.Parameters.AddWithValue("fldKodHistory" & k, CStr(item.Tag))
-            Next
-            cmd.ExecuteNonQuery()
-            cmd = New OleDbCommand("SELECT fldPrice, fldPrice1 FROM tblHistoryService WHERE fldKodHistory=?", c)
+            Dim cmd As New OleDbCommand("SELECT SUM(fldPrice), SUM(fldPrice1) FROM tblWorks WHERE fldKodHistory=?", c)
             cmd.Parameters.AddWithValue("fldKodHistory", CStr(item.Tag))
+            Dim p(1) As Double
             Using rd As OleDbDataReader = cmd.ExecuteReader()
                 If rd.Read() Then
-                    item.SubItems(12).Text = rd("fldPrice").ToString
-                    item.SubItems(13).Text = rd("fldPrice1").ToString
+                    ' A work without lines sums to nothing, that is 0.
+                    If Not IsDBNull(rd(0)) Then p(0) = rd(0)
+                    If Not IsDBNull(rd(1)) Then p(1) = rd(1)
                 End If
             End Using
+            cmd = New OleDbCommand("UPDATE tblHistoryService SET fldPrice=?, fldPrice1=? WHERE fldKodHistory=?", c)
+            cmd.Parameters.AddWithValue("fldPrice", p(0))
+            cmd.Parameters.AddWithValue("fldPrice1", p(1))
+            cmd.Parameters.AddWithValue("fldKodHistory", CStr(item.Tag))
+            cmd.ExecuteNonQuery()
+            item.SubItems(12).Text = p(0).ToString
+            item.SubItems(13).Text = p(1).ToString
         Next
         c.Close()
         txtPrice.Text = lsv1.SelectedItems(0).SubItems(12).Text
