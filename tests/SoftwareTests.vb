@@ -77,7 +77,6 @@ Public Class SoftwareTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         MsgAnswer = False
-        File.AppendAllText("/tmp/hsoft/msgs.txt", "MSGS: " & String.Join(" | ", Msgs) & " OPENED: " & String.Join(",", Opened) & vbLf)
         For Each w As Form In Forms
             w.Close()
             w.Dispose()
@@ -402,5 +401,30 @@ Public Class SoftwareTests
         Assert.Equal(2, trv.Nodes.Count)
         Assert.Contains("S2", trv.Nodes(1).Text)
         Assert.StartsWith(Str_(f, "s1"), C(f, "Label1").Text)
+    End Sub
+    ' Job: the scheduled works printed through the SelePlanService template of the Excel
+    ' stand-in (its file lands in KEEPER_REPORTS).
+    <Fact>
+    Public Sub PlanService_Print()
+        Dim rep As String = Path.Combine(Dir, "rep")
+        Directory.CreateDirectory(rep)
+        Environment.SetEnvironmentVariable("KEEPER_REPORTS", rep)
+        Dim oldXlt As String = XLT_Dir, oldToExcel As Boolean = ToExcel
+        XLT_Dir = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "XLT")
+        ToExcel = True
+        strKodDevice = NewDevice()
+        Dim f As frmShowPlanService = Open(Of frmShowPlanService)()
+        Click(f, "Button7_Click")
+        Dim it As New ToolStripMenuItem With {.Tag = "SelePlanService\PlanService.xlt"}
+        Call_(f, "MenuItem23_Click", it, EventArgs.Empty)
+        Dim t As Date = Now.AddSeconds(20)
+        Do While Directory.GetFiles(rep).Length = 0 AndAlso Now < t
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Environment.SetEnvironmentVariable("KEEPER_REPORTS", Nothing)
+        XLT_Dir = oldXlt : ToExcel = oldToExcel
+        Dim lines() As String = File.ReadAllLines(Directory.GetFiles(rep)(0), Text.Encoding.UTF8)
+        Assert.Contains(lines, Function(l) l.StartsWith("Принтер" & vbTab & "LJ 1010" & vbTab & "I1"))
     End Sub
 End Class
