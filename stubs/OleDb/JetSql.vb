@@ -134,7 +134,13 @@ Namespace Global.System.Data.OleDb
                 End Using
             End Using
             If pk <> "" Then keys = New List(Of String)(New String() {pk})
-            If keys.Count > 0 Then defs.Add("PRIMARY KEY (" & String.Join(", ", keys) & ")")
+            ' A Counter key is numbered by SQLite itself, as Jet numbers it.
+            Dim auto As Integer = If(keys.Count = 1, names.IndexOf("[" & Bare(keys(0)) & "]"), -1)
+            If auto >= 0 AndAlso (defs(auto).EndsWith(" COUNTER") OrElse defs(auto).EndsWith(" INTEGER")) Then
+                defs(auto) = names(auto) & " INTEGER PRIMARY KEY AUTOINCREMENT"
+            ElseIf keys.Count > 0 Then
+                defs.Add("PRIMARY KEY (" & String.Join(", ", keys) & ")")
+            End If
             Dim indexes As New List(Of String)
             Using c As New SqliteCommand("SELECT sql FROM sqlite_master WHERE type = 'index' AND tbl_name = ? AND sql IS NOT NULL", cn.Inner)
                 c.Parameters.Add(New SqliteParameter() With {.Value = t})

@@ -129,7 +129,14 @@ Namespace Global.System.Data.OleDb
 
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
             Try
-                Return New OleDbDataReader(ToSqlite().ExecuteReader(behavior))
+                Dim c As SqliteCommand = ToSqlite()
+                ' Jet prepares a schema-only command without values: unbound ? take Null.
+                If (behavior And CommandBehavior.SchemaOnly) <> 0 Then
+                    For i As Integer = c.Parameters.Count To c.CommandText.Split("?"c).Length - 2
+                        c.Parameters.Add(New SqliteParameter() With {.Value = DBNull.Value})
+                    Next
+                End If
+                Return New OleDbDataReader(c.ExecuteReader(behavior))
             Catch ex As SqliteException
                 Throw JetSql.Wrap(ex)
             End Try
