@@ -163,7 +163,7 @@ Partial Class frmImportMag
         Me.CheckBox5.Name = "CheckBox5"
         Me.CheckBox5.Size = New System.Drawing.Size(82, 17)
         Me.CheckBox5.TabIndex = 5
-        Me.CheckBox5.Text = "Добавлять"
+        Me.CheckBox5.Text = "Удалять"
         Me.CheckBox5.UseVisualStyleBackColor = True
         '
         'Label1
@@ -247,7 +247,7 @@ Partial Class frmImportMag
         Me.CheckBox17.Name = "CheckBox17"
         Me.CheckBox17.Size = New System.Drawing.Size(82, 17)
         Me.CheckBox17.TabIndex = 5
-        Me.CheckBox17.Text = "Добавлять"
+        Me.CheckBox17.Text = "Удалять"
         Me.CheckBox17.UseVisualStyleBackColor = True
         '
         'Label4

@@ -336,7 +336,7 @@ Partial Public Class frmImport
     ''' </summary>
     Private Sub section(ByVal s1 As String)
         Try
-            If ((s1.IndexOf(Rasd1) >= 0) Or (Rasd1 = "?")) Then
+            If ((s1.IndexOf(Rasd1) = 0) Or (Rasd1 = "?")) Then
                 If Rasd1 = "?" Then s1 = "?"
                 Try
                     ds.Tables("tblImportGr").Rows.Clear()

@@ -86,6 +86,7 @@ Public Class frmP
             PUs = DsUsers.Tables("tblUsers").Rows(0).Item("fldP")
             KodUs = DsUsers.Tables("tblUsers").Rows(0).Item("fldKodUsers")
             UsName = DsUsers.Tables("tblUsers").Rows(0).Item("fldUsName")
+            user_fio = UsName
             KodGr = DsUsers.Tables("tblUsers").Rows(0).Item("fldKodGr")
 
             Dim DsGR_User As New DataSet
