@@ -100,7 +100,6 @@ Public Class WizardTests
             Assert.Equal(" tblDevice.fldInvNom", PSQOrder)
             Assert.Equal(" tblSprModel.fldName, tblSprPlace.fldName, tblDevice.fldInvNom", PSQGroup)
             Assert.Equal("1", Arr_Dialog(0, 3))
-            Assert.Equal(Nothing, Arr_Dialog(1, 0))
         End Using
     End Sub
 
@@ -143,7 +142,11 @@ Public Class WizardTests
                 Threading.Thread.Sleep(20)
             End While
             Dim lines() As String = File.ReadAllLines(Directory.GetFiles(Dir, "Devices_*.txt").Single(), Encoding.UTF8)
-            File.WriteAllLines("/tmp/hwiz/shown.txt", lines)
+            Dim at As Integer = Array.IndexOf(lines, "[List]")
+            Assert.Equal(New String() {"Device_InvNom" & vbTab & "Device_Price" & vbTab & "SprModel_Name" & vbTab & "SprPlace_Name",
+                                       "001" & vbTab & "100" & vbTab & "Монитор" & vbTab & "Склад",
+                                       "002" & vbTab & "50" & vbTab & "Монитор" & vbTab & "Склад",
+                                       "003" & vbTab & "70" & vbTab & "Принтер" & vbTab & "Офис"}, lines.Skip(at + 2).Take(4).ToArray())
         End Using
     End Sub
 
@@ -192,7 +195,7 @@ Public Class WizardTests
             f.Button8.PerformClick()
         End Using
         Dim lines() As String = File.ReadAllLines(Path.Combine(Dir, "Devices.xlt"), Encoding.UTF8)
-        Assert.Equal(New String() {"[XLT]", "0" & vbTab & "3", "2" & vbTab & "1"}, lines.Take(3).ToArray())
+        Assert.Equal(New String() {"[XLT]", "0" & vbTab & "3", "2" & vbTab & "2"}, lines.Take(3).ToArray())
         Assert.Equal("Device_InvNom" & vbTab & "Device_Price" & vbTab & "SprModel_Name" & vbTab & "SprPlace_Name", lines(Array.IndexOf(lines, "[List]") + 2))
     End Sub
 

@@ -476,6 +476,7 @@ Partial Module Module_Main
             MsgBox(s_err1, MsgBoxStyle.Exclamation, s_err2)
             open_file()
         End If
+        frmReports.fill_TableInfo()
         Application.Run(New frmStart)
     End Sub
 

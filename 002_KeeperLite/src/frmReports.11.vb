@@ -425,7 +425,7 @@ Partial Public Class frmReports
 
             ' A backslash means the user typed a full path. A bare name is looked up as
             ' UserXLT_Dir\name.xlt, so "Sales" becomes UserXLT_Dir & "\Sales.xlt".
-            If tNameFile.Text.Trim.IndexOf("\") >= 0 Then
+            If tNameFile.Text.Trim.IndexOfAny("\/".ToCharArray) >= 0 Then
                 FileName = tNameFile.Text.Trim
             Else
                 FileName = UserXLT_Dir & "\" & tNameFile.Text.Trim & ".xlt"

@@ -48,7 +48,8 @@ Partial Public Class frmReports
             ' A name containing "\" is used as a full path exactly as typed. A name with a dot
             ' goes into UserXLT_Dir unchanged. Any other name also gets ".xlt" appended, so
             ' "Week1" becomes UserXLT_Dir\Week1.xlt.
-            If tNameFile.Text.Trim.IndexOf("\") >= 0 Then user_file_name = tNameFile.Text.Trim : GoTo a1
+            ' "/" тоже: путь из диалога открытия файла под Mono/Linux.
+            If tNameFile.Text.Trim.IndexOfAny("\/".ToCharArray) >= 0 Then user_file_name = tNameFile.Text.Trim : GoTo a1
 
             If tNameFile.Text.Trim.IndexOf(".") >= 0 Then user_file_name = UserXLT_Dir & "\" & tNameFile.Text.Trim : GoTo a1
             user_file_name = UserXLT_Dir & "\" & tNameFile.Text.Trim & ".xlt"
