@@ -7,7 +7,7 @@ Imports KeeperLite
 ' database.xml; the employee is added in the Placement window (frmSprPeopleNew) and the devices through
 ' its "add device" (model chosen, then the card filled and saved), as a user would. Modal dialogs are
 ' worked by a timer: frmMsg takes MsgAnswer, a dialog with an actor gets it (the actor works the
-' dialog's own handlers), any other dialog is closed.
+' dialog's own handlers, then the dialog is closed), any other dialog is closed.
 Public Class DeviceTests
     Implements IDisposable
 
@@ -49,9 +49,10 @@ Public Class DeviceTests
         Dim ms As New MemoryStream
         Dim bmp As New Drawing.Bitmap(16, 16)
         bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
-        Db("insert into tblSprType (fldKodType, fldNameType, fldIcoType) values ('T1', 'Монитор', ?)", ms.ToArray)
-        Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel, fldCapacity) values ('M1', 'T1', 'L15', 15)")
-        Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel, fldCapacity) values ('M2', 'T1', 'L100', 100)")
+        Db("insert into tblSprType (fldKodType, fldNameType, fldIcoType, fldNote, fldOperator, fldCheck, fldCheck1) values ('T1', 'Монитор', ?, '', '', False, False)", ms.ToArray)
+        For Each m As String() In {New String() {"M1", "L15", "15"}, New String() {"M2", "L100", "100"}}
+            Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel, fldCapacity, fldNote, fldOperator, fldKodCorp, fldKodEdizm, fldNFile, fldCheck, fldCheck1, fldKompl) values (?, 'T1', ?, ?, '', '', 'xxx', 'xxx', '', False, False, False)", m(0), m(1), CDbl(m(2)))
+        Next
         ' Placement (menu Размещение оборудования): subdivision, department, employee.
         PublicEnablePeople = True
         PublicEnablePlace = True
@@ -101,8 +102,13 @@ Public Class DeviceTests
                 BM = MsgAnswer
                 w.Close()
             ElseIf Actors.ContainsKey(w.GetType.Name) Then
-                Actors(w.GetType.Name).Invoke(w)
-                If Not w.IsDisposed AndAlso w.Visible Then w.Close()
+                ' Run after this tick returns: a dialog the actor opens needs the timer again.
+                Dim a As Action(Of Form) = Actors(w.GetType.Name)
+                Dim d As Form = w
+                w.BeginInvoke(New MethodInvoker(Sub()
+                                                    a(d)
+                                                    If Not d.IsDisposed AndAlso d.Visible Then d.Close()
+                                                End Sub))
             Else
                 w.Close()
             End If
@@ -164,6 +170,15 @@ Public Class DeviceTests
         Return r
     End Function
 
+    ' The employee picker (frmShowPeople) chooses the employee in its tree, as a double click does.
+    Private Sub PickPerson()
+        Actors("frmShowPeople") = Sub(w)
+                                        Dim t As TreeView = C(w, "trv1")
+                                        t.SelectedNode = t.Nodes(0).Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Tag = Person)
+                                        Click(w, "MenuItem1_Click")
+                                    End Sub
+    End Sub
+
     ' Job: Поиск устройств - by serial number, then by a delivery date range, then by the employee
     ' picked in frmShowPeople (the picker returns the chosen employee's code into frmSeek).
     <Fact>
@@ -182,17 +197,65 @@ Public Class DeviceTests
         C(f, "txtDatePost1").Value = Today
         Click(f, "btnList_Click")
         Assert.Equal({d1}, Listed())
-        Actors("frmShowPeople") = Sub(w)
-                                        Dim t As TreeView = C(w, "trv1")
-                                        t.SelectedNode = t.Nodes(0).Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Tag = Person)
-                                        Click(w, "MenuItem1_Click")
-                                    End Sub
+        PickPerson()
         Click(f, "Button11_Click")
         Assert.Equal(Person, C(f, "txtPeople").Tag)
         C(f, "cPeople").Checked = True
         C(f, "txtDatePost").Checked = False
         Click(f, "btnList_Click")
         Assert.Equal({d1, d2}, Listed().OrderBy(Function(k) k = d2).ToArray())
+        f.Close()
+    End Sub
+
+    ' Rule: a list opened for a responsible employee (linked on the card) keeps its own filter on
+    ' refresh after the next search has reset the shared one.
+    <Fact>
+    Public Sub Seek_ByResponsibleEmployee_ListRefreshKeepsItsFilter()
+        Dim d1 As String = NewDevice("M1", "SN-1", Today)
+        NewDevice("M1", "SN-2", Today)
+        strKodDevice = d1
+        Using card As New frmDetailsDevice
+            card.Show()
+            PickPerson()
+            Click(card, "Button35_Click")
+        End Using
+        Assert.Equal(Person, Db("select fldKodPeopleM from tblDeviceMolPeople where fldKodDevice=?", d1))
+        Dim f As New frmSeek
+        f.Show()
+        PickPerson()
+        Click(f, "Button12_Click")
+        C(f, "cPeopleMol").Checked = True
+        Click(f, "btnList_Click")
+        f.Close()
+        Dim l As frmList = Application.OpenForms.OfType(Of frmList)().Last()
+        s_where4 = ""
+        Click(l, "MenuItem10_Click")
+        Assert.Equal({d1}, Listed())
+    End Sub
+
+    ' Job: the workplace picker (frmShowPlace) returns the chosen workplace into frmSeek, whose search
+    ' then lists the device placed there (the place condition limits the workplace branch only).
+    <Fact>
+    Public Sub Seek_ByPickedWorkplace()
+        NewDevice("M1", "SN-1", Today)
+        Dim trv As TreeView = C(pf, "trv1")
+        trv.SelectedNode = trv.SelectedNode.Parent
+        Click(pf, "MenuItem5_Click")
+        Dim place As String = CType(trv.SelectedNode, MTr).KodPlace
+        Dim d2 As String = NewDevice("M1", "SN-2", Today)
+        Assert.Equal(place, Db("select fldKodPlace from tblDevice where fldKodDevice=?", d2))
+        Dim f As New frmSeek
+        f.Show()
+        Actors("frmShowPlace") = Sub(w)
+                                       Dim t As TreeView = C(w, "trv1")
+                                       t.SelectedNode = t.Nodes(0).Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).First(Function(n) n.Tag = place)
+                                       Click(w, "MenuItem1_Click")
+                                   End Sub
+        Click(f, "Button10_Click")
+        Assert.Equal(place, C(f, "txtPlace").Tag)
+        C(f, "cPlace").Checked = True
+        Click(f, "btnList_Click")
+        Assert.Contains(d2, Listed())
         f.Close()
     End Sub
 
