@@ -94,7 +94,17 @@ Public Class ConsumablesTests
                 BM = MsgAnswer
                 w.Close()
             ElseIf Answers.ContainsKey(w.GetType.Name) Then
-                Answers(w.GetType.Name).Invoke(w)
+                ' Из цикла сообщений, не из Tick: ответ может открыть следующее модальное окно.
+                Dim a As Action(Of Form) = Answers(w.GetType.Name)
+                Dim x As Form = w
+                w.BeginInvoke(Sub()
+                                  Try
+                                      a(x)
+                                  Catch ex As Exception
+                                      Msgs.Add(ex.ToString)
+                                      x.Close()
+                                  End Try
+                              End Sub)
             Else
                 w.Close()
             End If
@@ -183,7 +193,9 @@ Public Class ConsumablesTests
                                       strKodDepot = kod : enable_Depot = True : w.Close()
                                   End Sub
         Answers("frmMove") = Sub(w)
-                                 C(w, "txtQ").Text = q.ToString
+                                 ' Как ввод пользователя: правка, которую txtQ.Undo отменяет.
+                                 C(w, "txtQ").SelectAll()
+                                 C(w, "txtQ").Paste(q.ToString)
                                  Click(w, btn & "_Click")
                                  w.Close()
                              End Sub
@@ -212,7 +224,7 @@ Public Class ConsumablesTests
         NewBatch(f, 10)
         MoveBatch(f, 20, "People", "P1")
         Assert.Contains(Msgs, Function(m) m.StartsWith("Количество не может превышать наличие - 10"))
-        Assert.Equal(0.0, CDbl(Db("select count(*) from tblMotionOutlay where fldQMotion=20")))
+        Assert.Equal(0, CInt(Db("select count(*) from tblMotionOutlay where fldQMotion>10")))
     End Sub
 
     ' Работа: окно "Расходные материалы" показывает долю каждого держателя; удаление записи
@@ -257,6 +269,9 @@ Public Class ConsumablesTests
         Assert.Equal("5", lsv.Items(0).SubItems(5).Text)
         Assert.Equal("-1", lsv.Items(0).SubItems(6).Text)
         Assert.Equal(POutlayCrVColor, lsv.Items(0).BackColor)
+        ' Напоминание "материалы ниже критического значения" (strKodNorm "6") показывает эту норму.
+        strKodNorm = "6"
+        Assert.Equal(1, CType(C(Open(Of frmShowNorm)(), "lsv1"), ListView).Items.Count)
         ' Сохранение: критическое значение 4 - факт 5 уже не ниже его, норма ещё не выполнена.
         C(f, "txtCRValue").Text = "4"
         Click(f, "Button5_Click")
@@ -273,6 +288,7 @@ Public Class ConsumablesTests
         Dim a As frmArrivalOutlay = Open(Of frmArrivalOutlay)()
         Dim kod As String = NewBatch(a, 10)
         Answers("frmShowOrder") = Sub(w)
+                                      Click(w, "Button9_Click")
                                       Dim l As ListView = C(w, "lsv1")
                                       l.Items(0).Selected = True
                                       Click(w, "MenuItem5_Click")
@@ -282,10 +298,68 @@ Public Class ConsumablesTests
         StrKodOrder = "xxx"
         EnableSeleOrder = False
         Dim f As frmShowOrder = Open(Of frmShowOrder)()
+        Click(f, "Button9_Click")
         Dim lsv As ListView = C(f, "lsv1")
         lsv.Items(0).Selected = True
         Click(f, "Button6_Click")
         Assert.Equal("xxx", Db("select fldKodOrder from tblArrivalOutlay where fldKodArrivalOutlay=?", kod))
         Assert.Equal(0, CInt(Db("select count(*) from tblSprOrder")))
+    End Sub
+    ' Работа: из окна "Расходные материалы" по выбранной выдаче (3 картриджа по 100) - приходный
+    ' ордер и требование М-11; строки документов записаны в tblOrder и tblDemand.
+    <Fact>
+    Public Sub ShowOutlay_ReceiptOrderAndM11()
+        Dim a As frmArrivalOutlay = Open(Of frmArrivalOutlay)()
+        NewBatch(a, 10)
+        MoveBatch(a, 3, "People", "P1")
+        Dim f As frmShowOutlay = Open(Of frmShowOutlay)()
+        CType(C(f, "lsv1"), ListView).Items(0).Selected = True
+        Answers("frmArrivalOrder") = Sub(w) w.Close()
+        Answers("frmArrivalDemand") = Sub(w) w.Close()
+        Click(f, "MenuItem41_Click")
+        Click(f, "MenuItem5_Click")
+        Assert.Equal("3", Db("select fldQ from tblOrder"))
+        Assert.Equal(300.0, CDbl(Db("select fldS from tblOrder")))
+        Assert.Equal("3", Db("select fldQ from tblDemand"))
+        Assert.Equal(300.0, CDbl(Db("select fldPrice from tblDemand")))
+    End Sub
+
+    ' Работа: выбор видов материала и периода (frmShow) для партии открывает окно "Расходные
+    ' материалы" с движениями только этой партии.
+    <Fact>
+    Public Sub Show_KindAndPeriod_OpensBatchMovements()
+        Dim a As frmArrivalOutlay = Open(Of frmArrivalOutlay)()
+        Dim kod As String = NewBatch(a, 10)
+        MoveBatch(a, 3, "People", "P1")
+        MoveBatch(a, 2, "Place", "PL1")
+        strKodArrivalOutlay = kod
+        Dim f As frmShow = Open(Of frmShow)()
+        Dim trv As TreeView = C(f, "trv1")
+        Assert.Equal("Картридж", trv.Nodes(0).Text)
+        trv.Nodes(0).Checked = True
+        Dim rows As Integer = -1
+        Answers("frmShowOutlay") = Sub(w)
+                                       rows = CType(C(w, "lsv1"), ListView).Items.Count
+                                       w.Close()
+                                   End Sub
+        Click(f, "Button1_Click")
+        Assert.Equal(2, rows)
+    End Sub
+    ' Работа: напоминание о сроке годности открывает окно партий в режиме срока (PEnableLife):
+    ' видны партии со сроком в окне d_x1..d_x2, партия со сроком позже - нет.
+    <Fact>
+    Public Sub Batches_ServiceLifeMode_ListsExpiring()
+        Dim a As frmArrivalOutlay = Open(Of frmArrivalOutlay)()
+        CType(C(a, "txtDateLife"), DateTimePicker).Value = Today.AddDays(5)
+        Dim kod As String = NewBatch(a, 10)
+        CType(C(a, "txtDateLife"), DateTimePicker).Value = Today.AddDays(400)
+        NewBatch(a, 4)
+        d_x1 = CStr(Today.AddDays(-30)) : d_x2 = CStr(Today.AddDays(30))
+        PEnableLife = True
+        Dim f As frmArrivalOutlay = Open(Of frmArrivalOutlay)()
+        PEnableLife = False
+        Dim lsv As ListView = C(f, "lsv1")
+        Assert.Equal(1, lsv.Items.Count)
+        Assert.Equal(kod, lsv.Items(0).Tag)
     End Sub
 End Class

@@ -94,10 +94,11 @@ Partial Public Class frmShowNorm
         set_row(row)
         add_Row(ds, row, "tblNorm", "fldKodNorm")
         update_table(ds, da, "tblNorm", "fldKodNorm", row, True, 1)
+        Dim kod As String = row("fldKodNorm")
         refr_all()
         ' Новая норма выделяется в списке.
         For Each it As ListViewItem In lsv1.Items
-            it.Selected = (it.Tag = row("fldKodNorm"))
+            it.Selected = (it.Tag = kod)
         Next
     End Sub
 
