@@ -183,9 +183,7 @@ Public Class AdmTests
                                                     End Sub
                    walk(fo)
                    If path IsNot Nothing Then
-                       For Each c In all.OfType(Of ComboBox)().Where(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown).Take(1)
-                           c.Text = path
-                       Next
+                       all.Where(Function(x) x.GetType Is GetType(ComboBox)).Last.Text = path
                    End If
                    all.OfType(Of Button)().First(Function(b) {"OK", "Open", "Save", "&Open", "&Save"}.Contains(b.Text)).PerformClick()
                    Return True
@@ -284,7 +282,7 @@ Public Class AdmTests
         Dim req As String = Tmp("ForKey.sgr"), key As String = Tmp("Key.sgr")
         Dim iii As String = KeeperLite.My.MySettingsProperty.Settings.iii
         Using w As New System.Resources.ResourceWriter(key)
-            w.AddResource("c1", Convert.ToBase64String(New Byte(15) {}))
+            w.AddResource("c1", "not a key")
         End Using
         Module_Main.bool_reg = False
         Using f As New frmActiv
@@ -293,7 +291,14 @@ Public Class AdmTests
             Using r As New System.Resources.ResourceReader(req)
                 Assert.Equal({"a", "b"}, r.Cast(Of DictionaryEntry).Select(Function(d) CStr(d.Key)).OrderBy(Function(k) k))
             End Using
-            Assert.Equal({"Activation is not successful."}, Answer(True, Sub() f.Button2.PerformClick(), Pick(key)))
+            ' Ключ не расшифровывается: после соглашения (файла license.htm нет) - отказ.
+            Dim pickKey = Pick(key)
+            Assert.Equal({"The file of the license is not found. Activation is not successful!", "Activation is not successful."}, _
+                Answer(True, Sub() f.Button2.PerformClick(), Function(fo)
+                                                                 If Not TypeOf fo Is frmAgree Then Return pickKey(fo)
+                                                                 CType(fo, frmAgree).btnOk.PerformClick()
+                                                                 Return True
+                                                             End Function))
         End Using
         Assert.False(Module_Main.bool_reg)
         Assert.False(Module_Main.reg())
