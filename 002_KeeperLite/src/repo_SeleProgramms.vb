@@ -307,10 +307,10 @@ Public Class repo_SeleProgramms
 
         Dim TypeP As String = ""
         sProc = ""
-        ' Without either list filter the processing text is sCor. Otherwise it is the type name,
+        ' Without either list filter the processing text is s3 ("Всё"). Otherwise it is the type name,
         ' then the product name: with both ticked it reads "T1, P1".
         If Not cTypeProg.Checked And Not cSprProg.Checked Then
-            sProc = sCor
+            sProc = s3
         Else
             If cTypeProg.Checked Then sProc = cmbTypeProg.SelectedItem
             If cSprProg.Checked Then sProc = sProc + IIf((sProc.Trim()) <> "", ", ", "") + cmbSprProg.SelectedItem
