@@ -39,6 +39,9 @@ Partial Public Class frmMain
         ' Индикатор хода работ в строке состояния (InitPgr/SetPgr/ClearPgr).
         pProgress = ProgressBar1
         pProgress.Visible = False
+        ' Тексты сообщений: очистка базы (s23), поиск по описанию (s25-s27), папка внешних отчётов (s28, s29).
+        s23 = "Очистить базу данных?" : s25 = "Текст не найден." : s26 = "Введите текст для поиска." : s27 = "Найдено"
+        s28 = "Папка " : s29 = " не найдена."
         status_panel1()
 
         StatusStrip1.Items(3).Text = s_z1 & Format(Today, "dddd-dd-MMMM-yyyy")

@@ -91,7 +91,7 @@ Public Class frmSeekEvent
     End Sub
 
     Private Sub frmSeekEvent_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
-        SaveSetting(MyName, MySection, name12, cmb1.SelectedItem)
+        SaveSetting(MyName, MySection, name12, "" & cmb1.SelectedItem)
     End Sub
 
     ''' <summary>
