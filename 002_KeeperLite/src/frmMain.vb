@@ -3,9 +3,9 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Dim s_z1 As String
-    Dim s_z2 As String
-    Dim s20 As String
-    Dim s21 As String
+    Dim s_z2 As String = "Используется база: "
+    Dim s20 As String = s_err11 & s_err10 & POwnerAct & s_err12 'владелец лицензии, как в frmActiv
+    Dim s21 As String = s_err11 & s_err9 'пробный режим
     Private WithEvents bW As New System.ComponentModel.BackgroundWorker
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
@@ -59,6 +59,7 @@ Partial Public Class frmMain
                 StatusStrip1.Items(2).Text = s21
             End If
         End If
+        Me.Text = StatusStrip1.Items(2).Text
         ' logon runs before maximizing and before the timer starts, so the first tick comes only
         ' after the login dialog has closed.
         logon()
