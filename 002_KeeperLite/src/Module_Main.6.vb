@@ -490,6 +490,8 @@ Partial Module Module_Main
 		file_pict.ShowDialog()
 		Dim s_file As String
 		s_file = Trim(file_pict.FileName)
+		' Mono's dialog gives "/" where the checks below look for "\".
+		s_file = s_file.Replace("/"c, "\"c) : startPath = startPath.Replace("/"c, "\"c)
 		' A cancelled dialog leaves FileName empty and changes nothing.
 		If Len(s_file) > 0 Then
 			' Only files directly inside startPath are accepted, compared case-insensitively;

@@ -19,7 +19,7 @@ Public Class frmPict
         s1 = ShowPicture
         If File.Exists(s1) Then
             Dim Img As System.Drawing.Image
-            Img = Drawing.Image.FromFile(s1)
+            Img = Drawing.Image.FromFile(s1.Replace("\"c, Path.DirectorySeparatorChar))
             ' Width-to-height ratio, e.g. 640x480 gives 1.333. It is set before the size changes
             ' because each change fires Resize, which reads it.
             k = Img.Width / Img.Height

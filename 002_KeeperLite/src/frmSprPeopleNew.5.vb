@@ -149,7 +149,7 @@ Partial Public Class frmSprPeopleNew
         Dim k As Double
         If System.IO.File.Exists(s) Then
             Try
-                pict = Image.FromFile(s)
+                pict = Image.FromFile(s.Replace("\"c, IO.Path.DirectorySeparatorChar))
                 ' Images larger than the group area, less its margins, are stretched into the box.
                 ' Smaller ones are centred without scaling.
                 If pict.Width > (gr.Width - 10) Or pict.Height > (gr.Height - 24) Then
