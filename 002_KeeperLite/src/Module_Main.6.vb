@@ -490,15 +490,13 @@ Partial Module Module_Main
 		file_pict.ShowDialog()
 		Dim s_file As String
 		s_file = Trim(file_pict.FileName)
-		' Mono's dialog gives "/" where the checks below look for "\".
-		s_file = s_file.Replace("/"c, "\"c) : startPath = startPath.Replace("/"c, "\"c)
 		' A cancelled dialog leaves FileName empty and changes nothing.
 		If Len(s_file) > 0 Then
 			' Only files directly inside startPath are accepted, compared case-insensitively;
 			' files from subfolders are refused, and startPath must have no trailing backslash.
-			If s_file.Substring(0, s_file.LastIndexOf("\")).ToUpper = startPath.ToUpper Then
+			If s_file.Substring(0, s_file.LastIndexOf(IO.Path.DirectorySeparatorChar)).ToUpper = startPath.ToUpper Then
 				If System.IO.File.Exists(s_file) Then
-					txt.Text = s_file.Substring(s_file.LastIndexOf("\") + 1).Trim
+					txt.Text = s_file.Substring(s_file.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).Trim
 					If System.IO.File.Exists(s_file) Then
 						Try
 

@@ -80,9 +80,9 @@ Partial Module Module_Main
             ' Accepts a file only when its folder string equals Cfk_dir exactly, so a case
             ' difference or a trailing backslash in Cfk_dir causes a rejection. Cancelling the
             ' dialog leaves FileName empty and nothing changes.
-            If s2.Substring(0, s2.LastIndexOf("\")) = Cfk_dir Then
+            If s2.Substring(0, s2.LastIndexOf(IO.Path.DirectorySeparatorChar)) = Cfk_dir Then
                 If System.IO.File.Exists(s2) = True Then
-                    s_File = s2.Substring(s2.LastIndexOf("\") + 1).Trim
+                    s_File = s2.Substring(s2.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).Trim
                     ' Shows only the bare file name, without folder or extension.
                     txt.Text = s_File.Substring(0, s_File.LastIndexOf("."))
                     If System.IO.File.Exists(s2) Then
@@ -179,9 +179,9 @@ Partial Module Module_Main
         s2 = Trim(OpenFileDialog1.FileName)
         s_File = ""
         If Len(s2) > 0 Then
-            If s2.Substring(0, s2.LastIndexOf("\")) = Cfk_dir Then
+            If s2.Substring(0, s2.LastIndexOf(IO.Path.DirectorySeparatorChar)) = Cfk_dir Then
                 If System.IO.File.Exists(s2) = True Then
-                    s_File = s2.Substring(s2.LastIndexOf("\") + 1).Trim
+                    s_File = s2.Substring(s2.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1).Trim
                     ' Unlike the .cfk picker, the import picker keeps the extension in the name it
                     ' shows.
                     txt.Text = s_File

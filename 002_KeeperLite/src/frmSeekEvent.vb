@@ -192,7 +192,7 @@ Public Class frmSeekEvent
                                                     End Select
                                                     If flg2 = True Then
                                                         ar1(0) = dr2("fldName")
-                                                        ar1(1) = s6.Substring(s6.LastIndexOf("\") + 1)
+                                                        ar1(1) = s6.Substring(s6.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
                                                         ar1(2) = s12
                                                         ar11 = dr2("fldImage")
                                                         Dim mstream = New MemoryStream(ar11)

@@ -360,7 +360,7 @@ Partial Class frmShowCfk
         Me.TabPage11.AutoScroll = True
         Me.TabControl1.Controls.Add(Me.TabPage11)
         Me.TabPage5.Name = "TabPage5"
-        Me.TabPage5.Text = "TabPage5"
+        Me.TabPage5.Text = "Windows"
         Me.TabPage5.AutoScroll = True
         Me.TabControl1.Controls.Add(Me.TabPage5)
         Me.TabPage8.Name = "TabPage8"
@@ -613,10 +613,10 @@ Partial Class frmShowCfk
         Me.pctApp.Visible = False
         Me.pctApp.Name = "pctApp"
         Me.Controls.Add(Me.pctApp)
-        Me.Label112.Location = New System.Drawing.Point(8, 11)
+        Me.Label112.Location = New System.Drawing.Point(8, 202)
         Me.Label112.Size = New System.Drawing.Size(170, 18)
         Me.Label112.Name = "Label112"
-        Me.TabPage1.Controls.Add(Me.Label112)
+        Me.TabPage12.Controls.Add(Me.Label112)
         Me.g_time.Location = New System.Drawing.Point(183, 8)
         Me.g_time.Size = New System.Drawing.Size(195, 20)
         Me.g_time.ReadOnly = True
@@ -627,7 +627,7 @@ Partial Class frmShowCfk
         Me.g_version.ReadOnly = True
         Me.g_version.Name = "g_version"
         Me.TabPage1.Controls.Add(Me.g_version)
-        Me.Label122.Location = New System.Drawing.Point(8, 59)
+        Me.Label122.Location = New System.Drawing.Point(8, 35)
         Me.Label122.Size = New System.Drawing.Size(170, 18)
         Me.Label122.Name = "Label122"
         Me.TabPage1.Controls.Add(Me.Label122)
@@ -654,7 +654,7 @@ Partial Class frmShowCfk
         Me.g_ip.ReadOnly = True
         Me.g_ip.Name = "g_ip"
         Me.TabPage1.Controls.Add(Me.g_ip)
-        Me.Label103.Location = New System.Drawing.Point(8, 131)
+        Me.Label103.Location = New System.Drawing.Point(8, 179)
         Me.Label103.Size = New System.Drawing.Size(170, 18)
         Me.Label103.Name = "Label103"
         Me.TabPage1.Controls.Add(Me.Label103)
@@ -663,7 +663,7 @@ Partial Class frmShowCfk
         Me.g_mem.ReadOnly = True
         Me.g_mem.Name = "g_mem"
         Me.TabPage1.Controls.Add(Me.g_mem)
-        Me.Label117.Location = New System.Drawing.Point(8, 155)
+        Me.Label117.Location = New System.Drawing.Point(8, 131)
         Me.Label117.Size = New System.Drawing.Size(170, 18)
         Me.Label117.Name = "Label117"
         Me.TabPage1.Controls.Add(Me.Label117)
@@ -672,7 +672,7 @@ Partial Class frmShowCfk
         Me.g_model.ReadOnly = True
         Me.g_model.Name = "g_model"
         Me.TabPage1.Controls.Add(Me.g_model)
-        Me.Label102.Location = New System.Drawing.Point(8, 179)
+        Me.Label102.Location = New System.Drawing.Point(8, 155)
         Me.Label102.Size = New System.Drawing.Size(170, 18)
         Me.Label102.Name = "Label102"
         Me.TabPage1.Controls.Add(Me.Label102)
@@ -690,7 +690,7 @@ Partial Class frmShowCfk
         Me.g_user.ReadOnly = True
         Me.g_user.Name = "g_user"
         Me.TabPage1.Controls.Add(Me.g_user)
-        Me.Label104.Location = New System.Drawing.Point(8, 227)
+        Me.Label104.Location = New System.Drawing.Point(8, 251)
         Me.Label104.Size = New System.Drawing.Size(170, 18)
         Me.Label104.Name = "Label104"
         Me.TabPage1.Controls.Add(Me.Label104)
@@ -699,7 +699,7 @@ Partial Class frmShowCfk
         Me.g_name.ReadOnly = True
         Me.g_name.Name = "g_name"
         Me.TabPage1.Controls.Add(Me.g_name)
-        Me.Label106.Location = New System.Drawing.Point(8, 251)
+        Me.Label106.Location = New System.Drawing.Point(8, 227)
         Me.Label106.Size = New System.Drawing.Size(170, 18)
         Me.Label106.Name = "Label106"
         Me.TabPage1.Controls.Add(Me.Label106)
@@ -731,7 +731,7 @@ Partial Class frmShowCfk
         Me.g_manuf.ReadOnly = True
         Me.g_manuf.Name = "g_manuf"
         Me.TabPage1.Controls.Add(Me.g_manuf)
-        Me.Label108.Location = New System.Drawing.Point(388, 11)
+        Me.Label108.Location = New System.Drawing.Point(8, 323)
         Me.Label108.Size = New System.Drawing.Size(170, 18)
         Me.Label108.Name = "Label108"
         Me.TabPage1.Controls.Add(Me.Label108)
@@ -740,7 +740,7 @@ Partial Class frmShowCfk
         Me.g_clCur.ReadOnly = True
         Me.g_clCur.Name = "g_clCur"
         Me.TabPage1.Controls.Add(Me.g_clCur)
-        Me.Label126.Location = New System.Drawing.Point(388, 35)
+        Me.Label126.Location = New System.Drawing.Point(388, 11)
         Me.Label126.Size = New System.Drawing.Size(170, 18)
         Me.Label126.Name = "Label126"
         Me.TabPage1.Controls.Add(Me.Label126)
@@ -758,7 +758,7 @@ Partial Class frmShowCfk
         Me.g_prname.ReadOnly = True
         Me.g_prname.Name = "g_prname"
         Me.TabPage1.Controls.Add(Me.g_prname)
-        Me.Label127.Location = New System.Drawing.Point(388, 83)
+        Me.Label127.Location = New System.Drawing.Point(388, 35)
         Me.Label127.Size = New System.Drawing.Size(170, 18)
         Me.Label127.Name = "Label127"
         Me.TabPage1.Controls.Add(Me.Label127)
@@ -816,11 +816,11 @@ Partial Class frmShowCfk
         Me.g_ver.ReadOnly = True
         Me.g_ver.Name = "g_ver"
         Me.TabPage1.Controls.Add(Me.g_ver)
-        Me.Label113.Location = New System.Drawing.Point(388, 251)
+        Me.Label113.Location = New System.Drawing.Point(388, 275)
         Me.Label113.Size = New System.Drawing.Size(170, 18)
         Me.Label113.Name = "Label113"
         Me.TabPage1.Controls.Add(Me.Label113)
-        Me.Label107.Location = New System.Drawing.Point(388, 275)
+        Me.Label107.Location = New System.Drawing.Point(8, 59)
         Me.Label107.Size = New System.Drawing.Size(170, 18)
         Me.Label107.Name = "Label107"
         Me.TabPage1.Controls.Add(Me.Label107)
@@ -829,7 +829,7 @@ Partial Class frmShowCfk
         Me.g_cap.ReadOnly = True
         Me.g_cap.Name = "g_cap"
         Me.TabPage1.Controls.Add(Me.g_cap)
-        Me.Label110.Location = New System.Drawing.Point(388, 299)
+        Me.Label110.Location = New System.Drawing.Point(8, 11)
         Me.Label110.Size = New System.Drawing.Size(170, 18)
         Me.Label110.Name = "Label110"
         Me.TabPage1.Controls.Add(Me.Label110)
@@ -838,7 +838,7 @@ Partial Class frmShowCfk
         Me.t_name.ReadOnly = True
         Me.t_name.Name = "t_name"
         Me.TabPage13.Controls.Add(Me.t_name)
-        Me.Label18.Location = New System.Drawing.Point(8, 35)
+        Me.Label18.Location = New System.Drawing.Point(8, 11)
         Me.Label18.Size = New System.Drawing.Size(170, 18)
         Me.Label18.Name = "Label18"
         Me.TabPage13.Controls.Add(Me.Label18)
@@ -847,7 +847,7 @@ Partial Class frmShowCfk
         Me.t_user.ReadOnly = True
         Me.t_user.Name = "t_user"
         Me.TabPage13.Controls.Add(Me.t_user)
-        Me.Label19.Location = New System.Drawing.Point(8, 59)
+        Me.Label19.Location = New System.Drawing.Point(8, 35)
         Me.Label19.Size = New System.Drawing.Size(170, 18)
         Me.Label19.Name = "Label19"
         Me.TabPage13.Controls.Add(Me.Label19)
@@ -856,7 +856,7 @@ Partial Class frmShowCfk
         Me.t_domain.ReadOnly = True
         Me.t_domain.Name = "t_domain"
         Me.TabPage13.Controls.Add(Me.t_domain)
-        Me.Label20.Location = New System.Drawing.Point(8, 83)
+        Me.Label20.Location = New System.Drawing.Point(8, 59)
         Me.Label20.Size = New System.Drawing.Size(170, 18)
         Me.Label20.Name = "Label20"
         Me.TabPage13.Controls.Add(Me.Label20)
@@ -865,7 +865,7 @@ Partial Class frmShowCfk
         Me.t_Manufacturer.ReadOnly = True
         Me.t_Manufacturer.Name = "t_Manufacturer"
         Me.TabPage13.Controls.Add(Me.t_Manufacturer)
-        Me.Label21.Location = New System.Drawing.Point(8, 107)
+        Me.Label21.Location = New System.Drawing.Point(8, 83)
         Me.Label21.Size = New System.Drawing.Size(170, 18)
         Me.Label21.Name = "Label21"
         Me.TabPage13.Controls.Add(Me.Label21)
@@ -874,7 +874,7 @@ Partial Class frmShowCfk
         Me.t_Model.ReadOnly = True
         Me.t_Model.Name = "t_Model"
         Me.TabPage13.Controls.Add(Me.t_Model)
-        Me.Label22.Location = New System.Drawing.Point(8, 131)
+        Me.Label22.Location = New System.Drawing.Point(8, 107)
         Me.Label22.Size = New System.Drawing.Size(170, 18)
         Me.Label22.Name = "Label22"
         Me.TabPage13.Controls.Add(Me.Label22)
@@ -883,7 +883,7 @@ Partial Class frmShowCfk
         Me.t_Description.ReadOnly = True
         Me.t_Description.Name = "t_Description"
         Me.TabPage13.Controls.Add(Me.t_Description)
-        Me.Label23.Location = New System.Drawing.Point(8, 155)
+        Me.Label23.Location = New System.Drawing.Point(8, 131)
         Me.Label23.Size = New System.Drawing.Size(170, 18)
         Me.Label23.Name = "Label23"
         Me.TabPage13.Controls.Add(Me.Label23)
@@ -892,7 +892,7 @@ Partial Class frmShowCfk
         Me.t_SystemType.ReadOnly = True
         Me.t_SystemType.Name = "t_SystemType"
         Me.TabPage13.Controls.Add(Me.t_SystemType)
-        Me.Label24.Location = New System.Drawing.Point(8, 179)
+        Me.Label24.Location = New System.Drawing.Point(8, 155)
         Me.Label24.Size = New System.Drawing.Size(170, 18)
         Me.Label24.Name = "Label24"
         Me.TabPage13.Controls.Add(Me.Label24)
@@ -901,7 +901,7 @@ Partial Class frmShowCfk
         Me.t_Memory.ReadOnly = True
         Me.t_Memory.Name = "t_Memory"
         Me.TabPage13.Controls.Add(Me.t_Memory)
-        Me.Label25.Location = New System.Drawing.Point(8, 203)
+        Me.Label25.Location = New System.Drawing.Point(8, 179)
         Me.Label25.Size = New System.Drawing.Size(170, 18)
         Me.Label25.Name = "Label25"
         Me.TabPage13.Controls.Add(Me.Label25)
@@ -910,7 +910,7 @@ Partial Class frmShowCfk
         Me.t_status.ReadOnly = True
         Me.t_status.Name = "t_status"
         Me.TabPage13.Controls.Add(Me.t_status)
-        Me.Label26.Location = New System.Drawing.Point(8, 227)
+        Me.Label26.Location = New System.Drawing.Point(8, 203)
         Me.Label26.Size = New System.Drawing.Size(170, 18)
         Me.Label26.Name = "Label26"
         Me.TabPage13.Controls.Add(Me.Label26)
@@ -919,7 +919,7 @@ Partial Class frmShowCfk
         Me.b_name.ReadOnly = True
         Me.b_name.Name = "b_name"
         Me.TabPage13.Controls.Add(Me.b_name)
-        Me.Label30.Location = New System.Drawing.Point(8, 251)
+        Me.Label30.Location = New System.Drawing.Point(8, 227)
         Me.Label30.Size = New System.Drawing.Size(170, 18)
         Me.Label30.Name = "Label30"
         Me.TabPage13.Controls.Add(Me.Label30)
@@ -928,7 +928,7 @@ Partial Class frmShowCfk
         Me.b_manuf.ReadOnly = True
         Me.b_manuf.Name = "b_manuf"
         Me.TabPage13.Controls.Add(Me.b_manuf)
-        Me.Label29.Location = New System.Drawing.Point(8, 275)
+        Me.Label29.Location = New System.Drawing.Point(8, 251)
         Me.Label29.Size = New System.Drawing.Size(170, 18)
         Me.Label29.Name = "Label29"
         Me.TabPage13.Controls.Add(Me.Label29)
@@ -937,7 +937,7 @@ Partial Class frmShowCfk
         Me.b_Model.ReadOnly = True
         Me.b_Model.Name = "b_Model"
         Me.TabPage13.Controls.Add(Me.b_Model)
-        Me.Label31.Location = New System.Drawing.Point(388, 11)
+        Me.Label31.Location = New System.Drawing.Point(8, 275)
         Me.Label31.Size = New System.Drawing.Size(170, 18)
         Me.Label31.Name = "Label31"
         Me.TabPage13.Controls.Add(Me.Label31)
@@ -946,7 +946,7 @@ Partial Class frmShowCfk
         Me.b_product.ReadOnly = True
         Me.b_product.Name = "b_product"
         Me.TabPage13.Controls.Add(Me.b_product)
-        Me.Label28.Location = New System.Drawing.Point(388, 35)
+        Me.Label28.Location = New System.Drawing.Point(388, 11)
         Me.Label28.Size = New System.Drawing.Size(170, 18)
         Me.Label28.Name = "Label28"
         Me.TabPage13.Controls.Add(Me.Label28)
@@ -955,7 +955,7 @@ Partial Class frmShowCfk
         Me.b_SerialNumber.ReadOnly = True
         Me.b_SerialNumber.Name = "b_SerialNumber"
         Me.TabPage13.Controls.Add(Me.b_SerialNumber)
-        Me.Label32.Location = New System.Drawing.Point(388, 59)
+        Me.Label32.Location = New System.Drawing.Point(388, 35)
         Me.Label32.Size = New System.Drawing.Size(170, 18)
         Me.Label32.Name = "Label32"
         Me.TabPage13.Controls.Add(Me.Label32)
@@ -964,7 +964,7 @@ Partial Class frmShowCfk
         Me.b_version.ReadOnly = True
         Me.b_version.Name = "b_version"
         Me.TabPage13.Controls.Add(Me.b_version)
-        Me.Label33.Location = New System.Drawing.Point(388, 83)
+        Me.Label33.Location = New System.Drawing.Point(388, 59)
         Me.Label33.Size = New System.Drawing.Size(170, 18)
         Me.Label33.Name = "Label33"
         Me.TabPage13.Controls.Add(Me.Label33)
@@ -973,7 +973,7 @@ Partial Class frmShowCfk
         Me.bi_Name.ReadOnly = True
         Me.bi_Name.Name = "bi_Name"
         Me.TabPage13.Controls.Add(Me.bi_Name)
-        Me.Label40.Location = New System.Drawing.Point(388, 107)
+        Me.Label40.Location = New System.Drawing.Point(388, 83)
         Me.Label40.Size = New System.Drawing.Size(170, 18)
         Me.Label40.Name = "Label40"
         Me.TabPage13.Controls.Add(Me.Label40)
@@ -982,7 +982,7 @@ Partial Class frmShowCfk
         Me.bi_man.ReadOnly = True
         Me.bi_man.Name = "bi_man"
         Me.TabPage13.Controls.Add(Me.bi_man)
-        Me.Label39.Location = New System.Drawing.Point(388, 131)
+        Me.Label39.Location = New System.Drawing.Point(388, 107)
         Me.Label39.Size = New System.Drawing.Size(170, 18)
         Me.Label39.Name = "Label39"
         Me.TabPage13.Controls.Add(Me.Label39)
@@ -991,7 +991,7 @@ Partial Class frmShowCfk
         Me.bi_date.ReadOnly = True
         Me.bi_date.Name = "bi_date"
         Me.TabPage13.Controls.Add(Me.bi_date)
-        Me.Label38.Location = New System.Drawing.Point(388, 155)
+        Me.Label38.Location = New System.Drawing.Point(388, 131)
         Me.Label38.Size = New System.Drawing.Size(170, 18)
         Me.Label38.Name = "Label38"
         Me.TabPage13.Controls.Add(Me.Label38)
@@ -1175,7 +1175,7 @@ Partial Class frmShowCfk
         Me.pr_status.ReadOnly = True
         Me.pr_status.Name = "pr_status"
         Me.TabPage12.Controls.Add(Me.pr_status)
-        Me.l_mem.Location = New System.Drawing.Point(8, 208)
+        Me.l_mem.Location = New System.Drawing.Point(8, 222)
         Me.l_mem.Size = New System.Drawing.Size(740, 180)
         Me.l_mem.FullRowSelect = True
         Me.l_mem.Name = "l_mem"
@@ -1198,7 +1198,7 @@ Partial Class frmShowCfk
         Me.l_Log.FullRowSelect = True
         Me.l_Log.Name = "l_Log"
         Me.TabPage2.Controls.Add(Me.l_Log)
-        Me.Label34.Location = New System.Drawing.Point(8, 11)
+        Me.Label34.Location = New System.Drawing.Point(8, 83)
         Me.Label34.Size = New System.Drawing.Size(170, 18)
         Me.Label34.Name = "Label34"
         Me.TabPage6.Controls.Add(Me.Label34)
@@ -1207,7 +1207,7 @@ Partial Class frmShowCfk
         Me.w_cap.ReadOnly = True
         Me.w_cap.Name = "w_cap"
         Me.TabPage6.Controls.Add(Me.w_cap)
-        Me.Label48.Location = New System.Drawing.Point(8, 35)
+        Me.Label48.Location = New System.Drawing.Point(8, 11)
         Me.Label48.Size = New System.Drawing.Size(170, 18)
         Me.Label48.Name = "Label48"
         Me.TabPage6.Controls.Add(Me.Label48)
@@ -1216,7 +1216,7 @@ Partial Class frmShowCfk
         Me.w_build.ReadOnly = True
         Me.w_build.Name = "w_build"
         Me.TabPage6.Controls.Add(Me.w_build)
-        Me.Label47.Location = New System.Drawing.Point(8, 59)
+        Me.Label47.Location = New System.Drawing.Point(8, 35)
         Me.Label47.Size = New System.Drawing.Size(170, 18)
         Me.Label47.Name = "Label47"
         Me.TabPage6.Controls.Add(Me.Label47)
@@ -1225,7 +1225,7 @@ Partial Class frmShowCfk
         Me.w_type.ReadOnly = True
         Me.w_type.Name = "w_type"
         Me.TabPage6.Controls.Add(Me.w_type)
-        Me.Label46.Location = New System.Drawing.Point(8, 83)
+        Me.Label46.Location = New System.Drawing.Point(8, 59)
         Me.Label46.Size = New System.Drawing.Size(170, 18)
         Me.Label46.Name = "Label46"
         Me.TabPage6.Controls.Add(Me.Label46)

@@ -37,7 +37,7 @@ Partial Public Class frmShowChanges
         If Not MsgShow(Me, s8 + IIf(c_dx1.Checked, d1.ToShortDateString, " ") + " - " + d2.ToShortDateString, 1, s7) Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         For Each Fn In System.IO.Directory.GetFiles(Cfk_dir, "*" + r)
-            Ln = Fn.LastIndexOf("\")
+            Ln = Fn.LastIndexOf(IO.Path.DirectorySeparatorChar)
             If (n_Comp.Trim = "") Or (Fn.Substring(Ln + 1, Fn.Length - Ln - r.Length - 1)).ToUpper = n_Comp.Trim.ToUpper Then
                 begin_section = False
                 Name_Section = ""

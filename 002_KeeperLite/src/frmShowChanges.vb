@@ -136,7 +136,7 @@ Partial Public Class frmShowChanges
                 lsw1.Hide()
                 lsw1.Items.Clear()
                 For Each Fn In System.IO.Directory.GetFiles(Cfk_dir, "*" + r)
-                    Ln = Fn.LastIndexOf("\")
+                    Ln = Fn.LastIndexOf(IO.Path.DirectorySeparatorChar)
 
                     ' The file name minus folder and the r suffix must equal n_Comp, ignoring
                     ' case; an empty n_Comp takes every file. For "C:\d\PC7" followed by r, Ln is

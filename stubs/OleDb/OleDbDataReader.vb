@@ -72,8 +72,15 @@ Namespace Global.System.Data.OleDb
             Return r.GetSchemaTable()
         End Function
 
+        ' A name that two tables of the result share comes back as table.name, as Jet names it.
         Public Overrides Function GetName(ByVal ordinal As Integer) As String
-            Return r.GetName(ordinal)
+            Dim n As String = r.GetName(ordinal), k As Integer = 0
+            For i As Integer = 0 To r.FieldCount - 1
+                If String.Compare(r.GetName(i), n, True) = 0 Then k += 1
+            Next
+            If k < 2 Then Return n
+            Dim t As Object = r.GetSchemaTable().Rows(ordinal)("BaseTableName")
+            Return If(IsDBNull(t) OrElse CStr(t) = "", n, CStr(t) & "." & n)
         End Function
 
         Public Overrides Function GetOrdinal(ByVal name As String) As Integer
