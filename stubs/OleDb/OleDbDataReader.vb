@@ -80,7 +80,7 @@ Namespace Global.System.Data.OleDb
             Next
             If k < 2 Then Return n
             Dim t As Object = r.GetSchemaTable().Rows(ordinal)("BaseTableName")
-            Return If(IsDBNull(t) OrElse CStr(t) = "", n, CStr(t) & "." & n)
+            Return If(Convert.IsDBNull(t) OrElse CStr(t) = "", n, CStr(t) & "." & n)
         End Function
 
         Public Overrides Function GetOrdinal(ByVal name As String) As Integer
