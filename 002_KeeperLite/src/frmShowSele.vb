@@ -55,7 +55,7 @@ Public Class frmShowSele
     i = 0
     For Each row In ds.Tables(0).Rows
       For Idx = 0 To (row.ItemArray.Length - 1)
-        val(Idx) = row.Item(Idx)
+        val(Idx) = row.Item(Idx) & ""
       Next
       ' Image index 0 is the single icon that was added to iml1 from pct1.
       itm = New ListViewItem(val, 0)
