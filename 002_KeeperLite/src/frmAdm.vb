@@ -893,9 +893,9 @@ Public Class frmAdm
     End Function 'countArr
 
     Private Sub trv3_AfterCheck(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles trv3.AfterCheck
-        If trv3.SelectedNode IsNot Nothing Then
+        If e.Node IsNot Nothing Then
 
-            tblCommand("UPDATE tblGrMenu SET fldItemE=" + trv3.SelectedNode.Checked.ToString() + " WHERE fldKodGrMenu='" + trv3.SelectedNode.Tag + "' ")
+            tblCommand("UPDATE tblGrMenu SET fldItemE=" + e.Node.Checked.ToString() + " WHERE fldKodGrMenu='" + e.Node.Tag + "' ")
         End If
     End Sub 'trv3_AfterCheck
 
@@ -1021,9 +1021,9 @@ Public Class frmAdm
     End Sub 'test_tables
 
     Private Sub trv5_AfterCheck(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles trv5.AfterCheck
-        If trv5.SelectedNode IsNot Nothing Then
+        If e.Node IsNot Nothing Then
 
-            tblCommand("UPDATE tblGrTables SET fldItemE=" + trv5.SelectedNode.Checked.ToString() + " WHERE fldKodGrTables='" + trv5.SelectedNode.Tag + "' ")
+            tblCommand("UPDATE tblGrTables SET fldItemE=" + e.Node.Checked.ToString() + " WHERE fldKodGrTables='" + e.Node.Tag + "' ")
         End If
 
     End Sub 'trv5_AfterCheck

@@ -1,5 +1,5 @@
 Public Class frmAgree
-    Dim fs As String = agree_file + "license.htm"
+    Dim fs As String = Setup_Dir + agree_file + "license.htm"
     Dim s3 As String = "Не найден файл лицензии. Активация не возможна!"
     Dim okOperationF As Boolean = OkOperation
     Dim b As Boolean = False
