@@ -743,4 +743,50 @@ Partial Module Module_Main
         End Sub
     End Class
 
+    ''' <summary>
+    ''' Chooses the object of a work by the radio buttons: a workplace (MaxLength 200), an
+    ''' employee (300) or a device (400), as the works windows save it.
+    ''' </summary>
+    Public Sub SeleWorkObject(ByVal f As Form, ByVal txtPlace As TextBox, ByVal rPlace As RadioButton, ByVal rPeople As RadioButton, _
+        ByVal c As System.Data.OleDb.OleDbConnection, ByVal s22 As String, ByVal s23 As String)
+        If rPlace.Checked Then
+            If txtPlace.Tag <> "xxx" And txtPlace.MaxLength = 200 Then strKodPlace = txtPlace.Tag
+            Using fm As New frmShowPlace
+                fm.ShowDialog(f)
+            End Using
+            If enable_SelectPlace And strKodPlace <> "xxx" Then
+                txtPlace.Text = strTextPlace
+                txtPlace.Tag = strKodPlace
+                txtPlace.MaxLength = 200
+            End If
+        ElseIf rPeople.Checked Then
+            If txtPlace.Tag <> "xxx" And txtPlace.MaxLength = 300 Then strKodPeople = txtPlace.Tag
+            Using fm As New frmShowPeople
+                fm.ShowDialog(f)
+            End Using
+            If enable_SelectPeople And strKodPeople <> "xxx" Then
+                txtPlace.Text = strTextPeople
+                txtPlace.Tag = strKodPeople
+                txtPlace.MaxLength = 300
+            End If
+        Else
+            enable_Device = False
+            strKodDevice = "xxx"
+            EnableSeekDevice = True
+            EnableTestRas = False
+            Using fm As New frmSeek
+                fm.ShowDialog(f)
+            End Using
+            If enable_Device And strKodDevice <> "xxx" Then
+                txtPlace.Tag = strKodDevice
+                Dim cmd As New System.Data.OleDb.OleDbCommand("SELECT tblSprType.fldNameType+' ( '+tblSprModel.fldNameModel+' )" & s22 & "'+tblDevice.fldSerNom+'" & s23 & "'+tblDevice.fldInvNom FROM tblDevice, tblSprType, tblSprModel WHERE tblDevice.fldKodType=tblSprType.fldKodType AND tblDevice.fldKodModel=tblSprModel.fldKodModel AND tblDevice.fldKodDevice=? ", c)
+                cmd.Parameters.AddWithValue("fldKodDevice", strKodDevice)
+                If c.State = ConnectionState.Closed Then c.Open()
+                txtPlace.Text = Convert.ToString(cmd.ExecuteScalar())
+                c.Close()
+                txtPlace.MaxLength = 400
+            End If
+        End If
+    End Sub
+
 End Module

@@ -601,44 +601,7 @@ Partial Public Class frmShowHistoryService
     ''' employee (300) or a device (400), as saveS reads them.
     ''' </summary>
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-        If rPlace.Checked Then
-            If txtPlace.Tag <> "xxx" And txtPlace.MaxLength = 200 Then strKodPlace = txtPlace.Tag
-            Using f As New frmShowPlace
-                f.ShowDialog(Me)
-            End Using
-            If enable_SelectPlace And strKodPlace <> "xxx" Then
-                txtPlace.Text = strTextPlace
-                txtPlace.Tag = strKodPlace
-                txtPlace.MaxLength = 200
-            End If
-        ElseIf rPeople.Checked Then
-            If txtPlace.Tag <> "xxx" And txtPlace.MaxLength = 300 Then strKodPeople = txtPlace.Tag
-            Using f As New frmShowPeople
-                f.ShowDialog(Me)
-            End Using
-            If enable_SelectPeople And strKodPeople <> "xxx" Then
-                txtPlace.Text = strTextPeople
-                txtPlace.Tag = strKodPeople
-                txtPlace.MaxLength = 300
-            End If
-        Else
-            enable_Device = False
-            strKodDevice = "xxx"
-            EnableSeekDevice = True
-            EnableTestRas = False
-            Using f As New frmSeek
-                f.ShowDialog(Me)
-            End Using
-            If enable_Device And strKodDevice <> "xxx" Then
-                txtPlace.Tag = strKodDevice
-                Dim cmd As New OleDbCommand("SELECT tblSprType.fldNameType+' ( '+tblSprModel.fldNameModel+' )" & s22 & "'+tblDevice.fldSerNom+'" & s23 & "'+tblDevice.fldInvNom FROM tblDevice, tblSprType, tblSprModel WHERE tblDevice.fldKodType=tblSprType.fldKodType AND tblDevice.fldKodModel=tblSprModel.fldKodModel AND tblDevice.fldKodDevice=? ", c)
-                cmd.Parameters.AddWithValue("fldKodDevice", strKodDevice)
-                If c.State = ConnectionState.Closed Then c.Open()
-                txtPlace.Text = Convert.ToString(cmd.ExecuteScalar())
-                c.Close()
-                txtPlace.MaxLength = 400
-            End If
-        End If
+        SeleWorkObject(Me, txtPlace, rPlace, rPeople, c, s22, s23)
     End Sub
 
     ''' <summary>
