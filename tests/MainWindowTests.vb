@@ -3,7 +3,8 @@ Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
 Imports KeeperLite
 
-' Главное окно (frmMain): список напоминаний, права групп на пункты меню, пункт меню открывает окно.
+' Главное окно (frmMain): список напоминаний, права групп на пункты меню, пункт меню открывает окно,
+' очистка журнала изменений конфигурации.
 ' Нужны LANG=en_US.UTF-8 и DISPLAY (Xvfb).
 Public Class MainWindowTests
 
@@ -128,6 +129,35 @@ Public Class MainWindowTests
             f.MenuItem154.ShowDropDown()
             f.MenuItem154.HideDropDown()
             Assert.Equal(New String() {"my.xlt"}, f.MenuItem154.DropDownItems.Cast(Of ToolStripItem).Select(Function(i) i.Text).ToArray)
+        End Using
+    End Sub
+
+    ' Импорт данных > Изменения конфигурации (frmShowChanges): кнопка очистки журнала удаляет из раздела Changes файлов .cfk
+    ' строки выбранного периода (после вопроса "да"), остальное в файле остаётся.
+    <Fact>
+    Public Sub ChangesJournal_ClearedForPeriod()
+        Module_Main.Cfk_dir = Path.Combine(Path.GetTempPath(), "hmain_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Module_Main.Cfk_dir)
+        Dim cfk As String = Path.Combine(Module_Main.Cfk_dir, "pc1.cfk")
+        Dim hdr = Function(s As String) ("---------------[" & s & "]").PadRight(80, "-"c)
+        File.WriteAllLines(cfk, {"Configuration Keeper", hdr("Monitor"), "Name = Samsung", hdr("Changes"),
+                                 "Monitor = 10.01.2024 10:00:00 M-1", "Monitor = 10.03.2024 10:00:00 M-2"})
+        Dim yes As New Timer With {.Interval = 50}
+        AddHandler yes.Tick, Sub()
+                                 For Each w As frmMsg In Application.OpenForms.OfType(Of frmMsg).ToList
+                                     Module_Main.BM = True : w.Close()
+                                 Next
+                             End Sub
+        Using f As New frmMain
+            f.MenuItem152.PerformClick()
+            Dim c As frmShowChanges = f.OwnedForms.OfType(Of frmShowChanges).Single
+            c.c_dx1.Value = New Date(2024, 1, 1) : c.c_dx1.Checked = True
+            c.c_dx2.Value = New Date(2024, 1, 31)
+            yes.Start()
+            c.Button2.PerformClick()
+            yes.Dispose()
+            Assert.Equal({"Configuration Keeper", hdr("Monitor"), "Name = Samsung", hdr("Changes"), "Monitor = 10.03.2024 10:00:00 M-2"}, File.ReadAllLines(cfk))
+            c.Close()
         End Using
     End Sub
 End Class

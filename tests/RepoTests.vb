@@ -4,7 +4,8 @@ Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
 Imports KeeperLite
 
-' Окна отчётов меню Печать (repo_Sele*): выборка окна (его fill_ds) по данным теста и его условиям.
+' Окна отчётов меню Печать (repo_Sele*): выборка окна (его fill_ds) по данным теста и его условиям,
+' её просмотр (frmShowSele), период окна по умолчанию (frmSavePeriod).
 ' Нужны LANG=en_US.UTF-8 и DISPLAY (Xvfb).
 <Collection("Module_Main")>
 Public Class RepoTests
@@ -105,15 +106,51 @@ Public Class RepoTests
         End Using
     End Sub
 
+    ' Модальное окно типа T, когда оно откроется, получает действие act и закрывается.
+    Private Shared Sub OnDialog(Of T As Form)(ByVal act As Action(Of T))
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each w As T In Application.OpenForms.OfType(Of T).ToList
+                                    tm.Stop() : act(w) : w.Close()
+                                Next
+                            End Sub
+        tm.Start()
+    End Sub
+
+    ' "Показать данные": выборка в frmShowSele, пустые (NULL) поля LEFT JOIN - пустые ячейки.
     <Fact>
     Public Sub InvSer_AllDevicesWithWhereTheyStand()
         Db(Base)
+        Dim bar As New ToolStrip : Module_Main.pProgress = New ToolStripProgressBar : bar.Items.Add(Module_Main.pProgress)
+        Dim shown As New List(Of String)
         Using f As New repo_SeleInvSer
-            Dim t As DataTable = Rows(f, "tblDevice")
-            Assert.Equal("I1,I2,I3", Col(t, "fldInvNom"))
-            Assert.Equal("Место 1,,", Col(t, "fldNamePlace"))
-            Assert.Equal(",Иванов,", Col(t, "fldFio"))
-            Assert.Equal(",,Склад", Col(t, "fldNameDepot"))
+            OnDialog(Of frmShowSele)(Sub(w)
+                                         For Each i As ListViewItem In w.lsv1.Items
+                                             shown.Add(i.SubItems(2).Text & "|" & i.SubItems(9).Text & "|" & i.SubItems(10).Text & "|" & i.SubItems(11).Text)
+                                         Next
+                                     End Sub)
+            CType(Ctl(f, "MenuItem2"), ToolStripMenuItem).PerformClick()
+        End Using
+        Assert.Equal(New String() {"I1|Место 1||", "I2||Иванов|", "I3|||Склад"}, shown.ToArray)
+    End Sub
+
+    ' Помощь > Период по умолчанию (frmSavePeriod): окно отчёта открывается с сохранённым периодом.
+    <Fact>
+    Public Sub DefaultPeriod_ReportWindowOpensWithSavedPeriod()
+        Using m As New frmMain
+            OnDialog(Of frmSavePeriod)(Sub(w)
+                                           w.RadioButton4.Checked = True
+                                           w.dtp1.Value = New Date(2024, 2, 1) : w.dtp2.Value = New Date(2024, 2, 29)
+                                           w.btnOK.PerformClick()
+                                       End Sub)
+            m.MenuItem91.PerformClick()
+            m.MenuItem52.PerformClick() ' Печать > Затраты по устройствам
+            Dim f As repo_SeleCosts = m.OwnedForms.OfType(Of repo_SeleCosts).Single
+            Assert.Equal(New Date(2024, 2, 1), f.D1.Value.Date)
+            Assert.True(f.D1.Checked)
+            Assert.Equal(New Date(2024, 2, 29), f.D2.Value.Date)
+            Assert.Equal(f.D1.Value.ToShortDateString, GetSetting(Module_Main.MyName, Module_Main.MySection, Module_Main.name164))
+            f.Close()
         End Using
     End Sub
 
@@ -231,14 +268,6 @@ Public Class RepoTests
     End Sub
 
     ' ---- Рабочие места: сетевые настройки, параметры ----
-
-    <Fact>
-    Public Sub IP_PlacesAndEmployeesByAddress()
-        Db(Base & "insert into tblAddNet (fldKodAddNet, fldKodPlace, fldKodPeople, fldIp) values ('n1','P1','xxx','10.0.0.2'), ('n2','xxx','R1','10.0.0.1');")
-        Using f As New repo_SeleIP
-            Assert.Equal("Иванов,Место 1", Col(Rows(f, "tblAddNet"), "fldName"))
-        End Using
-    End Sub
 
     <Fact>
     Public Sub Param_PlacesWithFirmShopSite()

@@ -4,26 +4,70 @@ Imports Mono.Data.Sqlite
 Imports KeeperLite
 
 ' Справочники (issue 6): список frmSpr, выбор периода frmPeriod, объединение моделей frmMergeModel,
-' каталог программ frmSprPrograms. База - файл SQLite за заменой OleDb. Нужны LANG=en_US.UTF-8 и
+' каталог программ frmSprPrograms; на базе, построенной frmTest: виды работ frmSprKindService, параметры
+' моделей frmSprParametersNew, окно моделей frmSprModelNew (рисунок типа - frmIcon, рисунок модели - frmPict).
+' База - файл SQLite за заменой OleDb. Нужны LANG=en_US.UTF-8 и
 ' DISPLAY (Xvfb).
 <Collection("Module_Main")>
 Public Class SprTests
 
     Private Shared Sub NewDb(ByVal sql As String, ByVal ParamArray p() As Object)
-        Dim db As String = Path.Combine(Path.GetTempPath(), "hspr_" & Guid.NewGuid.ToString("N") & ".mdb")
+        OnDb(Path.Combine(Path.GetTempPath(), "hspr_" & Guid.NewGuid.ToString("N") & ".mdb"), sql, p)
+    End Sub
+
+    ' База db (файл SQLite за заменой OleDb) с данными sql; S_Con на неё.
+    Private Shared Sub OnDb(ByVal db As String, ByVal sql As String, ByVal p() As Object)
         Using c As New SqliteConnection("Data Source=" & db)
             c.Open()
             Using cmd As New SqliteCommand(sql, c)
                 For Each v In p
                     cmd.Parameters.Add(New SqliteParameter() With {.Value = v})
                 Next
-                cmd.ExecuteNonQuery()
+                If sql <> "" Then cmd.ExecuteNonQuery()
             End Using
         End Using
         Module_Main.Cur_Dir = db
         Module_Main.TypeOfVersion = "0"
         Module_Main.set_Con()
         Module_Main.NameGr = Module_Main.Str_Name_Adm
+    End Sub
+
+    ' Новая база, как её строит проверка данных (frmTest) из database.xml (строится раз, копируется на тест),
+    ' и данные теста sql.
+    Private Shared Template As String
+    Private Shared Sub BuiltDb(ByVal sql As String, ByVal ParamArray p() As Object)
+        If Template Is Nothing Then
+            Module_Main.Cur_Dir = Path.Combine(Path.GetTempPath(), "hsprT_" & Guid.NewGuid.ToString("N") & ".mdb")
+            File.WriteAllBytes(Module_Main.Cur_Dir, New Byte() {})
+            Module_Main.set_Con()
+            Module_Main.XML_Dir = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "database.xml")
+            Using ft As New frmTest
+                Answering(Sub() GetType(frmTest).GetMethod("Button1_Click", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ft, New Object() {ft, EventArgs.Empty}))
+            End Using
+            Template = Module_Main.Cur_Dir
+        End If
+        Dim db As String = Path.Combine(Path.GetTempPath(), "hspr_" & Guid.NewGuid.ToString("N") & ".mdb")
+        File.Copy(Template, db)
+        OnDb(db, sql, p)
+        Module_Main.user_fio = "test"
+        Dim ts As New ToolStrip : Module_Main.pProgress = New ToolStripProgressBar : ts.Items.Add(Module_Main.pProgress)
+    End Sub
+
+    ' Пока идёт job, модальные окна ведёт таймер: frmMsg отвечает "да", другое окно получает act и закрывается.
+    Private Shared Sub Answering(ByVal job As Action, Optional ByVal act As Action(Of Form) = Nothing)
+        Dim seen As New HashSet(Of Form)
+        Using tm As New Timer With {.Interval = 50}
+            AddHandler tm.Tick, Sub()
+                                    For Each w As Form In Application.OpenForms.Cast(Of Form).ToList
+                                        If w.Visible AndAlso w.Modal AndAlso seen.Add(w) Then
+                                            If TypeOf w Is frmMsg Then Module_Main.BM = True Else If act IsNot Nothing Then act(w)
+                                            If Not w.IsDisposed AndAlso w.Visible Then w.Close()
+                                        End If
+                                    Next
+                                End Sub
+            tm.Start()
+            job()
+        End Using
     End Sub
 
     Private Shared Function Rows(ByVal sql As String) As DataTable
@@ -169,6 +213,112 @@ Public Class SprTests
             Dim t As DataTable = Rows("select fldKodProgramm from tblSprProgramms")
             Assert.Equal(1, t.Rows.Count)
             Assert.Equal("p1", t.Rows(0)(0))
+        End Using
+    End Sub
+
+    ' ---- Окна меню Справочники главного окна на базе, построенной frmTest ----
+
+    <Fact>
+    Public Sub KindService_AddedRenamedDeleted()
+        BuiltDb("")
+        Using m As New frmMain
+            m.MenuItem94.PerformClick()
+            Dim f As frmSprKindService = m.OwnedForms.OfType(Of frmSprKindService).Single
+            f.trv.SelectedNode = f.trv.Nodes(0) ' вид обслуживания, заведённый frmTest
+            f.txtName.Text = "Чистка"
+            f.btnAdd.PerformClick()
+            Dim kod As String = f.trv.SelectedNode.Tag
+            Dim sql As String = "select fldNameKindService, fldKodService from tblSprKindService where fldKodKindService='" & kod & "'"
+            Assert.Equal(f.trv.Nodes(0).Tag, Rows(sql).Rows(0)("fldKodService"))
+            f.txtName.Text = "Замена"
+            f.btnSave.PerformClick()
+            Assert.Equal("Замена", Rows(sql).Rows(0)("fldNameKindService"))
+            Answering(AddressOf f.btnDel.PerformClick)
+            Assert.Equal(0, Rows(sql).Rows.Count)
+            f.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Parameters_ValueAddedParameterWithValueNotDeleted()
+        BuiltDb("")
+        Using m As New frmMain
+            m.MenuItem130.PerformClick()
+            Dim f As frmSprParametersNew = m.OwnedForms.OfType(Of frmSprParametersNew).Single
+            f.txtName.Text = "Цвет"
+            f.btnAddPar.PerformClick()
+            Dim par As TreeNode = f.trv.SelectedNode
+            f.txtValue.Text = "Белый"
+            f.btnAddValue.PerformClick()
+            Assert.Equal("Цвет", Rows("select fldNameParameter from tblSprParameters where fldKodParameter='" & par.Tag & "'").Rows(0)(0))
+            Assert.Equal("Белый", Rows("select fldValueS from tblSprValues where fldKodParameter='" & par.Tag & "'").Rows(0)(0))
+            f.trv.SelectedNode = par
+            Answering(AddressOf f.btnDel.PerformClick)
+            Assert.Equal(1, Rows("select * from tblSprParameters where fldKodParameter='" & par.Tag & "'").Rows.Count)
+            f.trv.SelectedNode = par.Nodes(0)
+            Answering(AddressOf f.btnDel.PerformClick)
+            f.trv.SelectedNode = par
+            Answering(AddressOf f.btnDel.PerformClick)
+            Assert.Equal(0, Rows("select * from tblSprParameters").Rows.Count)
+            Assert.Equal(0, Rows("select * from tblSprValues").Rows.Count)
+            f.Close()
+        End Using
+    End Sub
+
+    ' Справочники > Список моделей устройств (frmSprModelNew), когда его дерево показано (таймер окна).
+    Private Shared Function Models(ByVal m As frmMain) As frmSprModelNew
+        m.MenuItem14.PerformClick()
+        Dim f As frmSprModelNew = m.OwnedForms.OfType(Of frmSprModelNew).Single
+        Dim t0 As Date = Now.AddSeconds(10)
+        While Not f.trvType.Visible AndAlso Now < t0
+            Application.DoEvents()
+        End While
+        Return f
+    End Function
+
+    ' Окно моделей: рисунок типа выбирается в frmIcon из папки User_Pictures.
+    <Fact>
+    Public Sub ModelWindow_TypeIconChosenInIcon()
+        BuiltDb("")
+        Module_Main.User_Pictures = Path.Combine(Path.GetTempPath(), "hspr_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Module_Main.User_Pictures)
+        Using b As New Drawing.Bitmap(16, 16)
+            For x As Integer = 0 To 15 : For y As Integer = 0 To 15 : b.SetPixel(x, y, Drawing.Color.Red) : Next : Next
+            b.Save(Path.Combine(Module_Main.User_Pictures, "red.png"), Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Using m As New frmMain
+            Dim f As frmSprModelNew = Models(m)
+            Dim kod As String = f.trvType.SelectedNode.Tag ' пустой каталог: окно заводит тип само
+            Answering(AddressOf f.btnImg.PerformClick, Sub(w) CType(w, frmIcon).btnOk.PerformClick())
+            Using ms As New MemoryStream(CType(Rows("select fldIcoType from tblSprType where fldKodType='" & kod & "'").Rows(0)(0), Byte())),
+                  img As New Drawing.Bitmap(ms)
+                Assert.Equal(Drawing.Color.Red.ToArgb, img.GetPixel(8, 8).ToArgb)
+            End Using
+            f.Close()
+        End Using
+    End Sub
+
+    ' Окно моделей: рисунок модели (файл в ImageDevices) открывается в frmPict.
+    <Fact>
+    Public Sub ModelWindow_ModelPictureShown()
+        Dim ico() As Byte
+        Using b As New Drawing.Bitmap(16, 16), ms As New MemoryStream
+            b.Save(ms, Drawing.Imaging.ImageFormat.Png) : ico = ms.ToArray
+        End Using
+        BuiltDb("insert into tblSprType (fldKodType, fldNameType, fldIcoType, fldNote, fldOperator, fldCheck, fldCheck1) values ('T', 'Принтер', ?, '', '', 0, 0);" &
+                "insert into tblSprModel (fldKodModel, fldKodType, fldNameModel, fldNote, fldNFile, fldCapacity, fldKodCorp, fldKodEdizm, fldOperator, fldCheck, fldCheck1, fldKompl) values ('M', 'T', 'LJ', '', 'm.png', 0, 'xxx', 'xxx', '', 0, 0, 0);", ico)
+        Module_Main.ImageDevices = Path.Combine(Path.GetTempPath(), "hspr_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Module_Main.ImageDevices)
+        Using b As New Drawing.Bitmap(40, 20)
+            b.Save(Path.Combine(Module_Main.ImageDevices, "m.png"), Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Using m As New frmMain
+            Dim f As frmSprModelNew = Models(m)
+            f.trvType.SelectedNode = f.trvType.Nodes(0).Nodes(0)
+            Dim w As Integer = 0
+            Answering(AddressOf f.Button11.PerformClick, Sub(p) w = CType(p, frmPict).pct.Image.Width)
+            Assert.Equal(40, w)
+            f.Close()
         End Using
     End Sub
 End Class
