@@ -39,4 +39,31 @@ Public Class GadmTests
             End Using
         End Using
     End Sub
+
+    ' Правило: "abc" в днях гарантии (Настройка программы) отвергает test_int, в поле снова прежнее число.
+    <Fact>
+    Public Sub Setup_WrongWarrantyDaysGiveBackTheOldNumber()
+        Module_Main.TypeOfVersion = "0" : Module_Main.Lang = "1" : Module_Main.PGarDevice1 = 30
+        Module_Main.Cur_Dir = Path.Combine(Path.GetTempPath(), "gadm_" & Guid.NewGuid.ToString("N") & ".mdb")
+        Module_Main.set_Con()
+        Using c As New SqliteConnection("Data Source=" & Module_Main.Cur_Dir)
+            c.Open()
+            Using cmd As New SqliteCommand("create table tblSprDepot (fldKodDepot varchar(50) primary key, fldName varchar(255))", c) : cmd.ExecuteNonQuery() : End Using
+        End Using
+        ' Закрывает сообщение test_int.
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub() Application.OpenForms.Cast(Of Form)().Where(Function(w) w.Modal).ToList().ForEach(Sub(w) w.Close())
+        t.Start()
+        Using f As New frmSetup
+            f.Show()
+            ' "abc", набранное поверх выделенного числа, как с клавиатуры.
+            f.txtDev1.Focus() : f.txtDev1.SelectAll()
+            For Each ch As Char In "abc"
+                GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.txtDev1, New Object() {Message.Create(f.txtDev1.Handle, &H102, New IntPtr(AscW(ch)), IntPtr.Zero)})
+            Next
+            f.GetType.GetMethod("txtDev1_Leave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {f.txtDev1, EventArgs.Empty})
+            Assert.Equal("30", f.txtDev1.Text)
+        End Using
+        t.Stop()
+    End Sub
 End Class

@@ -663,7 +663,7 @@ Partial Module Module_Main
             ' still undone, focus is set and False is returned.
             If Lang = "1" Then MsgBox("Введите дату в формате дд/мм/гггг.", MsgBoxStyle.Exclamation, "Ошибка, неправильная дата ...")
             If Lang = "2" Then MsgBox("Enter date in a format " + Today.ToShortDateString, MsgBoxStyle.Exclamation, "Mistake, wrong date...")
-            txt.Undo()
+            undo_txt(txt)
             txt.Focus()
             Return (False)
         End Try
@@ -682,7 +682,7 @@ Partial Module Module_Main
         Catch ex As Exception
             If Lang = "1" Then MsgBox("Введите дату в формате дд/мм/гггг.", MsgBoxStyle.Exclamation, "Ошибка, неправильная дата ...")
             If Lang = "2" Then MsgBox("Enter date in a format " + Today.ToShortDateString, MsgBoxStyle.Exclamation, "Mistake, wrong date...")
-            txt.Undo()
+            undo_txt(txt)
             txt.Focus()
             Return False
         End Try
@@ -715,11 +715,21 @@ Partial Module Module_Main
         Catch ex As Exception
             If Lang = "1" Then MsgBox("Введите число в формате 999,99", MsgBoxStyle.Exclamation, "Ошибка, неправильное число ...")
             If Lang = "2" Then MsgBox("Enter number in a format 999,99", MsgBoxStyle.Exclamation, "Mistake, wrong number...")
-            txt.Undo()
+            undo_txt(txt)
             txt.Focus()
             Return False
         End Try
     End Function
+
+    ''' <summary>
+    ''' Gives the box back the text it had before the wrong entry. Under Mono one Undo takes back
+    ''' a single step (typing over the selection is two), under Windows a second Undo redoes.
+    ''' </summary>
+    Public Sub undo_txt(ByVal txt As TextBox)
+        Dim s As String = txt.Text
+        Do : txt.Undo() : Loop Until txt.Text = s Or Not txt.CanUndo
+        If txt.Text = s Then txt.Undo()
+    End Sub
 
     ''' <summary>
     ''' The silent form of test_int. It shows no message, and blank or non-numeric text returns

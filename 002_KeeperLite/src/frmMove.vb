@@ -314,13 +314,13 @@ Public Class frmMove
             If CDbl(txtQ.Text) <= 0 Then
                 Call MsgShow(Me, s3, 0, s2)
                 ' Undo reverts to the text before the last edit, not to the original quantity.
-                txtQ.Undo() : txtQ.Select()
+                undo_txt(txtQ) : txtQ.Select()
             End If
             ' Both checks run one after the other, so a value that fails the first is checked
             ' again after Undo.
             If CDbl(txtQ.Text) > showQF Then
                 Call MsgShow(Me, s1 & showQF.ToString.Trim & "  ", 0, s2)
-                txtQ.Undo() : txtQ.Select()
+                undo_txt(txtQ) : txtQ.Select()
             End If
         End If
     End Sub

@@ -887,13 +887,13 @@ jjj:
                     MsgBox(sst4, MsgBoxStyle.Exclamation, sst5)
                     ' Undo reverts the last edit, and focus returns to the box so the user
                     ' corrects it before moving on.
-                    rnT1.Undo()
+                    undo_txt(rnT1)
                     rnT1.Focus()
                 End If
 
             Catch ex As Exception
                 MsgBox(sst4, MsgBoxStyle.Exclamation, sst5)
-                rnT1.Undo()
+                undo_txt(rnT1)
                 rnT1.Focus()
             Finally
 
