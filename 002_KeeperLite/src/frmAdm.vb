@@ -414,7 +414,11 @@ Public Class frmAdm
         Dim i As Integer = 0
         For Each m As ToolStripItem In CType(Owner, frmMain).MenuStrip1.Items
             If Not TypeOf m Is ToolStripMenuItem Then Continue For
-            For Each p As ToolStripItem In {m}.Concat(CType(m, ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem))
+            ' Сам пункт главного меню и следом его подпункты.
+            Dim items(CType(m, ToolStripMenuItem).DropDownItems.Count) As ToolStripItem
+            items(0) = m
+            CType(m, ToolStripMenuItem).DropDownItems.CopyTo(items, 1)
+            For Each p As ToolStripItem In items
                 If TypeOf p Is ToolStripMenuItem AndAlso p.Name <> "" AndAlso i < Max_TMenu Then
                     Arr_TMenu(i, 0) = p.Name
                     Arr_TMenu(i, 1) = p.Text.Replace("&", "")

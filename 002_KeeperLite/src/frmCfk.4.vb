@@ -22,7 +22,9 @@ Partial Public Class frmCfk
         Catch ex As Exception
         End Try
         If TypeOfVersion = "0" Then
-            da1.SelectCommand.CommandText = "select * from tblCfk where fldKodCfk='" + Replace(CStr(trv1.SelectedNode.Tag), "'", "''") + "'"
+            da1.SelectCommand.CommandText = "select * from tblCfk where fldKodCfk=?"
+            da1.SelectCommand.Parameters.Clear()
+            da1.SelectCommand.Parameters.AddWithValue("?", CStr(trv1.SelectedNode.Tag))
             da1.Fill(ds1, "tblCfk")
         End If
         If ds1.Tables("tblCfk").Rows.Count > 0 Then
@@ -49,7 +51,9 @@ Partial Public Class frmCfk
         Catch ex As Exception
         End Try
         If TypeOfVersion = "0" Then
-            da2.SelectCommand.CommandText = "select * from tblImportGr where fldKodGr='" + Replace(Convert.ToString(trv2.SelectedNode.Tag), "'", "''") + "'"
+            da2.SelectCommand.CommandText = "select * from tblImportGr where fldKodGr=?"
+            da2.SelectCommand.Parameters.Clear()
+            da2.SelectCommand.Parameters.AddWithValue("?", Convert.ToString(trv2.SelectedNode.Tag))
             da2.Fill(ds1, "tblImportGr")
         End If
         If ds1.Tables("tblImportGr").Rows.Count > 0 Then
@@ -110,7 +114,9 @@ Partial Public Class frmCfk
         Catch ex As Exception
         End Try
         If TypeOfVersion = "0" Then
-            da3.SelectCommand.CommandText = "SELECT * FROM tblImportPar WHERE fldKodPar='" + Replace(CStr(lsv1.SelectedItems(0).Tag), "'", "''") + "' "
+            da3.SelectCommand.CommandText = "SELECT * FROM tblImportPar WHERE fldKodPar=? "
+            da3.SelectCommand.Parameters.Clear()
+            da3.SelectCommand.Parameters.AddWithValue("?", CStr(lsv1.SelectedItems(0).Tag))
             da3.Fill(ds1, "tblImportPar")
         End If
         If ds1.Tables("tblImportPar").Rows.Count > 0 Then
@@ -127,7 +133,11 @@ Partial Public Class frmCfk
     Private Sub del_par()
         If lsv1.SelectedItems.Count = 0 Then Return
         If MsgShow(Me, s5, 1, s2) Then
-            tblCommand("delete from tblImportPar where fldKodPar='" + Replace(CStr(lsv1.SelectedItems(0).Tag), "'", "''") + "' ")
+            Dim cm As New OleDb.OleDbCommand("delete from tblImportPar where fldKodPar=? ", New OleDb.OleDbConnection(S_Con))
+            cm.Parameters.AddWithValue("?", CStr(lsv1.SelectedItems(0).Tag))
+            cm.Connection.Open()
+            cm.ExecuteNonQuery()
+            cm.Connection.Close()
             lsv1.SelectedItems(0).Remove()
         End If
     End Sub

@@ -5,11 +5,14 @@ Imports System.Data.OleDb
 Partial Public Class frmImport
     Inherits Parent
 
-    ' Истина, когда запрос sql возвращает хотя бы одну запись (MenuItem5_Click: на складе уже есть устройства).
-    Private Function test(ByVal sql As String) As Boolean
+    ' Истина, когда запрос sql возвращает хотя бы одну запись (MenuItem5_Click: на складе уже есть устройства). Значения v идут в "?" по порядку.
+    Private Function test(ByVal sql As String, ByVal ParamArray v() As Object) As Boolean
         Dim dt As New DataTable
         If TypeOfVersion = "0" Then
             Dim dp As New OleDbDataAdapter(sql, New OleDbConnection(S_Con))
+            For Each x As Object In v
+                dp.SelectCommand.Parameters.AddWithValue("?", x)
+            Next
             dp.Fill(dt)
         End If
         Return dt.Rows.Count > 0
@@ -236,7 +239,7 @@ Partial Public Class frmImport
     Private Sub attach_dev(ByVal place As Boolean)
         If trv.GetNodeCount(False) = 0 Then Return
         If Not sele_owner(place) Then Return
-        If test("select * from tblDevice where fldKodPlace='" & Replace(strKodPlace, "'", "''") & "' and fldKodPeople='" & Replace(strKodPeople, "'", "''") & "' ") Then
+        If test("select * from tblDevice where fldKodPlace=? and fldKodPeople=? ", strKodPlace, strKodPeople) Then
             If Not MsgShow(Me, ss3, 1, ss2) Then Return
         End If
         add_dev()
@@ -247,7 +250,7 @@ Partial Public Class frmImport
     Private Sub attach_prog(ByVal place As Boolean)
         If trv1.GetNodeCount(False) = 0 Then Return
         If Not sele_owner(place) Then Return
-        If test("select * from tblProgramms where fldKodPlace='" & Replace(strKodPlace, "'", "''") & "' and fldKodPeople='" & Replace(strKodPeople, "'", "''") & "' ") Then
+        If test("select * from tblProgramms where fldKodPlace=? and fldKodPeople=? ", strKodPlace, strKodPeople) Then
             If Not MsgShow(Me, ss31, 1, ss2) Then Return
         End If
         add_prog()

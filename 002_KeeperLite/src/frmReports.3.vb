@@ -128,7 +128,8 @@ Partial Public Class frmReports
             dtI = con.GetSchema("Indexes")
         End Using
         Dim r As Integer = -3, c As Integer = 0
-        For Each tn As String In dtC.DefaultView.ToTable(True, "TABLE_NAME").Rows.Cast(Of DataRow).Select(Function(x) CStr(x(0)))
+        For Each t As DataRow In dtC.DefaultView.ToTable(True, "TABLE_NAME").Rows
+            Dim tn As String = CStr(t(0))
             If r + 6 > UBound(Arr_TableInfo, 1) Then Exit For
             r += 3 : c = 1
             Arr_TableInfo(r, 0) = tn : Arr_TableInfo(r + 1, 0) = System.Text.RegularExpressions.Regex.Replace(tn, "^tbl(?=.)", "")
@@ -136,7 +137,12 @@ Partial Public Class frmReports
             For Each x As DataRow In dtI.Select("TABLE_NAME='" & tn & "' AND PRIMARY_KEY=True")
                 pk = CStr(x("COLUMN_NAME"))
             Next
-            For Each x As DataRow In dtC.Select("TABLE_NAME='" & tn & "'", "ORDINAL_POSITION").OrderBy(Function(y) CStr(y("COLUMN_NAME")) <> pk)
+            ' Первичный ключ идёт первым, остальные поля - по порядку.
+            Dim cols As New List(Of DataRow)
+            For Each x As DataRow In dtC.Select("TABLE_NAME='" & tn & "'", "ORDINAL_POSITION")
+                If CStr(x("COLUMN_NAME")) = pk Then cols.Insert(0, x) Else cols.Add(x)
+            Next
+            For Each x As DataRow In cols
                 If c >= UBound(Arr_TableInfo, 2) Then Exit For
                 Arr_TableInfo(r, c) = CStr(x("COLUMN_NAME")) : Arr_TableInfo(r + 1, c) = System.Text.RegularExpressions.Regex.Replace(Arr_TableInfo(r, c), "^fld(?=.)", "")
                 Select Case CInt(x("DATA_TYPE"))

@@ -645,21 +645,23 @@ Partial Public Class frmShowHistoryService
         End Try
         Dim str_where As String = ""
         Dim strFromPeople As String = ""
+        Dim v As New List(Of Object)
         If strKodPlaceF = "xxx" And strKodPeopleF = "xxx" And strKodDeviceF = "xxx" And strKodPlanServiceF = "xxx" Then
-            If cHarS.Checked Then str_where = str_where & " and tblHistoryService.fldHar LIKE '%" & tHar.Text.Replace("'", "''") & "%' "
-            If cService.Checked AndAlso cmbSer.SelectedItem <> s1 Then str_where = str_where & " and tblHistoryService.fldKodService='" & arr_Service1(cmbSer.SelectedIndex) & "' "
-            If cNAkt.Checked Then str_where = str_where & " and tblHistoryService.fldNAkt LIKE '%" & ttAkt.Text.Replace("'", "''") & "%' "
-            If cSupp.Checked AndAlso cmbSu.SelectedItem <> s1 Then str_where = str_where & " and tblHistoryService.fldKodSupplier='" & arr_Supp1(cmbSu.SelectedIndex) & "' "
+            If cHarS.Checked Then str_where = str_where & " and tblHistoryService.fldHar LIKE ? " : v.Add("%" & tHar.Text & "%")
+            If cService.Checked AndAlso cmbSer.SelectedItem <> s1 Then str_where = str_where & " and tblHistoryService.fldKodService=? " : v.Add(arr_Service1(cmbSer.SelectedIndex))
+            If cNAkt.Checked Then str_where = str_where & " and tblHistoryService.fldNAkt LIKE ? " : v.Add("%" & ttAkt.Text & "%")
+            If cSupp.Checked AndAlso cmbSu.SelectedItem <> s1 Then str_where = str_where & " and tblHistoryService.fldKodSupplier=? " : v.Add(arr_Supp1(cmbSu.SelectedIndex))
             If cPeople.Checked And tPeople.Tag <> "xxx" Then
-                str_where = str_where + " and tblHistoryServicePeople.fldKodPeopleS='" + tPeople.Tag + "' "
+                str_where = str_where + " and tblHistoryServicePeople.fldKodPeopleS=? " : v.Add(tPeople.Tag)
                 strFromPeople = ", tblHistoryServicePeople "
                 str_where = str_where & " and tblHistoryService.fldKodHistory=tblHistoryServicePeople.fldKodHistory "
             End If
         Else
-            str_where = " AND tblHistoryService.fldKodPlace='" & strKodPlaceF & "' AND tblHistoryService.fldKodPeople='" & strKodPeopleF & "' AND tblHistoryService.fldKodDevice='" & strKodDeviceF & "' "
-            If strKodPlanServiceF <> "xxx" Then str_where = str_where + " AND tblHistoryService.fldKodPlan='" & strKodPlanServiceF & "' "
+            str_where = " AND tblHistoryService.fldKodPlace=? AND tblHistoryService.fldKodPeople=? AND tblHistoryService.fldKodDevice=? "
+            v.Add(strKodPlaceF) : v.Add(strKodPeopleF) : v.Add(strKodDeviceF)
+            If strKodPlanServiceF <> "xxx" Then str_where = str_where + " AND tblHistoryService.fldKodPlan=? " : v.Add(strKodPlanServiceF)
         End If
-        If strKodOrderF <> "xxx" Then str_where = " AND tblHistoryService.fldKodOrder='" & strKodOrderF & "' "
+        If strKodOrderF <> "xxx" Then str_where = " AND tblHistoryService.fldKodOrder=? " : v.Clear() : v.Add(strKodOrderF)
 		da1.SelectCommand.CommandText = "select tblSprService.fldR, tblSprService.fldG, tblSprService.fldB, tblSprService.fldColor, " & _
 									"' ' as fldNameType, ' ' as fldNameModel, ' ' as fldSerNom, ' ' as fldInvNom, ' ' as fldNameDepot, tblSprPlace.fldName as fldNamePLace, tblSprPlace.fldHar as fldHarPlace, tblSprPlace.fldAdr as fldAdr, tblSprPlace.fldNetName as fldNet, tblHistoryService.fldNote, " & _
 									"tblHistoryService.fldDateAkt, tblHistoryService.fldD1, tblHistoryService.fldD2, tblHistoryService.fldTime, tblHistoryService.fldHar, tblHistoryService.fldKodDevice, tblHistoryService.fldPrice, tblHistoryService.fldPrice1, tblHistoryService.fldNAkt, tblHistoryService.fldGar," & _
@@ -720,7 +722,13 @@ Partial Public Class frmShowHistoryService
                 da1.SelectCommand.Parameters(n).Value = Today.AddDays(1)
             Next
         End If
-        da1.Fill(ds, "tblHist")
+        ' Каждая из пяти ветвей берёт свою пару дат (fldD1/fldD2, fldD11/fldD21, ...) и значения условий v.
+        Dim p As New List(Of Object)
+        For k As Integer = 0 To 8 Step 2
+            p.Add(da1.SelectCommand.Parameters(k).Value) : p.Add(da1.SelectCommand.Parameters(k + 1).Value)
+            p.AddRange(v)
+        Next
+        repo_Fill(ds, "tblHist", da1.SelectCommand.CommandText, p.ToArray)
         Me.Cursor = Cursors.Default
     End Sub
 End Class

@@ -589,11 +589,6 @@ ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv1.AfterSelect
         End Using
         Me.Refresh()
         If enable_SelectPeople And strKodPeople <> "xxx" Then
-            ' Один и тот же сотрудник закрепляется один раз.
-            If hasRow("select " & sKey & " from " & sTbl & " where " & sPeople & "=? and fldKodPeople=? and fldKodPlace=? ", strKodPeople, m.KodPeople, m.KodPlace) Then
-                enable_SelectPeople = False
-                Exit Sub
-            End If
             Try
                 ds.Tables(sTbl).Rows.Clear()
             Catch ex As Exception
