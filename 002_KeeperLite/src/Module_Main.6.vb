@@ -51,7 +51,7 @@ Partial Module Module_Main
 	''' otherwise OleDb with S_Con. No result row gives Nothing, and any error gives an empty
 	''' string.
 	''' </summary>
-	Public Function tblCommand1(ByVal cm As String)
+	Public Function tblCommand1(ByVal cm As String, ByVal ParamArray v() As Object)
 		Dim frm As Object
 		Try
 			Select Case TypeOfVersion
@@ -62,6 +62,7 @@ Partial Module Module_Main
 			End Select
 
 			frm.CommandText = cm
+			For Each x As Object In v : frm.Parameters.AddWithValue("?", x) : Next
 			If frm.Connection.State = ConnectionState.Closed Then
 				frm.Connection.Open()
 			End If
@@ -166,7 +167,7 @@ Partial Module Module_Main
 	''' Same connection choice as tblCommand1; every error is swallowed, so callers cannot tell
 	''' whether the command ran.
 	''' </summary>
-	Public Sub tblCommand(ByVal cm As String)
+	Public Sub tblCommand(ByVal cm As String, ByVal ParamArray v() As Object)
 		Dim frm As Object
 		Try
 			Select Case TypeOfVersion
@@ -177,6 +178,7 @@ Partial Module Module_Main
 			End Select
 
 			frm.CommandText = cm
+			For Each x As Object In v : frm.Parameters.AddWithValue("?", x) : Next
 			If frm.Connection.State = ConnectionState.Closed Then
 				frm.Connection.Open()
 			End If

@@ -133,11 +133,7 @@ Partial Public Class frmCfk
     Private Sub del_par()
         If lsv1.SelectedItems.Count = 0 Then Return
         If MsgShow(Me, s5, 1, s2) Then
-            Dim cm As New OleDb.OleDbCommand("delete from tblImportPar where fldKodPar=? ", New OleDb.OleDbConnection(S_Con))
-            cm.Parameters.AddWithValue("?", CStr(lsv1.SelectedItems(0).Tag))
-            cm.Connection.Open()
-            cm.ExecuteNonQuery()
-            cm.Connection.Close()
+            tblCommand("delete from tblImportPar where fldKodPar=? ", CStr(lsv1.SelectedItems(0).Tag))
             lsv1.SelectedItems(0).Remove()
         End If
     End Sub

@@ -219,13 +219,8 @@ Partial Public Class frmShowOutlay
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         If lsv1.SelectedItems.Count > 0 Then
             strKodMotion = lsv1.SelectedItems(0).Tag
-            Dim cm As New OleDbCommand("SELECT fldQMotion FROM tblMotionOutlay WHERE fldKodMotion=? ", New OleDbConnection(S_Con))
-            cm.Parameters.AddWithValue("?", strKodMotion)
-            cm.Connection.Open()
-            showQ = CDbl(cm.ExecuteScalar())
-            cm.CommandText = "SELECT fldKodArrivalOutlay FROM tblMotionOutlay WHERE fldKodMotion=? "
-            strKodArrivalOutlay = cm.ExecuteScalar()
-            cm.Connection.Close()
+            showQ = CDbl(tblCommand1("SELECT fldQMotion FROM tblMotionOutlay WHERE fldKodMotion=? ", strKodMotion))
+            strKodArrivalOutlay = tblCommand1("SELECT fldKodArrivalOutlay FROM tblMotionOutlay WHERE fldKodMotion=? ", strKodMotion)
             Using frm As New frmMove
                 frm.ShowDialog(Me)
             End Using
@@ -240,11 +235,7 @@ Partial Public Class frmShowOutlay
     ' Сведения о партии: окно партий, открытое на партии выбранной записи.
     Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         If lsv1.SelectedItems.Count > 0 Then
-            Dim cm As New OleDbCommand("SELECT fldKodArrivalOutlay FROM tblMotionOutlay WHERE fldKodMotion=? ", New OleDbConnection(S_Con))
-            cm.Parameters.AddWithValue("?", CStr(lsv1.SelectedItems(0).Tag))
-            cm.Connection.Open()
-            strKodArrivalOutlay = cm.ExecuteScalar()
-            cm.Connection.Close()
+            strKodArrivalOutlay = tblCommand1("SELECT fldKodArrivalOutlay FROM tblMotionOutlay WHERE fldKodMotion=? ", CStr(lsv1.SelectedItems(0).Tag))
             StrKodOrder = "xxx" : PEnableLife = False
             Using frm As New frmArrivalOutlay
                 frm.ShowDialog(Me)
