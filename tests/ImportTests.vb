@@ -124,6 +124,9 @@ Public Class ImportTests
             Par(f, 0, "Type", "Монитор")
             Par(f, 1, "Name", "")
             Par(f, 2, "SerialNumber", "")
+            C(f, "ckProg").Checked = True
+            Group(f, "Программы", "Product")
+            Par(f, 5, "Name", "")
             f.Close()
         End Using
     End Sub
@@ -200,11 +203,11 @@ Public Class ImportTests
     End Function
 
     ' Общий импорт по отметкам окна, запуск кнопкой старта (поток job) до его конца.
-    Private Sub RunGeneral(ByVal add As Boolean, ByVal del As Boolean)
+    Private Sub RunGeneral(ByVal add As Boolean, ByVal del As Boolean, Optional ByVal prog As Boolean = False)
         Using f As New frmImportMag
             f.Show()
             C(f, "CheckBox1").Checked = True : C(f, "CheckBox2").Checked = False
-            C(f, "CheckBox3").Checked = True : C(f, "CheckBox8").Checked = False
+            C(f, "CheckBox3").Checked = True : C(f, "CheckBox8").Checked = prog : C(f, "CheckBox9").Checked = prog
             C(f, "CheckBox4").Checked = add : C(f, "CheckBox15").Checked = True
             C(f, "CheckBox5").Checked = del : C(f, "CheckBox16").Checked = True
             Press(f, "Button1")
@@ -284,5 +287,50 @@ Public Class ImportTests
             Assert.Equal("Samsung 710N", l.Items(0).SubItems(2).Text.Trim)
             f.Close()
         End Using
+    End Sub
+
+    ' pc1.cfk кончается разделом программ с двумя программами.
+    Private Sub EndWithPrograms()
+        File.AppendAllText(Path.Combine(Cfk_dir, "pc1.cfk"), Hdr("Product") & vbCrLf & vbCrLf & "Name = 7-Zip 4.57" & vbCrLf & "Version = 4.57" & vbCrLf & vbCrLf & "Name = Skype 3.8" & vbCrLf)
+    End Sub
+
+    Private Sub AssertProgramsOnP1()
+        Assert.Equal(2L, CLng(Db("select count(*) from tblProgramms where fldKodPlace='P1'")))
+        Assert.Equal(1L, CLng(Db("select count(*) from tblProgramms where fldKodPlace='P1' and fldKodProgramm=(select fldKodProgramm from tblSprProgramms where fldNameProg='Skype 3.8')")))
+    End Sub
+
+    ' Кнопка "Импорт данных" карточки рабочего места: файл импорта карточки сразу импортируется на
+    ' это место (с последней программой файла), окно импорта закрывается само.
+    <Fact>
+    Public Sub PlaceCard_ImportButton_ImportsItsFile_WithLastProgram()
+        MakeFormat()
+        EndWithPrograms()
+        Db("update tblSprPlace set fldE=True, fldKodDomain='xxx' where fldKodPlace='P1'")
+        PublicEnablePeople = True : PublicEnablePlace = True : PublicEnableDepot = True : PublicEnableTree = False : StrKodOrder = "xxx"
+        Using p As New frmSprPeopleNew
+            p.Show()
+            Dim trv As TreeView = C(p, "trv1")
+            trv.SelectedNode = Flat(trv.Nodes).First(Function(n) CStr(n.Tag) = "P1" AndAlso n.Level = 3)
+            ' Окно импорта работает само: ждём, пока его таймер отработает.
+            Actor = Sub(w)
+                        Dim till As Date = Now.AddSeconds(30)
+                        Do While CType(C(w, "Timer1"), Timer).Enabled AndAlso Now < till
+                            Application.DoEvents()
+                        Loop
+                    End Sub
+            Press(p, "Button27")
+            p.Close()
+        End Using
+        AssertImported()
+        AssertProgramsOnP1()
+    End Sub
+
+    ' Общий импорт файла, который кончается разделом программ: добавлены обе программы.
+    <Fact>
+    Public Sub GeneralImport_FileEndingInPrograms_AddsLastProgram()
+        MakeFormat()
+        EndWithPrograms()
+        RunGeneral(False, False, True)
+        AssertProgramsOnP1()
     End Sub
 End Class

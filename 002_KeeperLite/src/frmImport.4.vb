@@ -249,8 +249,9 @@ Partial Public Class frmImport
         End If
 
 
-        ' With "?" no later section line hands the last record to prov, so it is done here.
-        If Rasd1 = "?" Then prov()
+        ' No later section line hands the record still open at the end of the file to prov, so it
+        ' is done here; prov clears t, so a record already handed over is not added twice.
+        If Not IsNothing(t) Then prov()
 
         If cur_Coding <> sccc6 Then Sr.Close()
 

@@ -205,6 +205,38 @@ Partial Public Class frmImport
         End If
     End Sub
 
+    ''' <summary>
+    ''' A file handed over by an employee's or workplace's card (PNameFileImport, a name in
+    ''' Cfk_dir) is decoded with the format of its extension, as the general import picks it; with
+    ''' PImportStart the timer imports it at once. With no file the window opens empty.
+    ''' </summary>
+    Private Sub frmImport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        If PNameFileImport = "" Then Exit Sub
+        s_fN = IO.Path.Combine(Cfk_dir, PNameFileImport)
+        If Not IO.File.Exists(s_fN) Then
+            MsgShow(Me, ss7 + PNameFileImport + ss8, 0, ss2)
+            Exit Sub
+        End If
+        strKodCfk = kod_spr("tblCfk", "fldKodCfk", "fldF", Mid(IO.Path.GetExtension(s_fN), 2))
+        If strKodCfk = "xxx" Then Exit Sub
+        cmb1.SelectedItem = Trim(kod_spr("tblCfk", "fldName", "fldKodCfk", strKodCfk))
+        Rasd1 = Trim(kod_spr("tblCfk", "fldRasd1", "fldKodCfk", strKodCfk))
+        cur_Coding = Trim(kod_spr("tblCfk", "fldCoding", "fldKodCfk", strKodCfk))
+        decod()
+        Timer1.Enabled = PImportStart
+    End Sub
+
+    ''' <summary>
+    ''' Imports the decoded devices and programs to the holder the card set (strKodPlace or
+    ''' strKodPeople), then closes the window when PImportHide is set.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        add_dev()
+        add_prog()
+        If PImportHide Then Me.Close()
+    End Sub
+
     Private Sub trv_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv.AfterSelect
         If Not trv.SelectedNode Is Nothing Then
             ts = trv.SelectedNode

@@ -266,8 +266,9 @@ Start_Cikl2:
         End If
 
 
-        ' In "?" mode the one node built over the whole input is added to a tree only here.
-        If Rasd1 = "?" Then
+        ' The node still open at the end of the input (in "?" mode the only one) is added to a
+        ' tree here; prov clears t, so a node already handed over is not added twice.
+        If Not t Is Nothing Then
             prov(trv, trv1, t, iml1, iml2)
         End If
 

@@ -667,10 +667,17 @@ l1:     If b = True Then
         n_Comp = ""
     End Sub
 
-    Private Sub importData()
+    ' Импорт файла карточки (txt - файл импорта сотрудника или рабочего места) её держателю:
+    ' refr_devv ставит strKodPlace/strKodPeople выбранного узла, frmImport открывает файл, сразу
+    ' импортирует (PImportStart) и закрывается (PImportHide); без файла окно открывается пустым.
+    Private Sub importData(ByVal txt As TextBox)
+        refr_devv()
+        If txt.Text <> EmptyString Then PNameFileImport = txt.Text.Trim
+        PImportStart = True : PImportHide = True
         Using f As New frmImport
             f.ShowDialog(Me)
         End Using
+        PNameFileImport = "" : PImportStart = False : PImportHide = False
         Me.Refresh()
         refr_devv()
     End Sub
@@ -696,7 +703,7 @@ l1:     If b = True Then
     End Sub
 
     Private Sub Button18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button18.Click
-        importData()
+        importData(txtNFileIS)
     End Sub
 
     Private Sub Button26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button26.Click
@@ -720,7 +727,7 @@ l1:     If b = True Then
     End Sub
 
     Private Sub Button27_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button27.Click
-        importData()
+        importData(txtNFileIP)
     End Sub
 
 End Class
