@@ -333,4 +333,66 @@ Public Class ImportTests
         RunGeneral(False, False, True)
         AssertProgramsOnP1()
     End Sub
+
+    ' Журнал импорта, очистка по фильтру "Не найдены программы.": удалены строки события и их
+    ' программы импорта, строка другого события остаётся.
+    <Fact>
+    Public Sub ImportJournal_ClearByFilter_DeletesFilteredLinesOnly()
+        For Each k As String In {"M1", "M2", "M3"}
+            Db("insert into tblImportMag (fldKodImportMag, fldChange, fldDo, fldKodMgEvent, fldKodPeople, fldKodPlace, fldMgMessage, fldOperator, fldUser) values (?, ?, 0, '00006', 'xxx', 'P1', ?, 'test', 'Admin')", k, Now, If(k = "M3", "Программы совпадают.", "Не найдены программы."))
+            Db("insert into tblImportDevProg (fldKodImportDevProg, fldKodImportMag, fldDev, fldImp, fldNameProgI) values (?, ?, 0, 0, 'p')", "D" & k, k)
+        Next
+        Using p As New frmPeriodImpMag
+            p.Show()
+            CType(C(p, "trv2"), TreeView).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Не найдены программы.").Checked = True
+            Press(p, "Button4")
+            Dim m As frmMagazineImport = Application.OpenForms.OfType(Of frmMagazineImport).Single
+            Press(m, "Button4")
+            m.Close()
+            p.Close()
+        End Using
+        Assert.Equal(1L, CLng(Db("select count(*) from tblImportMag")))
+        Assert.Equal("M3", Db("select fldKodImportMag from tblImportMag"))
+        Assert.Equal("DM3", Db("select fldKodImportDevProg from tblImportDevProg where fldKodImportMag='M3'"))
+        Assert.Equal(1L, CLng(Db("select count(*) from tblImportDevProg")))
+    End Sub
+
+    ' "Сравнение программ - Рабочее место" для места с программами: окно перечисляет программы
+    ' импорта, установленные, не найденные и отсутствующие в импорте; "Добавить не найденные"
+    ' пишет не найденные на место.
+    <Fact>
+    Public Sub CompareProg_ListsProgramsOfPlace_AddsNotFound()
+        MakeFormat()
+        File.AppendAllText(Path.Combine(Cfk_dir, "pc1.cfk"), Hdr("Product") & vbCrLf & "Name = 7-Zip" & vbCrLf & "Name = Firefox" & vbCrLf & Hdr("Changes") & vbCrLf)
+        Db("insert into tblSprCorp (fldKodCorp, fldName, fldNote, fldOperator, fldWWW) values ('C1', 'Igor Pavlov', '', 'test', '')")
+        For Each k As String In {"7-Zip", "Old Tool"}
+            Db("insert into tblSprProgramms (fldKodProgramm, fldNameProg, fldKodCorp, fldCorp, fldKey, fldNote, fldOperator, fldKodTypeProgram) values (?, ?, 'C1', '', '', '', 'test', 'xxx')", k, k)
+            Db("insert into tblProgramms (fldKodProg, fldKodProgramm, fldKodPlace, fldKodPeople, fldDateSetup, fldNote, fldOperator) values (?, ?, 'P1', 'xxx', ?, '', 'test')", k, k, Today)
+        Next
+        Using f As New frmImport
+            f.Show()
+            SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
+            SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Снимок'")))
+            SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.cfk"))
+            Call_(f, "decod")
+            Dim shown As String = ""
+            Actor = Sub(w)
+                        If TypeOf w Is frmShowPlace Then PickP1(w) : Return
+                        For Each n As String In {"lsv1", "trv1", "trv2", "trv3"}
+                            Dim l As IEnumerable(Of String) = If(n = "lsv1", CType(C(w, n), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & "/" & i.SubItems(2).Text), CType(C(w, n), TreeView).Nodes.Cast(Of TreeNode).Select(Function(t) t.Text))
+                            shown &= n & ":" & String.Join(",", l) & " "
+                        Next
+                        ' Вопрос "дополнить?" отвечает второй таймер: первый занят этим вызовом.
+                        Dim t2 As New Timer With {.Interval = 30}
+                        AddHandler t2.Tick, AddressOf Tm_Tick
+                        t2.Start()
+                        Call_(w, "MenuItem2_Click", w, EventArgs.Empty)
+                        t2.Dispose()
+                    End Sub
+            CType(C(f, "MenuItem9"), ToolStripMenuItem).PerformClick()
+            Assert.Equal("lsv1:7-Zip/Igor Pavlov,Old Tool/Igor Pavlov trv1:7-Zip,Firefox trv2:Firefox trv3:Old Tool ", shown)
+        End Using
+        Assert.Equal(3L, CLng(Db("select count(*) from tblProgramms where fldKodPlace='P1'")))
+        Assert.Equal(1L, CLng(Db("select count(*) from tblProgramms, tblSprProgramms where tblProgramms.fldKodProgramm=tblSprProgramms.fldKodProgramm and fldKodPlace='P1' and fldNameProg='Firefox'")))
+    End Sub
 End Class

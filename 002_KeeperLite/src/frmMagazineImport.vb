@@ -438,7 +438,7 @@ Public Class frmMagazineImport
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         If MsgShow(Me, s14, 1, s2) = True Then
             Cursor = Cursors.WaitCursor
-            Dim c_o = Nothing
+            Dim c_o As OleDbCommand = Nothing
             If TypeOfVersion = "0" Then
                 If TypeOfVersion = "0" Then
                     ' The child rows must be deleted first. Their EXISTS test needs the matching

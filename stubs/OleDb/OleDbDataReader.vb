@@ -72,14 +72,16 @@ Namespace Global.System.Data.OleDb
             Return r.GetSchemaTable()
         End Function
 
-        ' A name that two tables of the result share comes back as table.name, as Jet names it.
+        ' A column of a table whose name two columns of the result share comes back as table.name,
+        ' as Jet names it; an alias (a name other than its table column's) stays as written.
         Public Overrides Function GetName(ByVal ordinal As Integer) As String
             Dim n As String = r.GetName(ordinal), k As Integer = 0
             For i As Integer = 0 To r.FieldCount - 1
                 If String.Compare(r.GetName(i), n, True) = 0 Then k += 1
             Next
             If k < 2 Then Return n
-            Dim t As Object = r.GetSchemaTable().Rows(ordinal)("BaseTableName")
+            Dim s As DataRow = r.GetSchemaTable().Rows(ordinal), t As Object = s("BaseTableName")
+            If String.Compare(Convert.ToString(s("BaseColumnName")), n, True) <> 0 Then Return n
             Return If(Convert.IsDBNull(t) OrElse CStr(t) = "", n, CStr(t) & "." & n)
         End Function
 
