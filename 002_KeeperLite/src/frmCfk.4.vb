@@ -22,10 +22,7 @@ Partial Public Class frmCfk
         Catch ex As Exception
         End Try
         If TypeOfVersion = "0" Then
-            da1.SelectCommand.CommandText = "select * from tblCfk where fldKodCfk=?"
-            da1.SelectCommand.Parameters.Clear()
-            da1.SelectCommand.Parameters.AddWithValue("?", CStr(trv1.SelectedNode.Tag))
-            da1.Fill(ds1, "tblCfk")
+            repo_Fill(ds1, "tblCfk", "select * from tblCfk where fldKodCfk=?", CStr(trv1.SelectedNode.Tag))
         End If
         If ds1.Tables("tblCfk").Rows.Count > 0 Then
             dr = ds1.Tables("tblCfk").Rows(0)
@@ -51,10 +48,7 @@ Partial Public Class frmCfk
         Catch ex As Exception
         End Try
         If TypeOfVersion = "0" Then
-            da2.SelectCommand.CommandText = "select * from tblImportGr where fldKodGr=?"
-            da2.SelectCommand.Parameters.Clear()
-            da2.SelectCommand.Parameters.AddWithValue("?", Convert.ToString(trv2.SelectedNode.Tag))
-            da2.Fill(ds1, "tblImportGr")
+            repo_Fill(ds1, "tblImportGr", "select * from tblImportGr where fldKodGr=?", Convert.ToString(trv2.SelectedNode.Tag))
         End If
         If ds1.Tables("tblImportGr").Rows.Count > 0 Then
             Dim dr = ds1.Tables("tblImportGr").Rows(0)
@@ -114,10 +108,7 @@ Partial Public Class frmCfk
         Catch ex As Exception
         End Try
         If TypeOfVersion = "0" Then
-            da3.SelectCommand.CommandText = "SELECT * FROM tblImportPar WHERE fldKodPar=? "
-            da3.SelectCommand.Parameters.Clear()
-            da3.SelectCommand.Parameters.AddWithValue("?", CStr(lsv1.SelectedItems(0).Tag))
-            da3.Fill(ds1, "tblImportPar")
+            repo_Fill(ds1, "tblImportPar", "SELECT * FROM tblImportPar WHERE fldKodPar=? ", CStr(lsv1.SelectedItems(0).Tag))
         End If
         If ds1.Tables("tblImportPar").Rows.Count > 0 Then
             Dim dr As DataRow = ds1.Tables("tblImportPar").Rows(0)
