@@ -1090,7 +1090,9 @@ Module main
             End If
 
         Catch ex As Exception
-
+            b_OK = False
+            Sw3.WriteLine(ex.Message)
+            If Sr IsNot Nothing Then Sr.Close()
         End Try
 
     End Sub
@@ -1112,7 +1114,7 @@ Module main
             For Each mo1 In moc1
                 pdc = mo1.Properties
                 ' Convert.ToString gives "" for a null ClassGuid, so such devices never match.
-                If Convert.ToString(pdc("ClassGuid").Value) = Name Then
+                If String.Compare(Convert.ToString(pdc("ClassGuid").Value), Name, True) = 0 Then
                     If Not f1 Then
                         zag(n)
                         f1 = True
@@ -1245,7 +1247,7 @@ Module main
         Dim s1 As String = ""
         Dim s2 As String = ""
         Try
-            While i + 2 < s.Length
+            While i + 3 < s.Length
                 s1 = s1 & s.Substring(i + 2, 2)
                 s1 = s1 & s.Substring(i, 2)
                 i = i + 4
@@ -1360,7 +1362,7 @@ Module main
 
     ''' <summary>
     ''' The first pass only counts lines, to size the arrays. Arr_FileChanges gets m_Data extra
-    ''' slots for the Arr_Data rows that test3 can add.
+    ''' slots for the Arr_Data rows that test3 can add, plus two slots per object list row for test4.
     ''' </summary>
     Private Sub Add_Arr()
         'данные на входе (массивы) из файла Файл.cfk
@@ -1379,7 +1381,7 @@ Module main
         ' There is one row per file line plus one spare row that stays empty and ends test2's
         ' scan.
         ReDim Arr_File(Line_File, 3)
-        ReDim Arr_FileChanges(Line_File + m_Data) 'Line_File + Cur_Data
+        ReDim Arr_FileChanges(Line_File + m_Data + 2 * (m_Drive + m_LDisk + m_LPrin + m_Share + m_Prod + m_Pg + m_Star + m_Cd + m_Fl + m_Mod + m_PCM + m_Flash + m_RAID + m_IR + m_Strim + 15)) 'Line_File + Cur_Data
         Cur_Line = 0
 
         Sr2 = F2.OpenText
@@ -1988,6 +1990,10 @@ Module main
         test4(Arr_IR, m_IR, "Device_IR", s_ir1, s_ir2)
 
         test4(Arr_Strim, m_Strim, "Device_Strimmer", s_strim1, s_strim2)
+
+        test4(Arr_Pg, m_Pg, "LogicalProgramGroup", s_pg1, s_pg2)
+
+        test4(Arr_Star, m_Star, "StartupCommand", s_ps1, s_ps2)
 
     End Sub
 
