@@ -312,11 +312,23 @@ Partial Module Module_Main
 
                         addPgr(frm, 70, vis)
 
-                        ' The main table goes first and its insertions do not move Kol1..Kol4. The
-                        ' other tables' positions stay right only for bands above the main one.
+                        ' The main table goes first, and its insertions move down the bands of the
+                        ' other tables that start below it, as the other tables do.
                         If Not (Kol = 0) And Not (Ls_ = 0) Then
                             CKol_ = Ls_ - Kol
                             Dim i, j As Integer
+                            ' With no rows, the field-name cells are blanked so no field names are
+                            ' left on the sheet.
+                            If Ds.Tables.Item(N_Table).Rows.Count = 0 Then
+                                For i = 0 To CKol_Z
+                                    If Mas_Col(i, 1) = "1" Then
+                                        Try
+                                            oExcel_.ActiveSheet.Cells(Kol + CInt(Mas_Col(i, 2)), CInt(Mas_Col(i, 3))).value = ""
+                                        Catch
+                                        End Try
+                                    End If
+                                Next
+                            End If
                             For j = 0 To Ds.Tables.Item(N_Table).Rows.Count - 1
                                 For i = 0 To CKol_Z
                                     ' Only columns found on the sheet are written. Errors are
@@ -349,6 +361,22 @@ Partial Module Module_Main
                                 oExcel_.ActiveSheet.paste
                                 Kol = Kol + CKol_ + 1
                                 Ls_ = Ls_ + CKol_ + 1
+                                If Not (N_Table1 = "") And Kol1 >= Kol Then
+                                    Kol1 = Kol1 + CKol_ + 1
+                                    Ls_1 = Ls_1 + CKol_ + 1
+                                End If
+                                If Not (N_Table2 = "") And Kol2 >= Kol Then
+                                    Kol2 = Kol2 + CKol_ + 1
+                                    Ls_2 = Ls_2 + CKol_ + 1
+                                End If
+                                If Not (N_Table3 = "") And Kol3 >= Kol Then
+                                    Kol3 = Kol3 + CKol_ + 1
+                                    Ls_3 = Ls_3 + CKol_ + 1
+                                End If
+                                If Not (N_Table4 = "") And Kol4 >= Kol Then
+                                    Kol4 = Kol4 + CKol_ + 1
+                                    Ls_4 = Ls_4 + CKol_ + 1
+                                End If
                             Next
                         End If
 
@@ -572,9 +600,9 @@ Partial Module Module_Main
                             Next
                         End If
 
-                        ' Success is judged by Kol and Ls_ alone. Otherwise the message says no
-                        ' database fields were found.
-                        If Not (Kol = 0) And Not (Ls_ = 0) Then
+                        ' Success is judged by whether fields of any table were found. Otherwise
+                        ' the message says no database fields were found.
+                        If Not (Kol = 0 And Kol1 = 0 And Kol2 = 0 And Kol3 = 0 And Kol4 = 0) Then
                             addPgr(frm, 100, vis)
                             Try
                                 ' Leaves A1 selected and puts a single cell on the clipboard in
