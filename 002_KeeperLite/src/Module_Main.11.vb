@@ -217,21 +217,21 @@ Partial Module Module_Main
                                     ' and joined with AND. Each value is wrapped in single quotes,
                                     ' so it is compared as a string literal. The key columns must
                                     ' exist in both tables.
-                                    strDet = nK + "='" + Ds.Tables(N_Table).Rows(jj).Item(nK) + "'"
+                                    strDet = KeyFilter(nK, Ds.Tables(N_Table).Rows(jj).Item(nK))
                                     If nK1 <> "" Then
-                                        strDet = strDet + " AND " + nK1 + "='" + Ds.Tables(N_Table).Rows(jj).Item(nK1) + "'"
+                                        strDet = strDet + " AND " + KeyFilter(nK1, Ds.Tables(N_Table).Rows(jj).Item(nK1))
                                     End If
                                     If nK2 <> "" Then
-                                        strDet = strDet + " AND " + nK2 + "='" + Ds.Tables(N_Table).Rows(jj).Item(nK2) + "'"
+                                        strDet = strDet + " AND " + KeyFilter(nK2, Ds.Tables(N_Table).Rows(jj).Item(nK2))
                                     End If
                                     If nk3 <> "" Then
-                                        strDet = strDet + " AND " + nK3 + "='" + Ds.Tables(N_Table).Rows(jj).Item(nK3) + "'"
+                                        strDet = strDet + " AND " + KeyFilter(nK3, Ds.Tables(N_Table).Rows(jj).Item(nK3))
                                     End If
                                     If nk4 <> "" Then
-                                        strDet = strDet + " AND " + nK4 + "='" + Ds.Tables(N_Table).Rows(jj).Item(nK4) + "'"
+                                        strDet = strDet + " AND " + KeyFilter(nK4, Ds.Tables(N_Table).Rows(jj).Item(nK4))
                                     End If
                                     If nk5 <> "" Then
-                                        strDet = strDet + " AND " + nK5 + "='" + Ds.Tables(N_Table).Rows(jj).Item(nK5) + "'"
+                                        strDet = strDet + " AND " + KeyFilter(nK5, Ds.Tables(N_Table).Rows(jj).Item(nK5))
                                     End If
                                     Dim st_Order As String = Sort
                                     ' CurrentRows leaves out deleted rows. Sort sets the order in
@@ -339,7 +339,7 @@ Partial Module Module_Main
                                         If Line_begin_Nap_Rul = Line_end_Nap_Rul Then
                                             Line_begin_Nap_Rul = Line_end_Nap_Rul1 + d_Line + 1
                                         Else
-                                            Line_begin_Nap_Rul = Line_end_Nap_Rul1 + d_Line
+                                            Line_begin_Nap_Rul = Line_end_Nap_Rul1 + 1
                                         End If
                                         Line_end_Nap_Rul = Line_begin_Nap_Rul + d_Line
 
@@ -414,6 +414,13 @@ Partial Module Module_Main
 
 
     End Sub
+
+    Private Function KeyFilter(ByVal col As String, ByVal v As Object) As String
+        If v Is Nothing OrElse IsDBNull(v) Then
+            Return col & " IS NULL"
+        End If
+        Return col & "='" & v.ToString().Replace("'", "''") & "'"
+    End Function
 #End Region
 
 
