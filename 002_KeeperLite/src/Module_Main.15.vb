@@ -27,18 +27,15 @@ Partial Module Module_Main
 
         End Try
         Try
-            Dim DirectoryFile As New System.IO.DirectoryInfo(XLT_Dir & "\" & sF)
+            Dim DirectoryFile As New System.IO.DirectoryInfo(XLT_Dir & "\" & sF2)
             Dim info As System.IO.FileSystemInfo
             Dim item1 As ToolStripMenuItem
             Dim aFile() As System.IO.FileSystemInfo = DirectoryFile.GetFileSystemInfos("*.xlt")
 
             For Each info In aFile
-                item1 = New ToolStripMenuItem(it.Text & " - " & info.Name, it.Image, h)
-                item1.Tag = sF & "\" & info.Name
-                it.DropDownItems.Add(item1)
-                item1 = New ToolStripMenuItem(it1.Text & " - " & info.Name, it1.Image, h1)
-                item1.Tag = sF & "\" & info.Name
-                it1.DropDownItems.Add(item1)
+                item1 = New ToolStripMenuItem(it2.Text & " - " & info.Name, it2.Image, h2)
+                item1.Tag = sF2 & "\" & info.Name
+                it2.DropDownItems.Add(item1)
             Next info
         Catch e As System.IO.DirectoryNotFoundException
 
@@ -506,7 +503,7 @@ Partial Module Module_Main
                         If pr Then Exit While
                     End While
                 Else
-                    If Not (Node1.Parent Is Nothing) Then
+                    If Node1.NextNode Is Nothing AndAlso Not (Node1.Parent Is Nothing) Then
                         Node1 = Node1.Parent
                         If Node1.NextNode Is Nothing Then
                             If Node1.Parent Is Nothing Then
@@ -520,19 +517,11 @@ Partial Module Module_Main
                                         Node1 = Node1.Parent
                                         If Node1.NextNode Is Nothing Then
                                             Node1 = Nothing
-                                        Else
-                                            Node1 = Node1.NextNode
                                         End If
                                     End If
 
-                                Else
-                                    Node1 = Node1.NextNode
-
                                 End If
                             End If
-
-                        Else
-                            Node1 = Node1.NextNode
 
                         End If
                     End If
