@@ -57,7 +57,7 @@ Partial Module Module_Main
             If KodPeople <> "xxx" Then
                 SFio = loadText(dr, "fldFio")
                 SAdrS = loadText(dr, "fldAdr")
-                SNetNameS = loadText(dr, "fldPhone")
+                SNetNameS = loadText(dr, "fldNetName")
                 SDol = loadText(dr, "fldDol")
             End If
 
