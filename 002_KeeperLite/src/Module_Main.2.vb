@@ -24,10 +24,10 @@ Partial Module Module_Main
         Dim f As String = Trim(fd.FileName)
         If Len(f) > 0 Then
             ' With no dot in the name, LastIndexOf gives -1 and ext becomes the whole name. The
-            ' check below is case-sensitive, so a file ending in .MDB takes the retry branch.
+            ' check below ignores case, so a file ending in .MDB is accepted.
             Dim ext = f.Substring(f.LastIndexOf(".") + 1)
             'проверка на правильность выбранного файла
-            If ext = "mdb" Then
+            If String.Equals(ext, "mdb", StringComparison.OrdinalIgnoreCase) Then
                 'присвоение глобальной переменной пути к БД
                 Cur_Dir = f
                 'присвоение новой строки соединения
@@ -350,6 +350,7 @@ Partial Module Module_Main
             Dim txt As TextBox = sender
             'находим следующий объект после объекта txt
             Dim gnc As System.Windows.Forms.Control = txt.FindForm.GetNextControl(txt, True)
+            If gnc Is Nothing Then Return
             'если это объект Label
             If gnc.GetType.Name <> "Label" Then
                 'то ставим фокус 
@@ -360,7 +361,7 @@ Partial Module Module_Main
                 Dim gn1 As System.Windows.Forms.Control = gnc.FindForm.GetNextControl(gnc, True)
                 ' Only one Label is skipped. If two labels follow each other, focus goes to the
                 ' second one.
-                gn1.Focus()
+                If gn1 IsNot Nothing Then gn1.Focus()
             End If
         End If
     End Sub
