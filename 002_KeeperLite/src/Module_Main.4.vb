@@ -236,6 +236,7 @@ Partial Module Module_Main
                     addPgr(_frmLine, 0, vis)
                     If Not _frmLine Is Nothing Then _frmLine.Close()
                 End If
+                exApp.DisplayAlerts = True
                 exApp.Visible = True
                 Exit Sub
             End If
