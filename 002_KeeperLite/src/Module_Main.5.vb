@@ -21,7 +21,7 @@ Partial Module Module_Main
             Dim cb, cb1 As OleDbCommandBuilder
             Dim query As String = "SELECT tblTypeOutlay.fldNameTypeOutlay, tblModelOutlay.fldNameModelOutlay, tblArrivalOutlay.fldBillNom, tblArrivalOutlay.fldBillDate, " &
                     "tblArrivalOutlay.fldPayNom, tblArrivalOutlay.fldWayBillNom,tblArrivalOutlay.fldPayDate, tblArrivalOutlay.fldWayBillDate, tblArrivalOutlay.fldPrice, " &
-                    "tblArrivalOutlay.fldQuantity, tblArrivalOutlay.fldSum, tblArrivalOutlay.fldDate as fldPayDate, tblArrivalOutlay.fldOperator, " &
+                    "tblArrivalOutlay.fldQuantity, tblArrivalOutlay.fldSum, tblArrivalOutlay.fldDate, tblArrivalOutlay.fldOperator, " &
                     "tblArrivalOutlay.fldNote, tblArrivalOutlay.fldRest, tblEdizm.fldName AS fldNameEdizm, " &
                     "tblSprSupplier.fldName AS fldNameSupplier, tblArrivalOutlay.fldKodArrivalOutlay, tblEdizm.fldKodEdizm, tblModelOutlay.fldKodModelOutlay, tblSprSupplier.fldKodSupplier, tblTypeOutlay.fldKodTypeOutlay " &
                     "FROM (((tblArrivalOutlay INNER JOIN tblTypeOutlay ON tblArrivalOutlay.fldKodTypeOutlay = tblTypeOutlay.fldKodTypeOutlay) INNER JOIN tblModelOutlay ON tblArrivalOutlay.fldKodModelOutlay = tblModelOutlay.fldKodModelOutlay) INNER JOIN tblSprSupplier ON tblArrivalOutlay.fldKodSupplier = tblSprSupplier.fldKodSupplier) INNER JOIN tblEdizm ON tblArrivalOutlay.fldKodEdizm = tblEdizm.fldKodEdizm "
