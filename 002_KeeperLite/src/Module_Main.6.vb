@@ -72,6 +72,7 @@ Partial Module Module_Main
 			tblCommand1 = r3
 
 		Catch ex As Exception
+			If frm IsNot Nothing Then frm.Connection.Close()
 			tblCommand1 = ""
 		End Try
 
@@ -150,7 +151,7 @@ Partial Module Module_Main
 	''' </summary>
 	Public Sub set_indexM(ByVal m_s() As String, ByVal kod As String, ByRef cmb As ComboBox)
 		Dim v As Integer = 0
-		While m_s(v) IsNot Nothing And v <= m_s.Length - 1
+		While v < m_s.Length - 1 AndAlso m_s(v) IsNot Nothing
 			v = v + 1
 			If m_s(v) = kod Then
 				If cmb.Items.Count - 1 >= v Then
@@ -186,7 +187,7 @@ Partial Module Module_Main
 			frm.Connection.Close()
 
 		Catch ex As Exception
-
+			If frm IsNot Nothing Then frm.Connection.Close()
 		End Try
 
 	End Sub
@@ -202,6 +203,10 @@ Partial Module Module_Main
 			' On a concurrency conflict, keep the user's values of every writable column in a
 			' detached row before the row is overwritten from the database.
 			Dim _dr As DataRow = ds.Tables(nameTable).NewRow
+			' A locally deleted row is restored first so its values can be read; it is deleted
+			' again once the database values are in place.
+			Dim wasDeleted As Boolean = odbe.Row.RowState = DataRowState.Deleted
+			If wasDeleted Then odbe.Row.RejectChanges()
 			' Rows.Find needs a primary key on the table, and itm must name that key column.
 			Dim dr As DataRow = ds.Tables(nameTable).Rows.Find(odbe.Row(itm))
 			For Each rwc As DataColumn In dr.Table.Columns
@@ -224,6 +229,7 @@ Partial Module Module_Main
 			oc.Close()
 			oc.Open()
 			Dim dar As OleDbDataReader = cmd.ExecuteReader()
+			Try
 			If isRcorde Then
 				dar.Read()
 				For Each rwc As DataColumn In dr.Table.Columns
@@ -242,6 +248,7 @@ Partial Module Module_Main
 						dr(rwc.ColumnName) = _dr(rwc.ColumnName)
 					End If
 				Next
+				If wasDeleted Then dr.Delete()
 
 			Else
 				' The record is gone from the database, so the local row is dropped together with
@@ -250,6 +257,10 @@ Partial Module Module_Main
 				dr.AcceptChanges()
 
 			End If
+			Finally
+				dar.Close()
+				oc.Close()
+			End Try
 
 			' Retries the whole save; each further conflict repeats this resolution.
 			update_table(ds, sda, nameTable, itm, r, t, setUs)
@@ -312,14 +323,16 @@ Partial Module Module_Main
 				Next
 
 			Else
+				dar.Close()
+				oc.Close()
 				dr.Delete()
 				dr.AcceptChanges()
 
 			End If
 
-			' The retry always passes False, so it saves every table in ds whatever t was; OleDb
+			' The retry passes t on, so it saves the same tables as the first attempt; OleDb
 			' errors other than conflicts reach the caller from this overload.
-			update_table(ds, sda, nameTable, itm, False)
+			update_table(ds, sda, nameTable, itm, t)
 		End Try
 	End Sub
 	''' <summary>
