@@ -161,7 +161,7 @@ Partial Module Module_Main
                 Call SetPgr(20 + CInt(i * pText))
                 nText = dr("fldNameTypeOutlay")
                 tn = New TreeNode(nText)
-                If iml.Images("fldKodTypeOutlay") Is Nothing Then
+                If iml.Images(CStr(dr("fldKodTypeOutlay"))) Is Nothing Then
                     iml.Images.Add(CStr(dr("fldKodTypeOutlay")), Image.FromStream(New IO.MemoryStream(CType(dr("fldIcoTypeOutlay"), Byte()))))
                 End If
                 tn.SelectedImageKey = CStr(dr("fldKodTypeOutlay"))
@@ -247,7 +247,7 @@ Partial Module Module_Main
                 Call SetPgr(20 + CInt(i * pText))
                 nText = dr("fldNameTypeOutlay")
                 tn = New TreeNode(nText)
-                If iml.Images("fldKodTypeOutlay") Is Nothing Then
+                If iml.Images(CStr(dr("fldKodTypeOutlay"))) Is Nothing Then
                     iml.Images.Add(CStr(dr("fldKodTypeOutlay")), Image.FromStream(New IO.MemoryStream(CType(dr("fldIcoTypeOutlay"), Byte()))))
                 End If
                 tn.SelectedImageKey = CStr(dr("fldKodTypeOutlay"))
