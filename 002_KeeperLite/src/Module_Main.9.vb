@@ -137,9 +137,8 @@ Partial Module Module_Main
         Dim k1 As Integer
         Dim mErr_Excel, mErr_Workbooks, mErr_Example As String
 
-        ' This changes the thread's culture for good: it is never put back, so every later
-        ' formatting and parsing on this thread also runs as en-US.
-        System.Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+        ' The thread's culture is switched to en-US for the export and put back when it ends.
+        Dim oldCulture As CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
 
         mErr_Excel = "Excel не найден."
         mErr_Workbooks = "При заполнении полей произошла ошибка."
@@ -153,6 +152,7 @@ Partial Module Module_Main
 
         r = 0
         Try
+            System.Threading.Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
 
 
             app = CreateObject("Excel.Application")
@@ -252,6 +252,8 @@ Partial Module Module_Main
         Catch err_1
             MsgBox(mErr_Excel, MsgBoxStyle.Critical) ' ошибка
 
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCulture
         End Try
 
     End Sub
