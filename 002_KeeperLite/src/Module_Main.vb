@@ -516,12 +516,13 @@ Partial Module Module_Main
     'Процедура заполнения строки таблицы tmp по id для создания уникального значения поля кода
     Public Sub add_Row(ByRef ds As DataSet, ByRef dr As DataRow, ByVal tbl As String, ByVal n As String)
         ' Two calls in the same second give the same code unless their suffixes differ. When the
-        ' table rejects the row on a unique constraint, column n gets a new code and the add is
-        ' tried again. Only ConstraintException is caught here, so every other error reaches the
+        ' table rejects the row and the code in column n is already taken, column n gets a new code
+        ' and the add is tried again. Only ConstraintException is caught here, so every other error reaches the
         ' caller.
         Try
             ds.Tables(tbl).Rows.Add(dr)
         Catch ex As System.Data.ConstraintException
+            If Not codeTaken(ds.Tables(tbl), dr, n) Then Throw
             add_tmp(dr, n)
             add_Row(ds, dr, tbl, n)
         End Try
@@ -534,10 +535,18 @@ Partial Module Module_Main
         Try
             ds.Tables(tbl).Rows.Add(dr)
         Catch ex As System.Data.ConstraintException
+            If Not codeTaken(ds.Tables(tbl), dr, n) Then Throw
             add_tmp(dr, n)
             add_Row1(ds, dr, tbl, n)
         End Try
     End Sub
+
+    Private Function codeTaken(t As DataTable, dr As DataRow, n As String) As Boolean
+        For Each row As DataRow In t.Rows
+            If row.RowState <> DataRowState.Deleted AndAlso Object.Equals(row(n), dr(n)) Then Return True
+        Next
+        Return False
+    End Function
 
     ''' <summary>
     ''' Every character that has no match in column 0 of arr_Code rows 0 to 36 is turned into "0".
@@ -585,12 +594,12 @@ Partial Module Module_Main
     End Function
 
     ''' <summary>
-    ''' The caption takes one of three shapes. If the month numbers differ, it is "c d1 г. по d2
+    ''' The caption takes one of three shapes. If the month or year numbers differ, it is "c d1 г. по d2
     ''' г.". If d1 is the 1st and d2 is the last day of that month, it is "за &lt;month name&gt;
     ''' &lt;year&gt; г.". Otherwise it is a range when d2 is later than d1, or the single date d2.
     ''' </summary>
     Public Function zag_repo(ByVal d1 As Date, ByVal d2 As Date)
-        If DateAndTime.Month(d1) <> DateAndTime.Month(d2) Then
+        If DateAndTime.Month(d1) <> DateAndTime.Month(d2) Or DateAndTime.Year(d1) <> DateAndTime.Year(d2) Then
             zag_repo = " c " + Format(d1, "dd/MM/yyyy") + " г. по " + Format(d2, "dd/MM/yyyy") + " г."
         Else
             Dim mn As String
@@ -613,14 +622,14 @@ Partial Module Module_Main
     ''' <summary>
     ''' Returns the last day of month mex in year yeax. It takes the first day of the next month,
     ''' wrapping December to January of the next year, and steps back one day. For example, mex = 2
-    ''' in a leap year gives 1 March minus one day, which is 29. The text is parsed by CDate under
-    ''' the current culture.
+    ''' in a leap year gives 1 March minus one day, which is 29. The date is built from its parts,
+    ''' so the current culture does not matter.
     ''' </summary>
     Private Function mm_m(mex As Integer, yeax As Integer)
         Dim day_n As Integer
         Dim mnE As Integer = IIf(mex < 12, mex + 1, 1)
         Dim ynE As Integer = IIf(mex < 12, yeax, yeax + 1)
-        Dim st_m As Date = CDate("01." + Format(mnE, "##") + "." + Format(ynE, "####"))
+        Dim st_m As Date = New Date(ynE, mnE, 1)
         st_m = st_m.AddDays(-1)
         day_n = st_m.Day
         mm_m = day_n
