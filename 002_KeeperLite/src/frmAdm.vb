@@ -34,6 +34,7 @@ Public Class frmAdm
     Dim mySelectedNode3 As TreeNode = Nothing
     Dim mySelectedNode5 As TreeNode = Nothing
     Dim mySelectedNode1 As TreeNode
+    Private keepP As Boolean = False
     Dim s1 As String = "В группе есть пользователи." & Chr(13) & "Удалите сначала их."
     Dim s2 As String = "Внимание ..."
     Dim s3 As String = "Запись будет удалена. Вы уверены?"
@@ -524,6 +525,7 @@ Public Class frmAdm
             tUsName.Enabled = True
             tUsName.Text = ds.Tables("tblUsers").Rows(0)("fldUsName")
             tP.Enabled = True
+            keepP = False
             If Trim(CStr(ds.Tables("tblUsers").Rows(0)("fldP"))) <> "" Then
 
                 Dim des As New Simple3Des("123")
@@ -531,6 +533,7 @@ Public Class frmAdm
                     tP.Text = des.DecryptData(ds.Tables("tblUsers").Rows(0)("fldP"))
                 Catch ex As System.Security.Cryptography.CryptographicException
                     tP.Text = ""
+                    keepP = True
                 End Try
             Else
                 tP.Text = ""
@@ -636,7 +639,7 @@ Public Class frmAdm
                         Else
                             ds.Tables("tblUsers").Rows(0)("fldP") = enString
                         End If
-                    Else
+                    ElseIf Not keepP Then
                         ds.Tables("tblUsers").Rows(0)("fldP") = " "
                     End If
                     update_table(ds, da2, "tblUsers", "fldKodUsers", ds.Tables("tblUsers").Rows(0), True, 1)
@@ -661,8 +664,8 @@ Public Class frmAdm
         Dim n As New TreeNode(dr1("fldGrName"), 0, 0)
 
         n.Tag = dr1("fldKodGr")
-        trv1.SelectedNode = n
         trv1.Nodes.Add(n)
+        trv1.SelectedNode = n
         trv1.Select()
     End Sub 'add_gr
 
@@ -690,7 +693,8 @@ Public Class frmAdm
             If trv1.SelectedNode.Parent IsNot Nothing Then
                 add_users(trv1.SelectedNode.Parent)
             Else
-                add_users(trv1.SelectedNode)
+                Dim g As TreeNode = trv1.SelectedNode
+                add_users(g)
             End If
         End If
     End Sub 'MenuItem2_Click
