@@ -250,7 +250,7 @@ Public Class frmArrivalDemand
                             ' Header fields are copied into every row. The form reads them back
                             ' from the first row only, so all rows of one requisition must carry
                             ' the same values.
-                            row1("fldUser") = user_fio
+                            row1("fldUser") = If(user_fio, "")
                             row1("fldKodForm") = Kod_Form
                             row1("fldN") = txtN.Text
                             row1("fldFirm") = txtFirm.Text
@@ -288,7 +288,7 @@ Public Class frmArrivalDemand
                             row1("fldQ1") = ("1")
                             ' Quantity is 1, so the unit price is also the line total.
                             row1("fldPrice") = (row4("fldPrice"))
-                            row1("fldUser") = user_fio
+                            row1("fldUser") = If(user_fio, "")
                             row1("fldKodForm") = Kod_Form
                             row1("fldN") = txtN.Text
                             row1("fldFirm") = txtFirm.Text
@@ -367,7 +367,7 @@ Public Class frmArrivalDemand
                     ' Re-stamping form code and user keeps each row inside the fldKodForm/fldUser
                     ' filter used to load it.
                     row1("fldKodForm") = Kod_Form
-                    row1("fldUser") = user_fio
+                    row1("fldUser") = If(user_fio, "")
 
                 End If
             Next
