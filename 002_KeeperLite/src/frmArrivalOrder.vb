@@ -243,7 +243,7 @@ Public Class frmArrivalOrder
                                 ' Sum = quantity × price, rounded to 2 places. For example, 3 ×
                                 ' 0.333 = 0.999 gives 1.
                                 r("fldS") = Math.Round(r1("fldQMotion") * r1("fldPrice"), 2)
-                                r("fldUser") = user_fio
+                                r("fldUser") = If(user_fio, "")
                                 r("fldKodForm") = Kod_Form
                                 r("fldDepot") = Me.txtDepot.Text
                                 r("fldSupp") = r1("NameSupp")
@@ -292,7 +292,7 @@ Public Class frmArrivalOrder
                                 r("fldQ") = "1"
                                 r("fldQ1") = "1"
                                 r("fldS") = r3("fldPrice")
-                                r("fldUser") = user_fio
+                                r("fldUser") = If(user_fio, "")
                                 r("fldKodForm") = Kod_Form
                                 r("fldDepot") = Me.txtDepot.Text
                                 r("fldSupp") = r3("fldNameSupplier")
@@ -376,7 +376,7 @@ Public Class frmArrivalOrder
                     r("fldR1") = Me.txtR1.Text
                     r("fldR2") = Me.txtR2.Text
                     r("fldKodForm") = Kod_Form
-                    r("fldUser") = user_fio
+                    r("fldUser") = If(user_fio, "")
                     r("fldSite") = Me.txtSite.Text
                 End If
             Next
