@@ -407,6 +407,10 @@ Partial Public Class frmArrivalOutlay
     End Sub
 
     Private Sub add()
+        If cmbSupp.SelectedIndex < 0 Or cmbEdizm.SelectedIndex < 0 Or cmbPayer.SelectedIndex < 0 Or cmbAdd.SelectedIndex < 0 Then
+            MsgShow(Me, s2, 2, s9)
+            Exit Sub
+        End If
         Try
             ' "tblArrival" is emptied so that it holds only the row being added. A failure to
             ' clear is ignored.
