@@ -145,7 +145,7 @@ Partial Public Class frmArrivalOutlay
                             If TypeOfVersion = "0" Then update_table(ds, sdaSelectOutlay, "tblArrival", "fldKodArrivalOutlay", ds.Tables("tblArrival").Rows(0), True, 1)
 
                             Dim mitem As ListViewItem
-                            For Each mitem In lsv1.SelectedItems
+                            For Each mitem In New ListViewItem() {lsv1.SelectedItems(0)}
                                 ' The sub-item order must match the list's column layout. Column 6
                                 ' holds the remaining quantity.
                                 mitem.SubItems(0).Text = Add_RecDate(txtDate)
@@ -221,8 +221,8 @@ Partial Public Class frmArrivalOutlay
             Dim q As Double
             Dim item As ListViewItem
 
-            For Each item In lsv1.SelectedItems
-                ' The loop leaves n_q holding the quantity column of the last selected item.
+            For Each item In New ListViewItem() {lsv1.SelectedItems(0)}
+                ' The loop leaves n_q holding the quantity column of the first selected item.
                 n_q = item.SubItems(4).Text
             Next
 
