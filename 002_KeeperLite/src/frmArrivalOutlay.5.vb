@@ -97,7 +97,7 @@ Partial Public Class frmArrivalOutlay
                     ' quantity.
                     qy = qq - qy
                     If qy < 0 Then qy = 0
-                    tblCommand("UPDATE tblArrivalOutlay SET fldRest=" + qy.ToString + " WHERE fldKodArrivalOutlay='" _
+                    tblCommand("UPDATE tblArrivalOutlay SET fldRest=" + qy.ToString(System.Globalization.CultureInfo.InvariantCulture) + " WHERE fldKodArrivalOutlay='" _
                             + Replace(CStr(lsv1.SelectedItems(0).Tag), "'", "''") + "' ")
                     For Each itmX In lsv1.SelectedItems
                         ' Column 6 is fldRest in the order filled by refr1, so this keeps the list
