@@ -63,7 +63,7 @@ Partial Public Class frmArrivalOutlay
 
         ' Each bound is written to two parameters, one per half of the union, so both halves
         ' filter on the same range.
-        If cDateA.Checked And StrKodArrivalOutlayF = "xxx" And StrKodOrder = "xxx" And Not PEnableLife Then
+        If cDateA.Checked And StrKodArrivalOutlayF = "xxx" And StrKodOrderF = "xxx" And Not PEnableLife Then
             ' An unchecked picker leaves the lower bound at d_Def.
             If DateA.Checked = False Then
                 sdaOutlay.SelectCommand.Parameters("fldDate").Value = d_Def
@@ -83,7 +83,7 @@ Partial Public Class frmArrivalOutlay
             sdaOutlay.SelectCommand.Parameters("fldDate1").Value = Today.AddDays(1)
             sdaOutlay.SelectCommand.Parameters("fldDate3").Value = Today.AddDays(1)
         End If
-        If cDateLife.Checked And StrKodArrivalOutlayF = "xxx" And StrKodOrder = "xxx" And Not PEnableLife Then
+        If cDateLife.Checked And StrKodArrivalOutlayF = "xxx" And StrKodOrderF = "xxx" And Not PEnableLife Then
             If DateLife.Checked = False Then
                 sdaOutlay.SelectCommand.Parameters("fldDateLife").Value = d_Def
                 sdaOutlay.SelectCommand.Parameters("fldDateLife2").Value = d_Def
@@ -212,7 +212,7 @@ Partial Public Class frmArrivalOutlay
     End Sub
 
     Private Sub Button16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button16.Click
-        If test_int(txtCourseU) = True Then
+        If test_int(txtCourseU) = True AndAlso test_int(txtPrice) = True Then
             ' A zero rate is skipped to avoid dividing by zero.
             If CDbl(txtCourseU.Text) <> 0 Then
                 ' Price divided by rate, rounded to 2 places; e.g. 1500 / 75 gives 20.
