@@ -144,19 +144,22 @@ Partial Public Class frmCfk
         'Now ready to convert to byte
 
         Dim myfile() As Byte
-        ' The buffer holds 1501 bytes (indices 0 to 1500). The saved image must fit in it, and the
-        ' whole buffer, trailing zeros included, is stored in fldIcoGr.
-        ReDim myfile(1500)
+        ' The buffer holds at least 1501 bytes (indices 0 to 1500) and grows to fit the saved image.
+        ' The whole buffer, trailing zeros included, is stored in fldIcoGr.
+        ReDim myfile(Math.Max(1500, CInt(New System.IO.FileInfo(myTempFile).Length) - 1))
 
         'Open Created Temp File to Bytearray
 
         Dim fs As New System.IO.FileStream(myTempFile, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-        fs.Read(myfile, 0, CType(fs.Length, Integer))
-        dr.Item("fldIcoGr") = myfile
+        Try
+            fs.Read(myfile, 0, CType(fs.Length, Integer))
+            dr.Item("fldIcoGr") = myfile
 
-        iml2.Images.Add(Bitmap.FromStream(fs))
-        fs.Close()
-        System.IO.File.Delete(myTempFile)
+            iml2.Images.Add(Bitmap.FromStream(New MemoryStream(myfile)))
+        Finally
+            fs.Close()
+            System.IO.File.Delete(myTempFile)
+        End Try
         tt = New TreeNode(dr.Item("fldNameGr"), iml2.Images.Count - 1, iml2.Images.Count - 1)
 
         tt.Tag = dr.Item("fldKodGr")
@@ -345,8 +348,8 @@ Partial Public Class frmCfk
                 'Now ready to convert to byte
                 Dim fs As New System.IO.FileStream(myTempFile, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
                 Dim myfile() As Byte
-                ' Same 1501-byte limit as in add_gr, so the icon file must not be longer.
-                ReDim myfile(1500)
+                ' Same 1501-byte minimum as in add_gr, grown when the icon file is longer.
+                ReDim myfile(Math.Max(1500, CInt(fs.Length) - 1))
 
                 'Open Created Temp File to Bytearray
                 fs.Read(myfile, 0, CType(fs.Length, Integer))
