@@ -139,7 +139,7 @@ Public Class frmClear
         tblClear("tblDomain", "fldKodDomain", , , True)
         ' Omitting add keeps its default of True, so this table gets a starting row back.
         tblClear("tblSprDop", "fldKodAdd")
-        tblClear("tblSprDepot", "fldKodDepot", , , True)
+        If CheckBox4.Checked = False Then tblClear("tblSprDepot", "fldKodDepot", , , True)
         pgr1.Value = 10
         tblClear("tblHistoryService", "fldKodHistory", , , False)
         tblClear("tblHistoryServicePeople", "fldKodHistoryServicePeople", , , False)
