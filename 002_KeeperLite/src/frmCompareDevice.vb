@@ -931,7 +931,8 @@ Public Class frmCompareDevice
 
 
                         Catch ex As Exception
-
+                            MsgShow(Me, ex.Message, 0, Me.Text)
+                            Exit For
                         End Try
 
                         Dim t1 As New MDev
@@ -1000,7 +1001,7 @@ Public Class frmCompareDevice
                 Do While Not t0 Is Nothing
                     Dim t2 As TreeNode = t0.NextNode
 
-                    If t0.Checked Then
+                    If t0.Checked AndAlso CType(t0, MytreeNode).ttt IsNot Nothing Then
                         t0.Remove()
                     End If
 
