@@ -497,6 +497,7 @@ Public Class frmCompareProg
                     lsv.Tag = dr2("fldKodProg")
                     lsv1.Items.Add(lsv)
                 Catch ex As Exception
+                    MsgBox(nTR.NameProg & vbCr & ex.Message, MsgBoxStyle.Critical, s2)
                 End Try
 
             End If
@@ -585,14 +586,14 @@ Public Class frmCompareProg
             c.Close()
         End If
 
+        SaveLsv(Me, lsv1)
+
         lsv1.Dispose()
         trv1.Dispose()
         trv2.Dispose()
         trv3.Dispose()
 
         iml1.Dispose()
-
-        SaveLsv(Me, lsv1)
 
         Cursor = Cursors.Default
     End Sub
