@@ -381,12 +381,12 @@ Public Class frmDetailsDevice
     Private Sub set_index(ByVal m_s() As String, ByVal kod As String, ByRef cmb As ComboBox)
         If cmb.Items.Count > 0 Then
             Dim i As Integer = 0
-            While m_s(i) IsNot Nothing And i <= m_s.Length - 1
-                i = i + 1
+            While i <= m_s.Length - 1 AndAlso i < cmb.Items.Count AndAlso m_s(i) IsNot Nothing
                 If m_s(i) = kod Then
                     cmb.SelectedIndex = i
                     Exit Sub
                 End If
+                i = i + 1
             End While
             cmb.SelectedIndex = 0
         End If
@@ -575,13 +575,13 @@ Public Class frmDetailsDevice
                 dr("fldKompl") = ckbKompl.Checked
                 dr("fldHistoryMove") = ckbMove.Checked
                 dr("fldRas") = ckbRas.Checked
-                dr("fldKodPlacing") = arrPlacing(cmbPlacing.SelectedIndex)
-                dr("fldKodSupplier") = arrSupp(cmbSupp.SelectedIndex)
-                dr("fldKodPayer") = arrPayer(cmbPayer.SelectedIndex)
-                dr("fldKodState") = arrState(cmbState.SelectedIndex)
-                dr("fldKodAdd") = arrAdd(cmbAdd.SelectedIndex)
-                dr("fldKodDriver") = arrDriver(cmbDriver.SelectedIndex)
-                dr("fldKodLiquidate") = arrLiquidate(cmbLiquidate.SelectedIndex)
+                If cmbPlacing.SelectedIndex >= 0 Then dr("fldKodPlacing") = arrPlacing(cmbPlacing.SelectedIndex)
+                If cmbSupp.SelectedIndex >= 0 Then dr("fldKodSupplier") = arrSupp(cmbSupp.SelectedIndex)
+                If cmbPayer.SelectedIndex >= 0 Then dr("fldKodPayer") = arrPayer(cmbPayer.SelectedIndex)
+                If cmbState.SelectedIndex >= 0 Then dr("fldKodState") = arrState(cmbState.SelectedIndex)
+                If cmbAdd.SelectedIndex >= 0 Then dr("fldKodAdd") = arrAdd(cmbAdd.SelectedIndex)
+                If cmbDriver.SelectedIndex >= 0 Then dr("fldKodDriver") = arrDriver(cmbDriver.SelectedIndex)
+                If cmbLiquidate.SelectedIndex >= 0 Then dr("fldKodLiquidate") = arrLiquidate(cmbLiquidate.SelectedIndex)
                 dr("fldKodType") = txtType.Tag
                 dr("fldKodModel") = txtModel.Tag
                 If TypeOfVersion = "0" Then
