@@ -32,10 +32,10 @@ Partial Public Class frmImport
                 add_text(t.DateSetup, s_Name, dr("fldK"))
             Case s_Tip11
                 Try
-                    ' The dot is turned into a comma before CDbl, which parses with the current
-                    ' culture. If the value does not convert, the Catch leaves Capacity as it was.
-                    s_Name = s_Name.Replace(".", ",")
-                    t.Capacity = CDbl(s_Name)
+                    ' The comma is turned into a dot before parsing with the invariant culture.
+                    ' If the value does not convert, the Catch leaves Capacity as it was.
+                    s_Name = s_Name.Replace(",", ".")
+                    t.Capacity = Double.Parse(s_Name, Globalization.CultureInfo.InvariantCulture)
                 Catch ex As Exception
 
                 End Try
@@ -269,13 +269,22 @@ Partial Public Class frmImport
     Private Sub item_move_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles item_move.Click
         If Not trv.SelectedNode Is Nothing AndAlso _
         Not t_drop Is Nothing AndAlso _
-        Not trv.SelectedNode Is Nothing Then
+        Not IsSelfOrAncestor(t_drop, trv.SelectedNode) Then
+            Dim target As TreeNode = trv.SelectedNode
             ' The node is detached first because a TreeNode can belong to only one collection.
             t_drop.Remove()
-            trv.SelectedNode.Nodes.Add(t_drop)
+            target.Nodes.Add(t_drop)
             t_drop = Nothing
         End If
     End Sub
+
+    Private Function IsSelfOrAncestor(ByVal a As TreeNode, ByVal n As TreeNode) As Boolean
+        While Not n Is Nothing
+            If n Is a Then Return True
+            n = n.Parent
+        End While
+        Return False
+    End Function
 
     Private Sub item_remove_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles item_remove.Click
         If Not trv.SelectedNode Is Nothing Then
