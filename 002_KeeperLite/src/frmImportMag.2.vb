@@ -274,8 +274,8 @@ Partial Public Class frmImportMag
         dr("fldUser") = UsName
         add_Row(ds, dr, "tblImportMag", "fldKodImportMag")
 
-        ' A failed journal write is swallowed. The list item below is still added, with the key
-        ' made by add_tmp.
+        ' When the journal write fails, no list item or device and program rows are added for
+        ' this entry.
         Try
             If TypeOfVersion = "0" Then
                 ' Journal writes from this form instance are serialized on the form itself.
@@ -284,6 +284,7 @@ Partial Public Class frmImportMag
                 End SyncLock
             End If
         Catch ex As Exception
+            Exit Sub
         End Try
 
         Dim li As ListViewItem
@@ -504,14 +505,18 @@ Partial Public Class frmImportMag
         ' is deleted once the bytes are copied.
         Dim t As String = Path.GetTempFileName
         ba_b.Save(t)
-        ' The array holds 1501 bytes (indices 0 to 1500), and the whole array is stored. A smaller
+        ' The array holds at least 1501 bytes (indices 0 to 1500), and the whole array is stored. A smaller
         ' saved image leaves trailing zero bytes in fldIcoTypeI.
         Dim _ico(1500) As Byte
         Dim fs1 As New System.IO.FileStream(t, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-        fs1.Read(_ico, 0, fs1.Length)
-        drI("fldIcoTypeI") = _ico
-        fs1.Close()
-        File.Delete(t)
+        Try
+            If fs1.Length > _ico.Length Then ReDim _ico(CInt(fs1.Length) - 1)
+            fs1.Read(_ico, 0, fs1.Length)
+            drI("fldIcoTypeI") = _ico
+        Finally
+            fs1.Close()
+            File.Delete(t)
+        End Try
         drI("fldNameModelI") = NameModel
         drI("fldSerNomI") = SerNom
         drI("fldNameProgI") = NameProg
