@@ -42,7 +42,11 @@ Partial Public Class frmImportMag
 
         If Cur_Coding = sccc6 Then
 
-            xlsApp = CreateObject("Excel.Application")
+            Try
+                xlsApp = CreateObject("Excel.Application")
+            Catch ex As System.Exception
+                xlsApp = Nothing
+            End Try
 
             If Not (xlsApp Is Nothing) Then
                 xlsApp.Visible = False
@@ -512,7 +516,7 @@ Start_Cikl2:
             Dim n As MytreeNode = CType(trv.Nodes(ij), MytreeNode)
             setup_tree1(n, trv)
             max_kol_node = trv.GetNodeCount(False) - 1
-            ij = ij + 1
+            ij = n.Index + 1
         End While
     End Sub
     ''' <summary>
@@ -530,7 +534,7 @@ Start_Cikl2:
                 tt.Nodes.Add(n)
                 setup_tree1(n, trv)
                 ' Indexes shift after a removal, so the scan starts over.
-                k = 0
+                k = -1
             End If
             max_kol_node = trv.GetNodeCount(False) - 1
             k = k + 1
