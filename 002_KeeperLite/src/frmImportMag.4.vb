@@ -14,8 +14,8 @@ Partial Public Class frmImportMag
         s_Name = ""
         ' With no section name, nothing is parsed and s_Name stays empty.
         If Name_Section = "" Then Exit Sub
-        Try
             For Each dr In ds.Tables("tblImportPar").Rows
+                Try
                 If Not dr("fldPar") Is Nothing Then
                     If Trim(dr("fldPar")) = "" Then Continue For
                     If Trim(dr("fldAdd")) <> "" Then
@@ -34,7 +34,7 @@ Partial Public Class frmImportMag
                             Catch ex As Exception
 
                             End Try
-                            If sss.Trim = "" Then
+                            If i_add >= 0 AndAlso sss.Trim = "" Then
                                 i_add = 0
                             Else
                                 i_add = -1
@@ -140,11 +140,10 @@ Partial Public Class frmImportMag
 
                 End If
 
+                Catch ex As Exception
+
+                End Try
             Next
-
-        Catch ex As Exception
-
-        End Try
 
     End Sub
     ''' <summary>
