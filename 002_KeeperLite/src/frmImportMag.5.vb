@@ -252,6 +252,9 @@ Partial Public Class frmImportMag
                                     daDev3.SelectCommand.CommandText = "select * from tblSprModel where fldNameModel='" & TTT & "' "
                                     daDev3.Fill(ds, "tblSprModel")
                                 End If
+                                If ds.Tables("tblSprModel").Rows.Count > 0 Then
+                                KodModel = ds.Tables("tblSprModel").Rows(0).Item("fldKodModel")
+                                Else
                                 ds.Tables("tblSprModel").Rows.Clear()
                                 dr4 = ds.Tables("tblSprModel").NewRow
                                 add_tmp(dr4, "fldKodModel")
@@ -274,6 +277,7 @@ Partial Public Class frmImportMag
                                 add_Row(ds, dr4, "tblSprModel", "fldKodModel")
                                 If TypeOfVersion = "0" Then update_table(ds, daDev3, "tblSprModel", "fldKodModel", dr4, True, 1)
                                 KodModel = dr4.Item("fldKodModel")
+                                End If
                             End If
                             ' The model is looked up by name alone, whatever its type.
                             ds.Tables("tblSprModel").Rows.Clear()
@@ -389,7 +393,7 @@ Partial Public Class frmImportMag
                             add_Row(ds, dr4, "tblDevice", "fldKodDevice")
                             If TypeOfVersion = "0" Then update_table(ds, daDev4, "tblDevice", "fldKodDevice", dr4, True, 1)
                         Catch ex As Exception
-
+                            t.Checked = False : Continue For
                         End Try
 
                         Dim tt As New MDev
@@ -399,9 +403,9 @@ Partial Public Class frmImportMag
                         Catch ex As Exception : End Try
                         If TypeOfVersion = "0" Then daDev.SelectCommand.CommandText = "select tblSprState.fldR, tblSprState.fldG, tblSprState.fldB, tblSprState.fldColor, tblDevice.fldKodType, tblDevice.fldKodModel, tblDevice.fldRas, tblDevice.fldKompl, tblDevice.fldHistoryMove, tblDevice.fldInvNom, tblDevice.fldSerNom, tblDevice.fldKodDevice1, tblDevice.fldKodDevice, tblSprType.fldNameType, tblSprType.fldIcoType, tblSprModel.fldNameModel from tblDevice, tblSprType, tblSprModel, tblSprState where tblDevice.fldKodType=tblSprType.fldKodType and tblDevice.fldKodModel=tblSprModel.fldKodModel AND tblDevice.fldKodState=tblSprState.fldKodState and tblDevice.fldKodDevice='" & Replace(KodDevice1, "'", "''") & "' " : daDev.Fill(ds, "tblDevice")
 
-                        ' If the saved row cannot be read back, the loop stops and the remaining
-                        ' checked nodes are not saved.
-                        If ds.Tables("tblDevice").Rows.Count > 0 Then dr = ds.Tables("tblDevice").Rows(0) : tt.KodDevice = dr.Item("fldKodDevice") : tt.SetString(dr) Else Exit For
+                        ' If the saved row cannot be read back, the node is unchecked and kept in
+                        ' trv2, and the loop goes on with the next node.
+                        If ds.Tables("tblDevice").Rows.Count > 0 Then dr = ds.Tables("tblDevice").Rows(0) : tt.KodDevice = dr.Item("fldKodDevice") : tt.SetString(dr) Else t.Checked = False : Continue For
                         ' One image is appended to iml for each saved device, and the new node
                         ' uses that last index.
                         iml.Images.Add(ImgProg.Images(t.ImageIndex))
