@@ -435,7 +435,7 @@ Partial Public Class frmImportMag
                     itm.Tag = drNewD("fldKodProg")
                     lsv1.Items.Add(itm)
                 Catch ex As Exception
-
+                    tt.Checked = False
                 End Try
 
             End If
