@@ -177,8 +177,8 @@ Partial Public Class frmImportMag
 
     Private Sub frmImportMag_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Cursor = Cursors.WaitCursor
-        lsv1.Dispose()
         SaveLsv(Me, lsv1)
+        lsv1.Dispose()
         If c.State = ConnectionState.Open Then
             c.Close()
         End If
