@@ -114,7 +114,7 @@ Partial Public Class frmLine
                             ' instead.
                             If System.IO.File.Exists(UserXLT_Dir & "\" & Name_Xlt.Trim) = False Then Name_Xlt = Name_Xlt.Replace(".xlt", ".ots")
                             ababa = FileNameToURL(UserXLT_Dir & "\" & Name_Xlt.Trim)
-                            vv(0) = MakePropertyValue("As Template", True)
+                            vv(0) = MakePropertyValue("AsTemplate", True)
                             ' The Calc document loads hidden and its window is shown only after
                             ' filling.
                             vv(1) = MakePropertyValue("Hidden", True)
@@ -126,7 +126,7 @@ Partial Public Class frmLine
                         Else
                             If System.IO.File.Exists(XLT_Dir & "\" & Name_Xlt.Trim) = False Then Name_Xlt = Name_Xlt.Replace(".xlt", ".ots")
                             ababa = FileNameToURL(XLT_Dir & "\" & Name_Xlt.Trim)
-                            vv(0) = MakePropertyValue("As Template", True)
+                            vv(0) = MakePropertyValue("AsTemplate", True)
                             vv(1) = MakePropertyValue("Hidden", True)
                             sst = xcp.loadComponentFromUrl(ababa, "_blank", 0, vv)
                         End If
@@ -301,7 +301,7 @@ Partial Public Class frmLine
 
                         worker.ReportProgress(10)
 
-                        If Start <> 0 And fin1 <> 0 Then
+                        If Found = True Then
 
                             Dim Quantity As Integer
 
@@ -380,6 +380,7 @@ Partial Public Class frmLine
 
                                 If Worker1.CancellationPending = True Then
                                     e.Cancel = True
+                                    Exit For
                                 End If
 
                             Next
