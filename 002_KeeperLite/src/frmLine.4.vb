@@ -466,7 +466,7 @@ Partial Public Class frmLine
                         Loop  'Обхващане на цял Excel
                         worker.ReportProgress(10)
                         '{{Главна таблица}}
-                        If (i_z1 <> 0) And (In_a1 <> 0) Then 'Ако има съвпадение за секция на главната таблица, тогава..
+                        If flg_i Then 'Ако има съвпадение за секция на главната таблица, тогава..
 
                             ' TabVert is the block height minus one. Example: column names
                             ' found on rows 5 to 7 give TabVert = 2. After each record, three
@@ -533,6 +533,22 @@ Partial Public Class frmLine
                                 ' the next record is written.
                                 i_z1 = i_z1 + TabVert + 1 'Пренареждане за нов ред като се отсрани кода, че процедерира само за първоя цикъл
                                 In_a1 = In_a1 + TabVert + 1 'Пренареждане за нов ред като се отсрани кода, че процедерира само за първоя цикъл
+                                If (N_Table2 <> "") And (i_z2 >= i_z1) Then
+                                    i_z2 = i_z2 + TabVert + 1
+                                    In_a2 = In_a2 + TabVert + 1
+                                End If
+                                If (N_Table3 <> "") And (i_z3 >= i_z1) Then
+                                    i_z3 = i_z3 + TabVert + 1
+                                    In_a3 = In_a3 + TabVert + 1
+                                End If
+                                If (N_Table4 <> "") And (i_z4 >= i_z1) Then
+                                    i_z4 = i_z4 + TabVert + 1
+                                    In_a4 = In_a4 + TabVert + 1
+                                End If
+                                If (N_Table5 <> "") And (i_z5 >= i_z1) Then
+                                    i_z5 = i_z5 + TabVert + 1
+                                    In_a5 = In_a5 + TabVert + 1
+                                End If
                             Next
                         End If
                         worker.ReportProgress(28)
@@ -872,7 +888,7 @@ Partial Public Class frmLine
 
                         ' Success depends only on the master section having been found.
                         ' Otherwise NoudalXlStr is shown and progress stops below 100.
-                        If (i_z1 <> 0) And (In_a1 <> 0) Then
+                        If flg_i Then
                             worker.ReportProgress(100)
                             If ToExcel Then
                                 Try
@@ -917,7 +933,9 @@ Partial Public Class frmLine
                 Else
                     ' The Calc document was loaded hidden, so its window is shown here before
                     ' the references are dropped.
-                    oDoc2.getCurrentController().getFrame().getContainerWindow().setVisible(True)
+                    If Not oDoc2 Is Nothing Then
+                        oDoc2.getCurrentController().getFrame().getContainerWindow().setVisible(True)
+                    End If
                     EOsheet = Nothing
                     oDoc2 = Nothing
                     oDesktop = Nothing
