@@ -193,6 +193,7 @@ Partial Public Class frmLine
                                 End If
                                 If worker.CancellationPending Then
                                     e.Cancel = True
+                                    Exit Do
                                 End If
                             Loop  ' i = 0 To m_I1
                         Catch er As Exception
@@ -212,7 +213,7 @@ Partial Public Class frmLine
                     System.GC.Collect()
                 Else
                     ' Only the frame is shown, and the document stays open for the user.
-                    Doc.getCurrentController.getFrame.getContainerWindow.setVisible(True)
+                    If Not (Doc Is Nothing) Then Doc.getCurrentController.getFrame.getContainerWindow.setVisible(True)
                     oSheet = Nothing
                     oDocument = Nothing
                     Doc = Nothing
