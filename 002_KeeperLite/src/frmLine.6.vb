@@ -139,10 +139,10 @@ Partial Public Class frmLine
                             End If
 
                             StrURL = FileNameToURL(UserXLT_Dir + "\" + Name_Xlt.Trim)
-                            ' As Template opens an untitled copy and leaves the template file
+                            ' AsTemplate opens an untitled copy and leaves the template file
                             ' unchanged. Hidden keeps the window invisible until it is shown at
                             ' the end.
-                            Args(0) = MakePropertyValue("As Template", True)
+                            Args(0) = MakePropertyValue("AsTemplate", True)
                             Args(1) = MakePropertyValue("Hidden", True)
                             BuDoc = StarDesktop.loadComponentFromUrl(StrURL, "_blank", 0, Args)
                         End If
@@ -156,7 +156,7 @@ Partial Public Class frmLine
                             End If
 
                             StrURL = FileNameToURL(XLT_Dir + "\" + Name_Xlt.Trim)
-                            Args(0) = MakePropertyValue("As Template", True)
+                            Args(0) = MakePropertyValue("AsTemplate", True)
                             Args(1) = MakePropertyValue("Hidden", True)
                             BuDoc = StarDesktop.loadComponentFromUrl(StrURL, "_blank", 0, Args)
                         End If
@@ -623,7 +623,7 @@ Partial Public Class frmLine
                                         If nsta = NStrF Then
                                             nsta = NStrF_crit + NStarF + 1
                                         Else
-                                            nsta = NStrF_crit + NStarF
+                                            nsta = NStrF_crit + 1
                                         End If
                                         NStrF = nsta + NStarF
 
@@ -712,6 +712,7 @@ Partial Public Class frmLine
                                 End If
                                 If worker.CancellationPending Then
                                     e.Cancel = True
+                                    Exit For
                                 End If
                             Next ihh
 
