@@ -121,7 +121,7 @@ Partial Public Class frmLine
                             url = FileNameToURL(UserXLT_Dir & "\" & Name_Xlt.Trim())
                             ' The template is opened as a new untitled document, hidden until the
                             ' data is written. It is made visible at the end.
-                            Valori_NTable2(0) = MakePropertyValue("As Template", True)
+                            Valori_NTable2(0) = MakePropertyValue("AsTemplate", True)
                             Valori_NTable2(1) = MakePropertyValue("Hidden", True)
                             xComponent = xDesktop.loadComponentFromUrl(url, "_blank", 0, Valori_NTable2)
                         End If
@@ -134,7 +134,7 @@ Partial Public Class frmLine
                                 Name_Xlt = Name_Xlt.Replace(".xlt", ".ots")
                             End If
                             url = FileNameToURL(XLT_Dir & "\" & Name_Xlt.Trim())
-                            Valori_NTable2(0) = MakePropertyValue("As Template", True)
+                            Valori_NTable2(0) = MakePropertyValue("AsTemplate", True)
                             Valori_NTable2(1) = MakePropertyValue("Hidden", True)
                             xComponent = xDesktop.loadComponentFromUrl(url, "_blank", 0, Valori_NTable2)
                         End If
@@ -231,6 +231,7 @@ Partial Public Class frmLine
 
                                 If worker.CancellationPending Then
                                     e.Cancel = True
+                                    Exit For
                                 End If
                             Next
 
@@ -246,6 +247,7 @@ Partial Public Class frmLine
                             End If
 
                         Catch ex As Exception
+                            MsgBox(ex.Message, MsgBoxStyle.Critical)
                         End Try
                     Catch ex As Exception
                         ' This message is shown when the named sheet cannot be selected.
@@ -268,7 +270,9 @@ Partial Public Class frmLine
                     GC.Collect()
 
                 Else
-                    xComponent.getCurrentController.getFrame.getContainerWindow.setVisible(True)
+                    If Not xComponent Is Nothing Then
+                        xComponent.getCurrentController.getFrame.getContainerWindow.setVisible(True)
+                    End If
                     xSheet = Nothing
                     xComponent = Nothing
                     xDesktop = Nothing
