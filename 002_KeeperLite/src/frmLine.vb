@@ -74,6 +74,10 @@ Partial Public Class frmLine
 
     Private CurrentPicture As Integer = 0
 
+    Private PrevIcon As IntPtr = IntPtr.Zero
+
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     Dim ps8 As String = "Excel не найден."
     Dim ps9 As String = "При заполнении полей произошла ошибка."
     ''' <summary>
@@ -121,10 +125,13 @@ Partial Public Class frmLine
             CurrentPicture = 0
         End If
         ' The image is copied into a Bitmap because GetHicon is a Bitmap method.
-        Dim MyBitmap As New Bitmap(iml1.Images.Item(CurrentPicture))
-        hIcon = MyBitmap.GetHicon
+        Using Img As Image = iml1.Images.Item(CurrentPicture), MyBitmap As New Bitmap(Img)
+            hIcon = MyBitmap.GetHicon
+        End Using
         Dim TempIcon As Icon = Icon.FromHandle(hIcon)
         Me.Icon = TempIcon
+        If PrevIcon <> IntPtr.Zero AndAlso Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(PrevIcon)
+        PrevIcon = hIcon
         '--------------------------------------------------------
     End Sub
 
