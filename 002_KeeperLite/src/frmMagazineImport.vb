@@ -460,6 +460,7 @@ Public Class frmMagazineImport
             If c_o.Connection.State = ConnectionState.Closed Then
                 c_o.Connection.Open()
             End If
+            Try
             c_o.ExecuteNonQuery()
 
             If TypeOfVersion = "0" Then
@@ -471,6 +472,10 @@ Public Class frmMagazineImport
                 c_o.Connection.Open()
             End If
             c_o.ExecuteNonQuery()
+            Finally
+                c_o.Connection.Dispose()
+                c_o.Dispose()
+            End Try
             ' The list was built with the same range and filter, so every listed entry is among
             ' the deleted ones.
             lsv1.Hide()
