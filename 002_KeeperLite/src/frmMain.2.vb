@@ -522,7 +522,7 @@ Partial Public Class frmMain
                     node.SelectedImageIndex = 2
                     node.Expand()
                 End If
-                If node.ImageIndex = 0 Then
+                If node.ImageIndex = 0 AndAlso node.Tag IsNot Nothing Then
                     InstrFile = CStr(node.Tag)
                     Dim F_frmHTML As New frmHTML()
                     F_frmHTML.Show(CType(Me, IWin32Window))
