@@ -17,6 +17,7 @@ Partial Public Class frmMain
         Dim arrZag(300, 4) As String
         Dim Kodm, cstat As Integer
         Dim xx As Boolean = False
+        Dim loaded As Boolean = False
         Dim newculture As System.Globalization.CultureInfo = Nothing
 
         ' The current culture is saved only for Excel, since only the Excel retry path changes it.
@@ -82,6 +83,8 @@ Partial Public Class frmMain
                                     MsgBox(ex.Message)
                                     MsgBox(templateNotFound, MsgBoxStyle.Critical)
                                 End Try
+                            Else
+                                Throw
                             End If
                         End Try
                         Try
@@ -194,6 +197,7 @@ Partial Public Class frmMain
                                 Else
                                     fill_SQTX3(arrZag, cstat, 12, xSheet, sqlFields)
                                 End If
+                                loaded = True
                                 Cursor = Cursors.Default
 
                                 ' Excel is quit whole, while for OpenOffice only the loaded
@@ -219,6 +223,19 @@ Partial Public Class frmMain
                     Catch ex As Exception
                         MsgBox(ex.Message)
                         MsgBox(templateNotFound, MsgBoxStyle.Critical)
+                    Finally
+                        ' Excel or the loaded document is closed here when the work above stopped early.
+                        Try
+                            If ToExcel Then
+                                If Not oManager Is Nothing Then oManager.quit()
+                            ElseIf Not theDoc Is Nothing Then
+                                theDoc.Close(True)
+                            End If
+                        Catch
+                        End Try
+                        xSheet = Nothing
+                        theDoc = Nothing
+                        oManager = Nothing
                     End Try
                 Else
                     MsgBox(excelNotFound, MsgBoxStyle.Critical)
@@ -234,9 +251,9 @@ Partial Public Class frmMain
             End If
         End If
         Cursor = Cursors.Default
+        If Not loaded Then Exit Sub
 
-        ' These run even when the template failed to open or read. In that case the dialog gets
-        ' empty query parts and Kodm 0.
+        ' These run only when the template was opened and read.
         PSQFrom = sqlFrom
         PSQInner = sqlInner
         PSQFields = sqlFields
