@@ -11,8 +11,8 @@ Partial Public Class frmMain
         If ToExcel Then
             Column = 1
             ' Stops at the first column whose table code is empty.
-            While ex.ActiveSheet.Cells(StartCode, Column).value <> ""
-                If ex.ActiveSheet.Cells(StartCode + 3, Column).value <> "" Then
+            While CStr(ex.ActiveSheet.Cells(StartCode, Column).value) <> ""
+                If CStr(ex.ActiveSheet.Cells(StartCode + 3, Column).value) <> "" Then
                     ' The first entry gets a leading space and later ones a comma, e.g. " a.x,
                     ' b.y".
                     SQ = SQ + IIf(SQ.Length = 0, " ", ", ") + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, Column).value, 0) + "." + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, Column).value, ex.ActiveSheet.Cells(StartCode + 1, Column).value)
