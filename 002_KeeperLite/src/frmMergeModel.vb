@@ -282,7 +282,7 @@ Public Class frmMergeModel
         End If
     End Sub
     Private Sub trv1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles trv1.AfterSelect
-        If trv1.SelectedNode IsNot Nothing Then
+        If trv1.SelectedNode IsNot Nothing AndAlso lsv1.SelectedItems.Count > 0 Then
             Dim drSel As DataRow
             ' Both codes are compared as text. The first matching row fills the edit fields.
             Dim Rows() As DataRow = ds.Tables("tblSprModel").Select("fldKodType = '" + lsv1.SelectedItems(0).Tag + "' and fldKodModel='" + trv1.SelectedNode.Tag + "' ", "fldNameModel", DataViewRowState.CurrentRows)
@@ -427,11 +427,11 @@ Public Class frmMergeModel
         If c.State = ConnectionState.Open Then
             c.Close()
         End If
+        SaveLsv(Me, lsv1)
         lsv1.Dispose()
         trv1.Dispose()
         iml1.Dispose()
         iml2.Dispose()
-        SaveLsv(Me, lsv1)
         ds.Dispose()
         Me.Cursor = Cursors.Default
     End Sub
