@@ -423,10 +423,10 @@ Public Class frmModel
         Cursor = Cursors.WaitCursor
         ' The connection is closed only if it is still open.
         If c.State = ConnectionState.Open Then c.Close()
+        SaveLsv(Me, lsv1)
         lsv1.Dispose()
         ds.Dispose()
         iml1.Dispose()
-        SaveLsv(Me, lsv1)
         Cursor = Cursors.Default
     End Sub
 
