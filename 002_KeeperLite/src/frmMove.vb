@@ -136,10 +136,12 @@ Public Class frmMove
         Me.Refresh()
         Call testQQ()
         If testPp() = False Then Exit Sub
+        If testQValid() = False Then Exit Sub
         ' "xxx" as the movement code means a new movement with no stored record to read the
         ' current target from.
         If strKodMotionF <> "xxx" Then
             Call test_rec("tblMotionOutlay")
+            If ds.Tables("tblMotionOutlay").Rows.Count <= 0 Then Exit Sub
             If ds.Tables("tblMotionOutlay").Rows(0).Item("fldKodPeople") <> "xxx" Then
                 strKodPeople = CStr(ds.Tables("tblMotionOutlay").Rows(0).Item("fldKodPeople"))
             End If
@@ -189,9 +191,11 @@ Public Class frmMove
                     MsgShow(Me, s7 + ds.Tables("tblMotion").Rows(0).Item("fldOperator") + "  ", 2, s8)
                     enable_Move = False
                     Me.Close()
+                    Exit Sub
                 End If
             Else
                 test_rec("tblMotion")
+                Exit Sub
             End If
         Else '......................................новая запись
             add(sPeople, sPlace, sDepot, sDevice)
@@ -261,8 +265,10 @@ Public Class frmMove
         Me.Refresh()
         Call testQQ()
         If testPp() = False Then Exit Sub
+        If testQValid() = False Then Exit Sub
         If strKodMotionF <> "xxx" Then
             Call test_rec("tblMotionOutlay")
+            If ds.Tables("tblMotionOutlay").Rows.Count <= 0 Then Exit Sub
             If ds.Tables("tblMotionOutlay").Rows(0).Item("fldKodPlace") <> "xxx" Then
                 strKodPlace = CStr(ds.Tables("tblMotionOutlay").Rows(0).Item("fldKodPlace"))
             End If
@@ -285,8 +291,10 @@ Public Class frmMove
         Me.Refresh()
         Call testQQ()
         If testPp() = False Then Exit Sub
+        If testQValid() = False Then Exit Sub
         If strKodMotionF <> "xxx" Then
             Call test_rec("tblMotionOutlay")
+            If ds.Tables("tblMotionOutlay").Rows.Count <= 0 Then Exit Sub
             If ds.Tables("tblMotionOutlay").Rows(0).Item("fldKodDepot") <> "xxx" Then
                 strKodDepot = CStr(ds.Tables("tblMotionOutlay").Rows(0).Item("fldKodDepot"))
             End If
@@ -344,6 +352,12 @@ Public Class frmMove
         Return True
     End Function
 
+    Private Function testQValid() As Boolean
+        If Not IsNumeric(txtQ.Text) Then Return False
+        Dim q As Double = CDbl(txtQ.Text)
+        Return q > 0 AndAlso q <= showQF
+    End Function
+
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ShowSprX("tblSprStateOutlay", "fldKodStateOutlay", "fldNameState", Me, cmbState, arrState)
     End Sub
@@ -381,8 +395,10 @@ Public Class frmMove
         Me.Refresh()
         Call testQQ()
         If testPp() = False Then Exit Sub
+        If testQValid() = False Then Exit Sub
         If strKodMotionF <> "xxx" Then '.....if fldKodMotion=xxx то это добавление...else....изменение...
             Call test_rec("tblMotionOutlay")
+            If ds.Tables("tblMotionOutlay").Rows.Count <= 0 Then Exit Sub
             If ds.Tables("tblMotionOutlay").Rows(0).Item("fldKodDevice") <> "xxx" Then
                 strKodDevice = CStr(ds.Tables("tblMotionOutlay").Rows(0).Item("fldKodDevice"))
             End If
