@@ -379,11 +379,11 @@ Public Class frmQuery
 
         If c.State = ConnectionState.Open Then c.Close()
 
+        SaveLsv(Me, lsv1)
+
         lsv1.Dispose()
         ds.Dispose()
         iml1.Dispose()
-
-        SaveLsv(Me, lsv1)
 
         Me.Cursor = Cursors.Default
     End Sub
