@@ -186,6 +186,9 @@ Partial Public Class frmReports
         cloned.Dialog = tn.Dialog
         cloned.KodField = tn.KodField
         cloned.Formula = tn.Formula
+        cloned.MultiSelect = tn.MultiSelect
+        cloned.VList = tn.VList
+        cloned.Zag = tn.Zag
         ' Insert before Remove, while the indices still match the original list. With the selected
         ' node at 2 and the next at 3, the clone goes in at 4 and lands at 3 once the original at
         ' 2 is removed.
@@ -212,6 +215,9 @@ Partial Public Class frmReports
         cloned.Dialog = tn.Dialog
         cloned.KodField = tn.KodField
         cloned.Formula = tn.Formula
+        cloned.MultiSelect = tn.MultiSelect
+        cloned.VList = tn.VList
+        cloned.Zag = tn.Zag
 
         ' With the selected node at 2 and the previous at 1, the clone goes in at 1 and the
         ' original shifts to 3 and is removed. That leaves the clone at 1 and the old previous
