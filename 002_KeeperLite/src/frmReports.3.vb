@@ -273,12 +273,14 @@ Partial Public Class frmReports
 
     Private Sub fill_trv(ByRef t As TNode, ByVal KodMainTableX As Integer)
         Dim i, j As Integer
+        Dim linked As Boolean
 
         i = 0
         Do While Arr_TableInfo(i, 0) <> ""
             ' Only tables directly linked to the main table are listed; add_t does not recurse, so
             ' trv1 is one table level deep with fields under it.
             If i <> KodMainTableX Then
+                linked = False
                 j = 2
                 Do While Arr_TableInfo(KodMainTableX, j) <> ""
                     ' A table counts as linked when its column-1 field name appears in the main
@@ -286,12 +288,13 @@ Partial Public Class frmReports
                     ' appears in its fields from column 2 on.
                     If Arr_TableInfo(i, 1) = Arr_TableInfo(KodMainTableX, j) Then
                         add_t(t, i, KodMainTableX)
+                        linked = True
                         Exit Do
                     End If
                     j += 1
                 Loop
                 j = 2
-                Do While Arr_TableInfo(i, j) <> ""
+                Do While Not linked AndAlso Arr_TableInfo(i, j) <> ""
                     If Arr_TableInfo(i, j) = Arr_TableInfo(KodMainTableX, 1) Then
                         add_t(t, i, KodMainTableX)
                         Exit Do
