@@ -53,9 +53,9 @@ Partial Public Class frmReports
                         ' CountInner.
                         fill_Inner(TNode1, sInner, sFields, TNode1.Tag, trv1, sFrom)
                     Else
-                        ' A field whose table.field text already appears in sFields is not added
+                        ' A field whose alias already appears in sFields is not added
                         ' again.
-                        If sFields.IndexOf(Arr_TableInfo(TNode1.Tag, 0) & "." & Arr_TableInfo(TNode1.Tag, CInt(TNode1.KodField))) < 0 Then
+                        If (sFields & ",").IndexOf(" As " & Arr_TableInfo(TNode1.Tag, 0) & "_" & Arr_TableInfo(TNode1.Tag, CInt(TNode1.KodField)) & ",") < 0 Then
                             ' Formula "SUM" on Orders.Qty gives " SUM(Orders.Qty) As Orders_Qty".
                             ' The first item is preceded by a space and later items by ", ".
                             sFields = sFields & IIf(sFields.Trim.Length = 0, " ", ", ") & _
@@ -93,7 +93,7 @@ Partial Public Class frmReports
                             End If
                             fill_Inner(TNode1, sInner, sFields, TNode1.Tag, trv1, sFrom)
                         Else
-                            If sFields.IndexOf(Arr_TableInfo(TNode1.Tag, 0) & "." & Arr_TableInfo(TNode1.Tag, CInt(TNode1.KodField))) < 0 Then
+                            If (sFields & ",").IndexOf(" As " & Arr_TableInfo(TNode1.Tag, 0) & "_" & Arr_TableInfo(TNode1.Tag, CInt(TNode1.KodField)) & ",") < 0 Then
                                 sFields = sFields & IIf(sFields.Trim.Length = 0, " ", ", ") & _
                                 IIf(TNode1.Formula <> "", TNode1.Formula & "(", "") & Arr_TableInfo(TNode1.Tag, 0) & "." & Arr_TableInfo(TNode1.Tag, CInt(TNode1.KodField)) & _
                                 IIf(TNode1.Formula <> "", ")", "") & " As " & Arr_TableInfo(TNode1.Tag, 0) & "_" & Arr_TableInfo(TNode1.Tag, CInt(TNode1.KodField))
@@ -115,9 +115,10 @@ Partial Public Class frmReports
     Private Sub add_from1(ByRef tt As TNode, ByRef sFrom As String, ByVal s As String)
         Dim ff As String = ""
         If s <> "" Then
-            ' Every name is stored with a trailing space, so the lookup is for "name ". Two tables
+            ' Every name is stored with a trailing space and follows a space or the start, so the
+            ' lookup is for " name ". Two tables
             ' give "Orders , Items ". An empty name is skipped.
-            ff = IIf(sFrom.IndexOf(s & " ") < 0, s, "")
+            ff = IIf((" " & sFrom).IndexOf(" " & s & " ") < 0, s, "")
             If ff <> "" Then sFrom = sFrom & IIf(sFrom.Trim <> "", ", ", "") & ff & " "
         End If
     End Sub
