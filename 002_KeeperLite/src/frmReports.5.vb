@@ -155,10 +155,8 @@ a1:
                                     args(0) = MakePropertyValue("Hidden", True)
                                     oWorkbook = oDesktop.loadComponentFromUrl(sUrl, "_blank", 0, args)
                                 End If
-                                ' The old user file is deleted after the base template is opened.
-                                ' The rebuilt workbook is then saved under the same name in the
-                                ' Show_Sheet_List branch below.
-                                File.Delete(user_file_name)
+                                ' The old user file is deleted in the Show_Sheet_List save branch
+                                ' below, just before the rebuilt workbook is saved under the same name.
                                 '--------------------------------------------------------------------
                             Else
                                 '--------------------------------------------------------------------
@@ -337,6 +335,7 @@ a1:
                                     ' the "\" rule takes that path as it stands.
                                     tNameFile.Text = user_file_name
                                 ElseIf Show_Sheet_List Then
+                                    File.Delete(user_file_name)
                                     If ToExcel Then
                                         oExcel.activeworkbook.saveas(user_file_name)
                                     Else
@@ -358,8 +357,8 @@ a1:
 
                                 End If
 
-                                ' The Excel instance is quit and the Calc document is closed here,
-                                ' only after a successful save.
+                                ' The Excel instance is quit and the Calc document is closed here
+                                ' after a successful save; after an error they are closed at the end.
                                 If ToExcel Then
                                     oExcel.quit()
                                     oExcel = Nothing
@@ -390,6 +389,18 @@ a1:
             Catch ex As Exception
                 MsgBox(mensaje1, MsgBoxStyle.Critical)
             End Try
+            If oExcel IsNot Nothing Then
+                Try
+                    If ToExcel Then
+                        oExcel.quit()
+                    ElseIf oWorkbook IsNot Nothing Then
+                        oWorkbook.Close(True)
+                    End If
+                Catch
+                End Try
+                oWorkbook = Nothing
+                oExcel = Nothing
+            End If
             ' The culture is restored only if the Excel fallback changed it.
             If otro_sw Then Thread.CurrentThread.CurrentCulture = saveCulture
         End If
