@@ -89,6 +89,8 @@ Partial Public Class frmReports
                                     MsgBox(ex1.Message)
                                     MsgBox(s1, MsgBoxStyle.Critical)
                                 End Try
+                            Else
+                                Throw
                             End If
                         End Try
                         '»щем страницу
@@ -272,9 +274,11 @@ Partial Public Class frmReports
 
                             Catch ex As Exception
                                 MsgBox(ex.Message)
+                                CloseTemplateApp(Application, oDocument)
                             End Try
                         Catch ex As Exception
                             MsgBox(ex.Message)
+                            CloseTemplateApp(Application, oDocument)
                         End Try
                     Catch ex As Exception
                         MsgBox(s, MsgBoxStyle.Critical)
@@ -291,6 +295,18 @@ Partial Public Class frmReports
             If SaveCircleOfThread Then Thread.CurrentThread.CurrentCulture = CultInfo
         End If
         Cursor = Cursors.Default
+    End Sub
+
+    Private Sub CloseTemplateApp(ByVal oApp As Object, ByVal oDoc As Object)
+        Try
+            If ToExcel Then
+                oApp.DisplayAlerts = False
+                oApp.Quit()
+            ElseIf oDoc IsNot Nothing Then
+                oDoc.Close(True)
+            End If
+        Catch
+        End Try
     End Sub
 
 End Class
