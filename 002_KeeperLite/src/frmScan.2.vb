@@ -253,7 +253,7 @@ Partial Public Class frmScan
         Dim valBool As Boolean
         Dim valAnge As Integer
         value14 = GetSetting(MyName, MySection, name5, "")
-        If value14 <> " then" Then
+        If value14 <> "" Then
             Try
                 valBool = CType(value14, Boolean)
 
@@ -506,8 +506,8 @@ Partial Public Class frmScan
                     Next
 
                 Next
-            Catch ex As Exception
-
+            Catch ex As Exception When Not TypeOf ex Is Threading.ThreadAbortException
+                MsgBox(ex.Message)
             End Try
 
         Else
@@ -573,8 +573,8 @@ Partial Public Class frmScan
 
                         While IP1 <= IP5
                             While (IP2 <= IP6) Or IIf(IP1 < IP5, IP2 <= 255, False)
-                                While (IP3 <= IP7) Or IIf(IP2 < IP6, IP3 <= 255, False)
-                                    While (IP4 <= IP8) Or IIf(IP3 < IP7, IP4 <= 255, False)
+                                While (IP3 <= IP7) Or IIf(IP1 * 256 + IP2 < IP5 * 256 + IP6, IP3 <= 255, False)
+                                    While (IP4 <= IP8) Or IIf(IP1 * 65536 + IP2 * 256 + IP3 < IP5 * 65536 + IP6 * 256 + IP7, IP4 <= 255, False)
                                         iComp = iComp + 1
                                         i_Comp = i_Comp + 1
 
@@ -586,17 +586,17 @@ Partial Public Class frmScan
                                         End SyncLock
 
                                         IP4 = IP4 + 1
-                                        ' Carry into the next octet: when IP4 passes 255 and IP3
-                                        ' has not reached its end, IP4 restarts at 0 and the outer
-                                        ' loop advances IP3. On the last IP3 the loop instead
-                                        ' stops once IP4 passes IP8.
-                                        If (IP4 > 255) And (IP3 < IP7) Then
+                                        ' Carry into the next octet: when IP4 passes 255 and the
+                                        ' first three octets have not reached the end's, IP4 restarts
+                                        ' at 0 and the outer loop advances IP3. On the last of them
+                                        ' the loop instead stops once IP4 passes IP8.
+                                        If (IP4 > 255) And (IP1 * 65536 + IP2 * 256 + IP3 < IP5 * 65536 + IP6 * 256 + IP7) Then
                                             IP4 = 0
                                             Exit While
                                         End If
                                     End While
                                     IP3 = IP3 + 1
-                                    If (IP3 > 255) And (IP2 < IP6) Then
+                                    If (IP3 > 255) And (IP1 * 256 + IP2 < IP5 * 256 + IP6) Then
                                         IP3 = 0
                                         Exit While
                                     End If
