@@ -497,10 +497,10 @@ Partial Public Class frmScan
                 For Each e In c
                     p = e.Properties
 
-                    ' The match is an exact, case-sensitive string comparison, so each GUID passed
-                    ' in must be written exactly as ClassGuid reports it. An instance with no
+                    ' The match is an ordinal string comparison that ignores case, so a GUID passed
+                    ' in matches whatever case ClassGuid reports it in. An instance with no
                     ' ClassGuid never matches a nonempty Name.
-                    If CStr(p("ClassGuid").Value) = Name Then
+                    If String.Equals(CStr(p("ClassGuid").Value), Name, StringComparison.OrdinalIgnoreCase) Then
 
                         If a = False Then
                             zag(n)
