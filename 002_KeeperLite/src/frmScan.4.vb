@@ -154,7 +154,7 @@ Partial Public Class frmScan
 						Sw.WriteLine(tmp1 + add_S + c3(tmp1).Value.ToString)
 						'-----------------------------------
 						tmp1 = "DHCPServer"
-						Sw.WriteLine(tmp1 + add_S + c3(tmp1).Value.ToString)
+						If c3(tmp1).Value IsNot Nothing Then Sw.WriteLine(tmp1 + add_S + c3(tmp1).Value.ToString)
 						'-----------------------------------
 						tmp1 = "DNSHostName"
 						Sw.WriteLine(tmp1 + add_S + c3(tmp1).Value.ToString)
