@@ -32,10 +32,9 @@ Partial Public Class frmScan
                 aa = False
                 For j = 0 To m
                     If arr(j, 1) <> "" Then
-                        ' Each value stops at the first equal entry, even one already matched. So
-                        ' two equal values in column 0 both match the same row, and a second equal
-                        ' value in column 1 stays "False" and is reported as removed.
-                        If arr(i, 0) = arr(j, 1) Then
+                        ' Each value stops at the first equal entry not yet matched. So two equal
+                        ' values in column 0 match two separate rows in column 1.
+                        If arr(i, 0) = arr(j, 1) And arr(j, 2) = "False" Then
                             aa = True
                             arr(j, 2) = "True"
                             Exit For
@@ -274,7 +273,15 @@ jjj:
 
         Dim CompSn As String = comp_Sn
 
-        cfk(CompSn, n_F)
+        Try
+            cfk(CompSn, n_F)
+        Catch ex As ThreadAbortException
+            Try
+                If Sw IsNot Nothing Then Sw.Close()
+                File.Delete(n_F)
+            Catch ex1 As Exception
+            End Try
+        End Try
         ' Once the form is closing, no completion is raised, so no handler touches the UI after
         ' shutdown.
         If End_Scan = False Then
