@@ -152,7 +152,7 @@ Partial Public Class frmSeek
 
         k1 = 0 : k2 = 0
         For i = 0 To trv1.GetNodeCount(False) - 1
-            s1 = ""
+            s1 = "" : s2 = "" : k = 0
             ' k1 counts checked types, k2 all checked nodes, and k the checked models under the
             ' current type. Models under one type are ORed, a type with models becomes ((type) and
             ' (models)), and separate groups are joined with or.
