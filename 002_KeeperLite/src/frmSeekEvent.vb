@@ -142,6 +142,7 @@ Public Class frmSeekEvent
                                 Case Else : Sr = New StreamReader(s6, System.Text.Encoding.Default)
                             End Select
                             s1 = ds1.Tables(0).Rows(0)("fldRasd1")
+                            Try : ds2.Tables(0).Rows.Clear() : Catch : End Try
                             While Sr.Peek > (-1)
                                 S_r = Sr.ReadLine()
                                 S_r = S_r.Trim()
@@ -160,7 +161,7 @@ Public Class frmSeekEvent
                                     Else
                                         For Each dr2 In ds2.Tables(0).Rows
                                             If dr2("fldAct") = True Then
-                                                If S_r.IndexOf(dr2("fldPar")) >= 0 Then
+                                                If S_r.IndexOf(dr2("fldPar")) >= 0 AndAlso S_r.IndexOf(dr2("fldRazd")) >= 0 Then
                                                     ' The value is the text after the first fldRazd. For
                                                     ' example, with ":" the line "Temp: 42" gives " 42".
                                                     Dim s12 As String = S_r.Substring(S_r.IndexOf(dr2("fldRazd")) + Len(dr2("fldRazd")))
@@ -208,6 +209,7 @@ Public Class frmSeekEvent
                                     End If
                                 End If
                             End While
+                            Sr.Close()
                         End If
                     Next
                 End If
@@ -215,6 +217,8 @@ Public Class frmSeekEvent
             End If
 
         Catch e2 As Exception
+            If Sr IsNot Nothing Then Sr.Close()
+            MsgBox(e2.Message)
         End Try
         ' Runs after an error too, so the list is shown again and the cursor is reset.
         pgb1.Value = 0 : lsv1.Show() : Me.Cursor = Cursors.Default
