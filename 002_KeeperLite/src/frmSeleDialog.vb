@@ -274,9 +274,8 @@ Public Class frmSeleDialog
 
         pInn = ""
 
-        ' This shares Arr_Z1's storage rather than copying it, so entries written here persist
-        ' across clicks.
-        Arr_Z2 = Arr_Z1
+        ' This copies Arr_Z1's empty storage, so each click starts with a fresh header array.
+        Arr_Z2 = CType(Arr_Z1.Clone(), String(,))
         While Arr_Dialog1(i, 0) <> ""
             If Arr_Dialog1(i, 2) <> "" Then
                 Select Case CType(Arr_TableInfo(Arr_Dialog1(i, 0) + 2, Arr_Dialog1(i, 1)), String)
