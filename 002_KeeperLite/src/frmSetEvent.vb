@@ -426,13 +426,16 @@ Public Class frmSetEvent
             ' fldImage. The temp file is deleted once read.
             Dim tempstr As String = System.IO.Path.GetTempFileName
             p2.Image.Save(tempstr)
-            Dim b1(1500) As Byte
             Dim TempFs As New System.IO.FileStream(tempstr, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-            TempFs.Read(b1, 0, TempFs.Length)
-            dr3("fldImage") = b1
-            iml2.Images.Add(Bitmap.FromStream(TempFs))
-            TempFs.Close()
-            IO.File.Delete(tempstr)
+            Try
+                Dim b1(CInt(TempFs.Length) - 1) As Byte
+                TempFs.Read(b1, 0, b1.Length)
+                dr3("fldImage") = b1
+                iml2.Images.Add(Bitmap.FromStream(New MemoryStream(b1)))
+            Finally
+                TempFs.Close()
+                IO.File.Delete(tempstr)
+            End Try
             test_key("tblEvent", "fldKodEvent", dr3("fldKodEvent"), dr3)
             add_Row(ds3, dr3, "tblEvent", "fldKodEvent")
             If TypeOfVersion = "0" Then update_table(ds3, da3, "tblEvent", "fldKodEvent", dr3, True, 1)
@@ -499,8 +502,8 @@ Public Class frmSetEvent
                     ' bytes for fldImage, and the temp file is deleted after reading.
                     selected_image.Save(tempstr, System.Drawing.Imaging.ImageFormat.Icon)
                     Dim TempFs As New System.IO.FileStream(tempstr, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
-                    Dim b1(1500) As Byte
-                    TempFs.Read(b1, 0, TempFs.Length)
+                    Dim b1(CInt(TempFs.Length) - 1) As Byte
+                    TempFs.Read(b1, 0, b1.Length)
                     ds3.Tables("tblEvent").Rows(0)("fldImage") = b1
                     TempFs.Close()
                     IO.File.Delete(tempstr)
