@@ -178,8 +178,8 @@ Public Class frmShow
 
 
         If trv1.Nodes.Count = 1 Then
-            trv1.ExpandAll()
             trv1.CollapseAll()
+            trv1.ExpandAll()
         End If
         trv1.Show()
 
