@@ -225,11 +225,12 @@ Private Sub check_File()
 F2 = New System.IO.FileInfo(f_N)
 Dim s As String
 Dim stR1 As StreamReader = F2.OpenText()
+Try
 ' The first line must contain ProgID, compared without regard to case; any other first line
 ' rejects the whole file with message s3.
 s = stR1.ReadLine()
 '* header *
-If s.ToUpper.IndexOf(ProgID.ToUpper) >= 0 Then
+If s IsNot Nothing AndAlso s.ToUpper.IndexOf(ProgID.ToUpper) >= 0 Then
     ' Fixed header layout: empty line, list type, then Version, Date and Time lines, each read
     ' exactly once in this order. A file with extra or missing header lines shifts every value.
     s = stR1.ReadLine() ' empty
@@ -254,14 +255,16 @@ If s.ToUpper.IndexOf(ProgID.ToUpper) >= 0 Then
 Else
     MsgBox(s3, MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, s2)
 End If
+Finally
 ' Closed on both the accepted and the rejected path.
 stR1.Close()
+End Try
 End Sub
 '*************************************************************************************************
 Private Sub set_par(ByVal s As String, ByVal p As String, ByRef v As String)
 ' p is matched anywhere in the line and without regard to case. A line without p leaves v
 ' unchanged, so a missing Date line keeps d_S as it was.
-If s.ToUpper.IndexOf(p.ToUpper) >= 0 Then
+If s IsNot Nothing AndAlso s.ToUpper.IndexOf(p.ToUpper) >= 0 Then
     Dim k1 As Integer  'position of begin
     ' Only the upper-case form of add_S is searched, and the search is case-sensitive on the line
     ' as read.
@@ -287,16 +290,17 @@ For Each item As String In a_S
         ' prov() runs before Name_Section changes, so it still sees the previous section's name.
         Call prov()
         Name_Section = item
-        Exit For
-    ElseIf s1.IndexOf(add_S1) >= 0 And s1.IndexOf(add_S2) >= 0 And s1.IndexOf(add_B) >= 0 Then
-        begin_section = True
-        Call prov()
-        Name_Section = ""
-    Else
-        ' Ordinary data lines reach this branch for every item and end with begin_section False.
-        begin_section = False
+        Exit Sub
     End If
 Next
+If s1.IndexOf(add_S1) >= 0 And s1.IndexOf(add_S2) >= 0 And s1.IndexOf(add_B) >= 0 Then
+    begin_section = True
+    Call prov()
+    Name_Section = ""
+Else
+    ' Ordinary data lines reach this branch and end with begin_section False.
+    begin_section = False
+End If
 End Sub
 '***********************************************************************************
 End Class
