@@ -184,6 +184,9 @@ Partial Public Class frmShowChanges
             End If
 
         Catch ex
+            lsw1.Show()
+            Me.Cursor = Cursors.Default
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.s7)
         End Try
     End Sub
 
