@@ -115,7 +115,7 @@ Public Class frmShowHistoryMove : Inherits Parent
                     subitem(9) = dRow("fldName") + ", " + dRow("fldHar") + ", " + dRow("fldAdr") + ", " + dRow("fldNetName")
                 End If
             End If
-            subitem(10) = dRow("fldNote")
+            subitem(10) = loadText(dRow, "fldNote")
             lvitem = New ListViewItem(subitem, 0)
             ' fldKodMove is the key passed to del when the row is deleted.
             lvitem.Tag = dRow("fldKodMove")
@@ -181,10 +181,10 @@ Public Class frmShowHistoryMove : Inherits Parent
     Private Sub frmShowHistoryMove_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Cursor = Cursors.WaitCursor
         If odc.State = ConnectionState.Open Then odc.Close()
+        SaveLsv(Me, lsv1)
         lsv1.Dispose()
         iml1.Dispose()
         ds.Dispose()
-        SaveLsv(Me, lsv1)
         Cursor = Cursors.Default
     End Sub
 End Class
