@@ -500,7 +500,7 @@ Partial Public Class frmShowLicense
             lsv1.Items(0).Selected = True
             lsv1.Select()
         Else
-            cmbProg.SelectedIndex = 0
+            If cmbProg.Items.Count > 0 Then cmbProg.SelectedIndex = 0
             txtInvNom.Text = EmptyString
             TxtNLicense.Text = EmptyString
             txtBillNom.Text = EmptyString
@@ -520,13 +520,13 @@ Partial Public Class frmShowLicense
             Set_RecDate(EmptyString, txtBillDate)
             Set_RecDate(EmptyString, txtWayBillDate)
             Set_RecDate(EmptyString, txtPayDate)
-            cmbSupp.SelectedIndex = 0
-            cmbProg.SelectedIndex = 0
-            cmbFirm1.SelectedIndex = 0
-            cmbPlacing.SelectedIndex = 0
-            cmbState.SelectedIndex = 0
-            cmbAdd.SelectedIndex = 0
-            cmbLiquidate.SelectedIndex = 0
+            If cmbSupp.Items.Count > 0 Then cmbSupp.SelectedIndex = 0
+            If cmbProg.Items.Count > 0 Then cmbProg.SelectedIndex = 0
+            If cmbFirm1.Items.Count > 0 Then cmbFirm1.SelectedIndex = 0
+            If cmbPlacing.Items.Count > 0 Then cmbPlacing.SelectedIndex = 0
+            If cmbState.Items.Count > 0 Then cmbState.SelectedIndex = 0
+            If cmbAdd.Items.Count > 0 Then cmbAdd.SelectedIndex = 0
+            If cmbLiquidate.Items.Count > 0 Then cmbLiquidate.SelectedIndex = 0
             txtPeopleL.Text = EmptyString
             txtPeopleL.Tag = "xxx"
             Button7.Select()
