@@ -459,8 +459,9 @@ Partial Public Class frmShowNorm
 
         ' факт - норма ?
         da2.SelectCommand.CommandText = "select sum(tblMotionOutlay.fldQMotion) as s, tblNorm.fldKodNorm " & _
-                                        "FROM tblNorm, tblMotionOutlay, tblArrivalOutlay " & _
+                                        "FROM tblNorm, tblMotionOutlay, tblArrivalOutlay, tblTypeOutlay " & _
                                         "WHERE tblNorm.fldKodTypeOutlay=tblArrivalOutlay.fldKodTypeOutlay " & _
+                                        "AND tblNorm.fldKodTypeOutlay=tblTypeOutlay.fldKodTypeOutlay " & _
                                         "AND tblMotionOutlay.fldKodArrivalOutlay=tblArrivalOutlay.fldKodArrivalOutlay " & _
                                         "AND tblMotionOutlay.fldKodPeople=tblNorm.fldKodPeople " & _
                                         "AND tblMotionOutlay.fldKodPlace=tblNorm.fldKodPlace " & _
@@ -468,8 +469,10 @@ Partial Public Class frmShowNorm
         ' This is the same sum, matched on the arrival's outlay model instead of its type.
         da2.SelectCommand.CommandText = da2.SelectCommand.CommandText & " UNION ALL " & _
                                         "select sum(tblMotionOutlay.fldQMotion) as s, tblNorm.fldKodNorm " & _
-                                        "FROM tblNorm, tblMotionOutlay, tblArrivalOutlay " & _
+                                        "FROM tblNorm, tblMotionOutlay, tblArrivalOutlay, tblModelOutlay, tblTypeOutlay " & _
                                         "WHERE tblNorm.fldKodModelOutlay=tblArrivalOutlay.fldKodModelOutlay " & _
+                                        "AND tblNorm.fldKodModelOutlay=tblModelOutlay.fldKodModelOutlay " & _
+                                        "AND tblTypeOutlay.fldKodTypeOutlay=tblModelOutlay.fldKodTypeOutlay " & _
                                         "AND tblMotionOutlay.fldKodArrivalOutlay=tblArrivalOutlay.fldKodArrivalOutlay " & _
                                         "AND tblMotionOutlay.fldKodPeople=tblNorm.fldKodPeople " & _
                                         "AND tblMotionOutlay.fldKodPlace=tblNorm.fldKodPlace " & _
@@ -478,21 +481,25 @@ Partial Public Class frmShowNorm
         ' norm's type held under the same people, place and depot codes.
         da2.SelectCommand.CommandText = da2.SelectCommand.CommandText & " UNION ALL " & _
                                         "SELECT COUNT(tblDevice.fldKodDevice) as s, tblNorm.fldKodNorm " & _
-                                        "FROM tblNorm, tblDevice " & _
+                                        "FROM tblNorm, tblDevice, tblSprType " & _
                                         "WHERE tblNorm.fldKodType=tblDevice.fldKodType " & _
+                                        "AND tblNorm.fldKodType=tblSprType.fldKodType " & _
                                         "AND tblNorm.fldKodPeople=tblDevice.fldKodPeople " & _
                                         "AND tblNorm.fldKodPlace=tblDevice.fldKodPlace " & _
                                         "AND tblNorm.fldKodDepot=tblDevice.fldKodDepot " & wf2 & wf2Sql2 & " GROUP BY fldKodNorm "
         ' This is the same count, matched on device model instead of type.
         da2.SelectCommand.CommandText = da2.SelectCommand.CommandText & " UNION ALL " & _
                                         "SELECT COUNT(tblDevice.fldKodDevice) as s, tblNorm.fldKodNorm " & _
-                                        "FROM tblNorm, tblDevice " & _
+                                        "FROM tblNorm, tblDevice, tblSprModel, tblSprType " & _
                                         "WHERE tblNorm.fldKodModel=tblDevice.fldKodModel " & _
+                                        "AND tblNorm.fldKodModel=tblSprModel.fldKodModel " & _
+                                        "AND tblSprType.fldKodType=tblSprModel.fldKodType " & _
                                         "AND tblNorm.fldKodPeople=tblDevice.fldKodPeople " & _
                                         "AND tblNorm.fldKodPlace=tblDevice.fldKodPlace " & _
                                         "AND tblNorm.fldKodDepot=tblDevice.fldKodDepot " & wf2 & wf2ModelDevice & " GROUP BY fldKodNorm "
 
         da2.SelectCommand.CommandText = da2.SelectCommand.CommandText & " ORDER BY fldKodNorm "
+        If ds.Tables.Contains("tblN1") Then ds.Tables("tblN1").Rows.Clear()
         da2.Fill(ds, "tblN1")
 
 
