@@ -277,12 +277,14 @@ Partial Public Class frmShowNorm
         da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & " order by tblNorm.fldNameNorm "
 
         ' Actual quantities, one row per norm per part. Outlay norms sum fldQMotion of movements
-        ' whose arrival matches the norm's outlay type or model. Device norms count tblDevice rows
-        ' of the norm's type or model. People, place and depot must all equal the norm's own keys,
+        ' whose arrival matches the norm's outlay model, or its outlay type when it has no model.
+        ' Device norms count tblDevice rows of the norm's model, or its type when it has no model.
+        ' People, place and depot must all equal the norm's own keys,
         ' 'xxx' included, so only holdings on exactly that holder are counted.
         da2.SelectCommand.CommandText = "select sum(tblMotionOutlay.fldQMotion) as s, tblNorm.fldKodNorm " & _
                                         "FROM tblNorm, tblMotionOutlay, tblArrivalOutlay " & _
                                         "WHERE tblNorm.fldKodTypeOutlay=tblArrivalOutlay.fldKodTypeOutlay " & _
+                                        "AND tblNorm.fldKodModelOutlay='xxx' " & _
                                         "AND tblMotionOutlay.fldKodArrivalOutlay=tblArrivalOutlay.fldKodArrivalOutlay " & _
                                         "AND tblMotionOutlay.fldKodPeople=tblNorm.fldKodPeople " & _
                                         "AND tblMotionOutlay.fldKodPlace=tblNorm.fldKodPlace " & _
@@ -303,6 +305,7 @@ Partial Public Class frmShowNorm
         da2.SelectCommand.CommandText = da2.SelectCommand.CommandText & " UNION ALL SELECT COUNT(tblDevice.fldKodDevice) as s, tblNorm.fldKodNorm " & _
                                         "FROM tblNorm, tblDevice " & _
                                         "WHERE tblNorm.fldKodType=tblDevice.fldKodType " & _
+                                        "AND tblNorm.fldKodModel='xxx' " & _
                                         "AND tblNorm.fldKodPeople=tblDevice.fldKodPeople " & _
                                         "AND tblNorm.fldKodPlace=tblDevice.fldKodPlace " & _
                                         "AND tblNorm.fldKodDepot=tblDevice.fldKodDepot " & StrSQL1 & StrSQL3 & _
