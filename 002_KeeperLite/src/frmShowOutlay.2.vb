@@ -49,9 +49,9 @@ Partial Public Class frmShowOutlay
                 sdaMotion.SelectCommand.Parameters("fldDateMotion8").Value = CDate(DateA.Value.ToShortDateString)
                 sdaMotion.SelectCommand.Parameters("fldDateMotion10").Value = CDate(DateA.Value.ToShortDateString)
             End If
-            ' The upper bound is midnight of the day after DateA1. With <= this lets a motion
+            ' The upper bound is midnight of the day after DateA1. With < this lets a motion
             ' stamped at any time on the chosen last day through. A motion stamped exactly at that
-            ' next midnight also passes. ToShortDateString followed by CDate drops the picker's
+            ' next midnight does not pass. ToShortDateString followed by CDate drops the picker's
             ' time of day.
             sdaMotion.SelectCommand.Parameters("fldDateMotion1").Value = CDate(DateA1.Value.ToShortDateString).AddDays(1)
             sdaMotion.SelectCommand.Parameters("fldDateMotion3").Value = CDate(DateA1.Value.ToShortDateString).AddDays(1)
@@ -232,8 +232,8 @@ Partial Public Class frmShowOutlay
                                         "AND tblSprPeople.fldKodSite=tblSite.fldKodSite " & _
                                         "AND tblSite.fldKodShop=tblSprShop.fldKodShop " & _
                                         "AND tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm " & _
-                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion <= ? " & _
-                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<=? " & _
+                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion < ? " & _
+                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<? " & _
                                          dstr1 & dldv2
         ' Motions to a place. Place fields are aliased into the person columns (fldHar as fldDol,
         ' fldNetName as fldPhone), so the row loop reads people and places alike.
@@ -266,8 +266,8 @@ Partial Public Class frmShowOutlay
                                         "AND tblSprPlace.fldKodSite=tblSite.fldKodSite " & _
                                         "AND tblSite.fldKodShop=tblSprShop.fldKodShop " & _
                                         "AND tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm " & _
-                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion <= ? " & _
-                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<=? " & _
+                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion < ? " & _
+                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<? " & _
                                          dstr1 & ddst2
 
         ' Motions to a depot. This branch has no firm, shop, site or contact source, so those
@@ -297,8 +297,8 @@ Partial Public Class frmShowOutlay
                                         "AND tblMotionOutlay.fldKodStateOutlay=tblSprStateOutlay.fldKodStateOutlay " & _
                                         "AND tblArrivalOutlay.fldKodSupplier=tblSprSupplier.fldKodSupplier " & _
                                         "AND tblMotionOutlay.fldKodDepot=tblSprDepot.fldKodDepot " & _
-                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion <= ? " & _
-                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<=? " & _
+                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion < ? " & _
+                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<? " & _
                                          dstr1 & ddpt2
 
         ' Motions to a device, reached through the depot that holds it. Serial, inventory number,
@@ -332,8 +332,8 @@ Partial Public Class frmShowOutlay
                                         "AND tblDevice.fldKodDepot=tblSprDepot.fldKodDepot " & _
                                         "AND tblDevice.fldKodType=tblSprType.fldKodType " & _
                                         "AND tblDevice.fldKodModel=tblSprModel.fldKodModel " & _
-                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion <= ? " & _
-                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<=? " & _
+                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion < ? " & _
+                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<? " & _
                                          dstr1 & ddpt2
         ' Motions to a device located at a place, together with that place's firm, shop and site.
         sdaMotion.SelectCommand.CommandText += " UNION ALL " & _
@@ -370,8 +370,8 @@ Partial Public Class frmShowOutlay
                                         "AND tblSprPlace.fldKodSite=tblSite.fldKodSite " & _
                                         "AND tblSite.fldKodShop=tblSprShop.fldKodShop " & _
                                         "AND tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm " & _
-                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion <= ? " & _
-                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<=? " & _
+                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion < ? " & _
+                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<? " & _
                                          dstr1 & ddst2
         ' Motions to a device held by a person, together with that person's firm, shop and site.
         sdaMotion.SelectCommand.CommandText += " UNION ALL " & _
@@ -408,8 +408,8 @@ Partial Public Class frmShowOutlay
                                         "AND tblSprPeople.fldKodSite=tblSite.fldKodSite " & _
                                         "AND tblSite.fldKodShop=tblSprShop.fldKodShop " & _
                                         "AND tblSprShop.fldKodFirm=tblSprFirm.fldKodFirm " & _
-                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion <= ? " & _
-                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<=? " & _
+                                        "AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion < ? " & _
+                                        "AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<? " & _
                                          dstr1 & dldv2
 
         ' The sort applies to the whole union: newest motion first, then type name, then model
