@@ -135,19 +135,19 @@ Public Class frmShowPlacing
     End Sub
 
     ''' <summary>
-    ''' Selects the combo item whose code equals kod; if no code matches, item 0 is selected.
+    ''' Selects the combo item whose code equals kod; if no code matches, item 0 is selected when the combo has items.
     ''' </summary>
     Private Sub set_index(ByVal m_s() As String, ByVal kod As String, ByRef cmb As ComboBox)
         Dim i As Integer = 0
 
         While Not (m_s(i) Is Nothing) And (i <= m_s.Length - 1)
             i = i + 1
-            If m_s(i) = kod Then
+            If m_s(i) IsNot Nothing AndAlso m_s(i) = kod Then
                 cmb.SelectedIndex = i
                 Exit Sub
             End If
         End While
-        cmb.SelectedIndex = 0
+        If cmb.Items.Count > 0 Then cmb.SelectedIndex = 0
     End Sub
 
     ''' <summary>
@@ -164,10 +164,10 @@ Public Class frmShowPlacing
         ' 00:00 of the same day; both steps use the current culture.
         StrShowDatePlacing = CDate(Me.txtDatePlacing.Value.ToShortDateString)
         StrShowFioPlacing = Me.txtFioPlacing.Text
-        StrShowKodPlacing = arrPlacing(Me.cmbPlacing.SelectedIndex)
-        StrShowKodState = arrState(Me.cmbState.SelectedIndex)
+        If Me.cmbPlacing.SelectedIndex >= 0 Then StrShowKodPlacing = arrPlacing(Me.cmbPlacing.SelectedIndex)
+        If Me.cmbState.SelectedIndex >= 0 Then StrShowKodState = arrState(Me.cmbState.SelectedIndex)
         StrShowLiquidate = Add_RecDate(Me.txtLiquidate)
-        StrShowKodLiquidate = arrLiquidate(Me.cmbLiquidate.SelectedIndex)
+        If Me.cmbLiquidate.SelectedIndex >= 0 Then StrShowKodLiquidate = arrLiquidate(Me.cmbLiquidate.SelectedIndex)
         StrShowNote = Me.txtNote.Text
 
 
