@@ -36,7 +36,7 @@ Partial Public Class frmShowPlanService
             s15 = "Sum"
             s16 = "Sum1"
             s17 = "Note"
-            s18 = "Вы не указали объект работ." & Chr(13) & "Выберите устройство, рабочее место, или сотрудника."
+            s18 = "You have not chosen the object of works." & Chr(13) & "Choose the device, working place or employee."
             s19 = "Record will be deleted. Are you sure?" 'text to delete record
             s20 = "Record is not found, probably, it has been deleted by other employee on a network."
             s21 = "You wish to save changes of data?" 'text to know - save changes or not
