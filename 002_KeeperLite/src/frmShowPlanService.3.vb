@@ -205,7 +205,7 @@ Partial Public Class frmShowPlanService
             txtPrice.Text = 0
             txtPrice1.Text = 0
             txtTime.Text = 0
-            txtHar.Tag = EmptyString
+            txtHar.Text = EmptyString
             txtNote.Text = EmptyString
             tPeople.Text = EmptyString
             tPeople.Tag = "xxx"
