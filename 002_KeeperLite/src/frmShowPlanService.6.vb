@@ -138,7 +138,7 @@ Partial Public Class frmShowPlanService
             txtPrice.Text = 0
             txtPrice1.Text = 0
             txtTime.Text = 0
-            txtHar.Tag = EmptyString
+            txtHar.Text = EmptyString
             txtNote.Text = EmptyString
             tPeople.Text = EmptyString
             ' "xxx" here means no person is chosen, matching the sentinel used for codes.
