@@ -245,7 +245,7 @@ Public Class frmShowPrograms
             cmType.Enabled = False
         End If
 
-        cmbProg.SelectedIndex = 0
+        If cmbProg.Items.Count > 0 Then cmbProg.SelectedIndex = 0
         txtInvNom.Text = EmptyString
         txtPrice.Text = 0
         txtBillNom.Text = EmptyString
@@ -936,15 +936,15 @@ Public Class frmShowPrograms
                 txtPlace.Tag = "xxx"
             Else
 
-                ' In single-place mode the place field is prefilled from the module-level code: a
-                ' workplace when one is set, otherwise the employee.
-                If strKodPlace <> "xxx" Then
-                    txtPlace.Tag = strKodPlace
-                    txtPlace.Text = ret_NamePlace(strKodPlace, txtPlace)
+                ' In single-place mode the place field is prefilled from the codes taken at
+                ' creation: a workplace when one is set, otherwise the employee.
+                If strKodPlaceF <> "xxx" Then
+                    txtPlace.Tag = strKodPlaceF
+                    txtPlace.Text = ret_NamePlace(strKodPlaceF, txtPlace)
                     txtPlace.MaxLength = 200
                 Else
-                    txtPlace.Tag = strKodPeople
-                    txtPlace.Text = ret_Name(strKodPeople, txtPlace)
+                    txtPlace.Tag = strKodPeopleF
+                    txtPlace.Text = ret_Name(strKodPeopleF, txtPlace)
                     txtPlace.MaxLength = 300
                 End If
             End If
