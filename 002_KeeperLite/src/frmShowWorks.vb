@@ -197,7 +197,7 @@ Public Class frmShowWorks : Inherits Parent
         End Using
         ' Read before the combo is refilled, so the previous choice can be restored when the
         ' dialog returns no code.
-        Dim ind As String = arrx(cmbx.SelectedIndex)
+        Dim ind As String = If(cmbx.SelectedIndex >= 0, arrx(cmbx.SelectedIndex), Nothing)
         Dim dss As New DataSet
         Dim da, daSpr As OleDbDataAdapter
         Dim dab, dab1 As SqlDataAdapter
@@ -231,7 +231,7 @@ Public Class frmShowWorks : Inherits Parent
         ' kept.
         If PSprKod <> "xxx" Then
             set_indexM(arrx, PSprKod, cmbx)
-        Else
+        ElseIf ind IsNot Nothing Then
             set_indexM(arrx, ind, cmbx)
         End If
         ' Reset so the next opening of the dialog starts from the same state.
@@ -269,12 +269,12 @@ Public Class frmShowWorks : Inherits Parent
             If ds.Tables("tblWorks1").Rows.Count > 0 Then
                 Dim r As DataRow
                 r = ds.Tables("tblWorks1").Rows(0)
+                set_index(arr_Kind, r("fldKodKindService"), cmbKind)
                 txtHar.Text = r("fldHar")
                 txtNote.Text = r("fldNote")
                 txtPrice.Text = r("fldPrice")
                 txtPrice1.Text = r("fldPrice1")
                 txtTime.Text = r("fldTime")
-                set_index(arr_Kind, r("fldKodKindService"), cmbKind)
             Else
                 MsgShow(Me, s4, 0, s2)
                 ' The entry no longer exists in the table, so it is dropped from the list as well.
@@ -285,6 +285,7 @@ Public Class frmShowWorks : Inherits Parent
     End Sub
 
     Private Sub addW()
+        If cmbKind.SelectedIndex < 0 Then Exit Sub
         ds.Clear()
         If TypeOfVersion = "0" Then
             daKind.SelectCommand.CommandText = "select * from tblSprKindService where fldKodKindService=? "
