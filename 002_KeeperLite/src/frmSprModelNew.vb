@@ -82,8 +82,8 @@ Public Class frmSprModelNew
         btnDelType.Visible = fff1
         btnImg.Visible = fff1
 
-        btnAddModel.Visible = fff1
-        btnDelModel.Visible = fff1
+        btnAddModel.Visible = fff2
+        btnDelModel.Visible = fff2
 
         MenuItem2.Visible = fff1
         MenuItem3.Visible = fff1
@@ -406,7 +406,7 @@ Public Class frmSprModelNew
         fs = New FileStream(tf, FileMode.OpenOrCreate, FileAccess.Read)
         fs.Read(data, 0, CInt(fs.Length))
         dr1("fldIcoType") = data
-        iml1.Images.Add(Image.FromStream(fs))
+        iml1.Images.Add(Image.FromStream(New MemoryStream(data)))
         fs.Close()
         fs.Dispose()
         File.Delete(tf)
@@ -522,7 +522,7 @@ Public Class frmSprModelNew
         sdaSprType.Fill(ds, "tblSprType")
         If ds.Tables("tblSprType").Rows.Count > 0 Then
             txtNameType.Text = ds.Tables("tblSprType").Rows(0)("fldNameType")
-            txtNote.Text = ds.Tables("tblSprType").Rows(0)("fldNote")
+            txtNote.Text = loadText(ds.Tables("tblSprType").Rows(0), "fldNote")
             txtNameType.Enabled = True
             txtNote.Enabled = True
             btnImg.Enabled = True
@@ -556,8 +556,8 @@ Public Class frmSprModelNew
         Dim dr As DataRow
         If ds.Tables("tblSprModel").Rows.Count > 0 Then
             txtNameModel.Text = ds.Tables("tblSprModel").Rows(0)("fldNameModel")
-            txtNoteModel.Text = ds.Tables("tblSprModel").Rows(0)("fldNote")
-            txtNFile1.Text = ds.Tables("tblSprModel").Rows(0)("fldNFile")
+            txtNoteModel.Text = loadText(ds.Tables("tblSprModel").Rows(0), "fldNote")
+            txtNFile1.Text = loadText(ds.Tables("tblSprModel").Rows(0), "fldNFile")
             ' A code not in arrCorp leaves the first manufacturer selected.
             set_index(arrCorp, ds.Tables("tblSprModel").Rows(0)("fldKodCorp"), cmbCorp)
             txtNameModel.Enabled = True
