@@ -279,7 +279,7 @@ Public Class frmSprModelOutlayNew
         Dim fs As New FileStream(pic, FileMode.OpenOrCreate, FileAccess.Read)
         fs.Read(bContent, 0, fs.Length)
         row("fldIcoTypeOutlay") = bContent
-        iml1.Images.Add(Image.FromStream(fs))
+        iml1.Images.Add(Image.FromStream(New System.IO.MemoryStream(bContent)))
         fs.Close()
         IO.File.Delete(pic)
         ' sx still holds the last type name read while loading. The text is replaced by the row's
@@ -424,7 +424,9 @@ Public Class frmSprModelOutlayNew
                 Exit Sub
             End If
         End While
-        cmb.SelectedIndex = 0
+        If cmb.Items.Count > 0 Then
+            cmb.SelectedIndex = 0
+        End If
     End Sub
     ''' <summary>
     ''' This runs before the selection moves, while Rows(0) still holds the record being left.
@@ -478,7 +480,9 @@ Public Class frmSprModelOutlayNew
         If ds.Tables("tblModelOutlay").Rows.Count > 0 Then
             ' The producer is copied into the row even without write access, but it is written
             ' only when fff2 is set.
-            ds.Tables("tblModelOutlay").Rows(0).Item("fldKodCorp") = arrCorp(cmbCorp.SelectedIndex)
+            If cmbCorp.SelectedIndex >= 0 Then
+                ds.Tables("tblModelOutlay").Rows(0).Item("fldKodCorp") = arrCorp(cmbCorp.SelectedIndex)
+            End If
             If fff2 Then
                 If TypeOfVersion = "0" Then
                     update_table(ds, sdaModelOutlay, "tblModelOutlay", "fldKodModelOutlay", ds.Tables("tblModelOutlay").Rows(0), True, 1)
