@@ -171,9 +171,14 @@ Partial Public Class frmSprPeopleNew
                     k = pict.Height / pict.Width
                     pct.Width = gr.Width - 10
                     pct.Height = Math.Round(pct.Width * k, 0)
-                    If pct.Height > gr.Height Then pct.Height = gr.Height - 24 + 7
+                    If pct.Height > gr.Height - 24 Then
+                        pct.Height = gr.Height - 24
+                        pct.Width = Math.Round(pct.Height / k, 0)
+                    End If
                 End If
+                Dim oldPict As Image = pct.Image
                 pct.Image = pict
+                If Not oldPict Is Nothing Then oldPict.Dispose()
                 pct.Visible = True
             Catch ex As Exception
             End Try
