@@ -235,6 +235,7 @@ Partial Public Class frmSprPeopleNew
                                 XKodShop = "xxx"
                                 XKodSite = "xxx"
                                 XKodDev = tn.KodDevice
+                                XTypeMove = 0
 
                                 ' A depot origin gives type 1 and a place origin gives type 2.
                                 ' When both codes are set, the place check runs later and wins.
@@ -357,7 +358,7 @@ Partial Public Class frmSprPeopleNew
 
                         Cursor = Cursors.WaitCursor
 
-                        If EnterNote Then
+                        If EnterNote AndAlso tn.SHistoryMove Then
 
                             ' Fields ending in 1 hold the state after the move. A placement field
                             ' that was not edited copies the old value, so the row always has both
@@ -396,13 +397,13 @@ Partial Public Class frmSprPeopleNew
 
                         ' The history row is saved before moveOn. moveOn clears dsDev, which would
                         ' discard the unsaved row.
-                        If EnterNote Then
+                        If EnterNote AndAlso tn.SHistoryMove Then
 
                             add_Row(dsDev, r1, "tblHistoryMove", "fldKodMove")
 
 
                         End If
-                        If EnterNote Then
+                        If EnterNote AndAlso tn.SHistoryMove Then
 
                             If TypeOfVersion = "0" Then
                                 update_table(dsDev, da1Dev, "tblHistoryMove", "fldKodMove", r1, True, 1)
