@@ -46,6 +46,8 @@ Partial Public Class frmSprPeopleNew
 
     Private Sub MenuItem23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If trv1.SelectedNode Is Nothing Then Exit Sub
+        Dim t As MTr = trv1.SelectedNode
+        If t.KodPeople = "xxx" And t.KodPlace = "xxx" And t.KodDepot = "xxx" Then Exit Sub
         ' Must run before the report is set up so ds holds the rows of the current node.
         fill_ds()
         Dim ss As String = ""
