@@ -90,6 +90,7 @@ Public Class frmTest
             db.Open()
         End If
 
+        Try
         Dim dtSheme As DataTable
         Dim dtSheme1 As DataTable
         Dim dtSheme2 As DataTable
@@ -417,11 +418,13 @@ Public Class frmTest
 
         pgr.Value = 100
 
+        Finally
         If TypeOfVersion = "0" Then
             If db.State = ConnectionState.Open Then
                 db.Close()
             End If
         End If
+        End Try
 
         Me.Cursor = Cursors.Default
 
@@ -1101,6 +1104,7 @@ Public Class frmTest
                 writer.WriteEndElement()
                 writer.Flush()
             End Using
+            db.Close()
 
             MsgBox("Файл создан.")
         Else
