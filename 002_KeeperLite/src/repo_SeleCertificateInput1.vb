@@ -226,13 +226,13 @@ Public Class repo_SeleCertificateInput1
 			Dim s_Name_Dev As String = ""
 			' An unknown device code gives zero rows, and the form keeps its loaded values.
 			If Ds.Tables("tblDevice").Rows.Count > 0 Then
-				s_Num_Dev = Trim(Ds.Tables("tblDevice").Rows(0).Item("fldInvNom"))
+				s_Num_Dev = Ds.Tables("tblDevice").Rows(0).Item("fldInvNom").ToString.Trim
 				' Inventory and serial numbers are replaced only when the device has a non-blank
 				' value, so a stored number is not wiped by an empty one.
 				If s_Num_Dev <> "" Then
 					fldIn.Text = s_Num_Dev
 				End If
-				s_Num_Dev = Trim(Ds.Tables("tblDevice").Rows(0).Item("fldSerNom"))
+				s_Num_Dev = Ds.Tables("tblDevice").Rows(0).Item("fldSerNom").ToString.Trim
 				If s_Num_Dev <> "" Then
 					fldSn.Text = s_Num_Dev
 				End If
