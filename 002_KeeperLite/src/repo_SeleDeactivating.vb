@@ -189,11 +189,11 @@ Public Class repo_SeleDeactivating
             If ds.Tables("tblDevice").Rows.Count > 0 Then
                 ' Inventory and serial numbers replace the saved values only when the device has a
                 ' non-blank one. Type, model, state and price always replace them.
-                y = Trim(ds.Tables("tblDevice").Rows(0).Item("fldInvNom"))
+                y = Trim(ds.Tables("tblDevice").Rows(0).Item("fldInvNom").ToString)
                 If y <> "" Then
                     txtInv2.Text = y.Trim
                 End If
-                y = Trim(ds.Tables("tblDevice").Rows(0).Item("fldSerNom"))
+                y = Trim(ds.Tables("tblDevice").Rows(0).Item("fldSerNom").ToString)
                 If y <> "" Then
                     txtSn2.Text = y.Trim
                 End If
