@@ -225,7 +225,7 @@ Public Class repo_SeleDeviceAll
         ' otherwise filters are joined with ", ", for example "Supplier A, 123, 05.03.2020".
         If (Not cSupp.Checked) And (Not cBillNom.Checked) And (Not cBillDate.Checked) Then sProc = s3
 
-        If cSupp.Checked Then
+        If cSupp.Checked AndAlso cmbSupp.SelectedIndex >= 0 Then
             sProc = cmbSupp.SelectedItem
             ' The supplier key is looked up by the combo's selected index through the parallel
             ' ArrSupp array.
