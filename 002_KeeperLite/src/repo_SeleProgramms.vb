@@ -195,7 +195,11 @@ Public Class repo_SeleProgramms
         Call f.ShowDialog(Me)
         ' The previous code is read after the dialog closes and before Items.Clear below, because
         ' clearing the list resets SelectedIndex.
-        sKod = arrS(sCmb.SelectedIndex)
+        If sCmb.SelectedIndex >= 0 Then
+            sKod = arrS(sCmb.SelectedIndex)
+        Else
+            sKod = ""
+        End If
 
         Dim dt As New DataSet
         Dim ad As OleDb.OleDbDataAdapter
@@ -234,7 +238,7 @@ Public Class repo_SeleProgramms
         ' restored.
         If PSprKod <> "xxx" Then
             set_indexM(arrS, PSprKod, sCmb)
-        Else
+        ElseIf sKod <> "" Then
             set_indexM(arrS, sKod, sCmb)
         End If
 
