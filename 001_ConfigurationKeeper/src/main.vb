@@ -1297,7 +1297,7 @@ Module main
                         s = "DHCPEnabled"
                         Sw.WriteLine(s & add_S & pdc(s).Value.ToString)
                         s = "DHCPServer"
-                        Sw.WriteLine(s & add_S & pdc(s).Value.ToString)
+                        If pdc(s).Value IsNot Nothing Then Sw.WriteLine(s & add_S & pdc(s).Value.ToString)
                         s = "DNSHostName"
                         Sw.WriteLine(s & add_S & pdc(s).Value.ToString)
                         s = "IPAddress"
