@@ -2016,10 +2016,9 @@ Module main
 
                 For j = 0 To m
                     If arr(j, 1) <> "" Then
-                        ' The search stops at the first equal current entry. Two identical
-                        ' previous entries therefore both match the same current entry, and losing
-                        ' one of a pair of duplicates is not reported.
-                        If arr(i, 0) = arr(j, 1) Then
+                        ' The search stops at the first equal current entry not yet matched, so
+                        ' two identical previous entries match two separate current entries.
+                        If arr(i, 0) = arr(j, 1) And arr(j, 2) = "False" Then
                             f = True 'для всех сохраняем объем
                             'проверяем все
                             arr(j, 2) = "True"
