@@ -61,8 +61,8 @@ Partial Public Class frmScan
 							tmp2 = tmp2.Substring(tmp2.LastIndexOf("\") + 1)
 							' conv swaps the two-character pairs in each four-character group,
 							' then turns each hex pair into a character. For example, "3132"
-							' becomes "3231" and then "21". Input of bad length or with non-hex
-							' text comes back unchanged.
+							' becomes "3231" and then "21". Input with non-hex text comes back
+							' unchanged.
 							tmp2 = conv(tmp2).Trim
 							Sw.WriteLine("SerialNumber" + add_S + tmp2)
 						Else
@@ -102,9 +102,9 @@ Partial Public Class frmScan
 		Dim c_t As String
 		c_t = ""
 		Try
-			' The loop stops once fewer than three characters remain, so a trailing pair is
-			' dropped. For example, from six characters only the first four are used.
-			Do Until j + 2 >= s.Length
+			' The loop stops once fewer than four characters remain, so a trailing short group is
+			' dropped. For example, from six or seven characters only the first four are used.
+			Do Until j + 3 >= s.Length
 				tmp = tmp + s.Substring(j + 2, 2)
 				tmp = tmp + s.Substring(j, 2)
 				j = j + 4
