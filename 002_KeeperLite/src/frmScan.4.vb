@@ -229,8 +229,8 @@ Partial Public Class frmScan
 		' (Line_File + 1) * 4 is exactly the element count of the array just dimensioned.
 		Array.Clear(Arr_File, 0, ((Line_File + 1) * 4))
 		' This reserves room for the changes. For example, 100 lines give Ceiling(150) + 25 = 175,
-		' plus slot 0.
-		Max_ArrChan = Math.Ceiling(Line_File * 1.5) + 25
+		' plus slot 0, plus two slots per object list row.
+		Max_ArrChan = Math.Ceiling(Line_File * 1.5) + 25 + 2 * (m_Drive + m_LDisk + m_LPrin + m_Share + m_Prod + m_Pg + m_Star + m_Cd + m_Fl + m_Mod + m_PCM + m_Flash + m_RAID + m_IR + m_Strim + 15)
 		ReDim Arr_FileChanges(Max_ArrChan)
 		Array.Clear(Arr_FileChanges, 0, (Max_ArrChan + 1))
 		Cur_Line = 0
