@@ -379,5 +379,7 @@ Partial Public Class frmScan
         test4(Arr_RAID, 10, "Device_RAID", s_raid1, s_raid2)
         test4(Arr_IR, 10, "Device_IR", s_ir1, s_ir2)
         test4(Arr_Strim, 10, "Device_Strimmer", s_strim1, s_strim2)
+        test4(Arr_Pg, m_Pg, "LogicalProgramGroup", s_pg1, s_pg2)
+        test4(Arr_Star, 100, "StartupCommand", s_ps1, s_ps2)
     End Sub
 End Class
