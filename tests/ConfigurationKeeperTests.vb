@@ -119,4 +119,9 @@ Public Class ConfigurationKeeperTests
         Assert.Contains("The logic disk is not found D: CD-ROM Disc", Changes(DiskD, ""))
     End Sub
 
+    <Fact>
+    Public Sub Compare_StartupCommandAdded()
+        Assert.Contains("Addition in Startup name - Skype command - skype.exe", Changes("", "[Win32_StartupCommand]" & vbLf & "Name = Skype" & vbLf & "Command = skype.exe" & vbLf & vbLf))
+    End Sub
+
 End Class
