@@ -86,4 +86,14 @@ Public Class ScanTests
         End Using
         Module_Main.n_Comp = ""
     End Sub
+
+    <Fact>
+    Public Sub Scan_DeviceClassInLowerCase_WritesDeviceSection()
+        Machine("PC4", "1073741824")
+        File.AppendAllText(Path.Combine(Dir, "wmi", "PC4.txt"), vbLf & "[Win32_PnPEntity]" & vbLf & "Name = DVD-RW" & vbLf & "ClassGuid = {4d36e965-e325-11ce-bfc1-08002be10318}" & vbLf)
+        Using f As frmScan = NewScan()
+            Scan(f, "PC4")
+        End Using
+        Assert.Contains("[Device_CDROM]", File.ReadAllText(Path.Combine(Dir, "cfk", "PC4.cfk")))
+    End Sub
 End Class
