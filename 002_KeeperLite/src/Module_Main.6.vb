@@ -285,6 +285,8 @@ Partial Module Module_Main
 
 		Catch odbe As DBConcurrencyException
 			Dim _dr As DataRow = ds.Tables(nameTable).NewRow
+			Dim wasDeleted As Boolean = odbe.Row.RowState = DataRowState.Deleted
+			If wasDeleted Then odbe.Row.RejectChanges()
 			Dim dr As DataRow = ds.Tables(nameTable).Rows.Find(odbe.Row(itm))
 			For Each rwc As DataColumn In dr.Table.Columns
 				If Not rwc.ReadOnly Then
@@ -306,6 +308,7 @@ Partial Module Module_Main
 			oc.Close()
 			oc.Open()
 			Dim dar As OleDbDataReader = cmd.ExecuteReader()
+			Try
 			If isRcorde Then
 				dar.Read()
 				For Each rwc As DataColumn In dr.Table.Columns
@@ -321,6 +324,7 @@ Partial Module Module_Main
 						dr(rwc.ColumnName) = _dr(rwc.ColumnName)
 					End If
 				Next
+				If wasDeleted Then dr.Delete()
 
 			Else
 				dar.Close()
@@ -329,6 +333,10 @@ Partial Module Module_Main
 				dr.AcceptChanges()
 
 			End If
+			Finally
+				dar.Close()
+				oc.Close()
+			End Try
 
 			' The retry passes t on, so it saves the same tables as the first attempt; OleDb
 			' errors other than conflicts reach the caller from this overload.
