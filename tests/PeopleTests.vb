@@ -345,4 +345,31 @@ Public Class PeopleTests
         Assert.Equal(kod, strKodDevice)
     End Sub
 
+    ' Job: "find next" (F6) in the organisation tree goes on through the remaining employees of
+    ' the department.
+    <Fact>
+    Public Sub Search_FindNext_ReachesLaterEmployeeOfDepartment()
+        NewSite()
+        For Each fio As String In {"Андреев", "Борисов", "Петров"}
+            Click("MenuItem4_Click")
+            C("txtFioS").Text = fio
+            Click("Button1_Click")
+        Next
+        Trv.SelectedNode = Trv.SelectedNode.Parent.Nodes(0)
+        C("TextBoxName").Text = "Петров"
+        Call_(f, "trv1_KeyDown", Trv, New KeyEventArgs(Keys.F6))
+        Assert.StartsWith("Петров", Trv.SelectedNode.Text)
+    End Sub
+
+    ' Job: an employee's card saved with a network name; the tree shows it as a reload does.
+    <Fact>
+    Public Sub Tree_SavedEmployee_ShowsNetName()
+        Dim p As MTr = NewPerson()
+        C("txtFioS").Text = "Иванов И.И."
+        C("txtPhoneS").Text = "123-45"
+        C("txtNetNameS").Text = "PC-IVANOV"
+        Click("Button1_Click")
+        Assert.EndsWith("PC-IVANOV", p.Text)
+    End Sub
+
 End Class
