@@ -247,6 +247,7 @@ Partial Module Module_Main
                 End If
                 ' Excel is always made visible at the end and the workbook is left open for the
                 ' user. Nothing is saved or closed here.
+                app.DisplayAlerts = True
                 app.Visible = True
             End If
         Catch err_1
