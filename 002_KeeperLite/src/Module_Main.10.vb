@@ -18,7 +18,7 @@ Partial Module Module_Main
               Optional ByVal N_Table2 As String = "", Optional ByVal N_Table3 As String = "", Optional ByVal N_Table4 As String = "")
 
         '//////////////////////////////////////////////
-        System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
+        Dim oldCulture As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
         '//////////////////////////////////////////////
 
         Dim mes2 As String
@@ -101,6 +101,7 @@ Partial Module Module_Main
         m = 0
 
         Try
+            System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
             Dim oExcel_ As Object = CreateObject("Excel.Application")    ' Start Excel.
 
             If Not (oExcel_ Is Nothing) Then
@@ -630,6 +631,7 @@ Partial Module Module_Main
                     If Not (frm Is Nothing) Then frm.Close()
                 End If
                 ' Excel is shown in every case and not closed, leaving the workbook to the user.
+                oExcel_.DisplayAlerts = True
                 oExcel_.Visible = True
             Else
                 MsgBox(mes_err_Not_Excel, MsgBoxStyle.Critical)
@@ -638,6 +640,8 @@ Partial Module Module_Main
             ' CreateObject raises an error when the Excel class cannot be created, and that error
             ' lands here.
             MsgBox(mes_err_Not_Excel, MsgBoxStyle.Critical)
+        Finally
+            System.Threading.Thread.CurrentThread.CurrentCulture = oldCulture
         End Try
     End Sub
 
