@@ -9,9 +9,8 @@ Partial Module Module_Main
 
 #Region "Export в Excel"
     Public Sub Export_At_Excel3(ByVal Name_Xlt As String, ByVal Name_Sheet As String, ByVal Ds As System.Data.DataSet, ByVal N_Table As String, ByVal m_I As Integer, ByVal m_J As Integer, ByVal vis As Boolean, ByVal m_I1 As Integer, ByVal m_J1 As Integer, ByVal Arr_Z As Object, ByVal m_Arr_Z As Integer, ByVal OpenUserXlt As Boolean, ByRef ff As Form, ByVal N_Table1 As String, ByVal nK As String, ByVal Sort As String, Optional ByVal nK1 As String = "", Optional ByVal nK2 As String = "", Optional ByVal nK3 As String = "", Optional ByVal nK4 As String = "", Optional ByVal nK5 As String = "")
-        ' This sets the culture for the whole thread, so it stays in effect after this method
-        ' returns.
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+        ' The thread's culture is switched to en-US for the export and put back when it ends.
+        Dim oldCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
 
         Dim Shablon(,) As String
         Dim ExcelApp As Object
@@ -58,6 +57,7 @@ Partial Module Module_Main
         Next
         ii = 0
         Try
+            Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
             ' If Excel is not installed, this throws and the outer handler shows namemes.
             ExcelApp = CreateObject("Excel.Application")
             If ExcelApp IsNot Nothing Then
@@ -404,12 +404,15 @@ Partial Module Module_Main
                 End If
                 ' Excel is always made visible and never closed here, so the workbook is handed to
                 ' the user, even after an error.
+                ExcelApp.DisplayAlerts = True
                 ExcelApp.Visible = True
             Else
                 MsgBox(namemes, MsgBoxStyle.Critical)
             End If
         Catch ex As Exception
             MsgBox(namemes, MsgBoxStyle.Critical)
+        Finally
+            Thread.CurrentThread.CurrentCulture = oldCulture
         End Try
 
 
