@@ -416,6 +416,7 @@ Partial Public Class frmLine
                 ' The Excel window is always shown at the end, whatever Visible was. The COM
                 ' reference is released and collected so this thread keeps no hold on Excel.
                 If ToExcel = True Then
+                    XX.DisplayAlerts = True
                     XX.Visible = True
                     If USc = True Then
                         Thread.CurrentThread.CurrentCulture = NCB
@@ -424,7 +425,7 @@ Partial Public Class frmLine
                     XX = Nothing : GC.Collect()
                 Else
                     ' This shows the hidden Calc document.
-                    sst.getCurrentController().getFrame().getContainerWindow().setVisible(True)
+                    If Not sst Is Nothing Then sst.getCurrentController().getFrame().getContainerWindow().setVisible(True)
 
                     ss_ActiveSheet = Nothing : sst = Nothing : xcp = Nothing
                     XX = Nothing : ss_Row = Nothing : ss_Rows = Nothing : sss = Nothing
