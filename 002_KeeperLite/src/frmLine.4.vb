@@ -181,7 +181,7 @@ Partial Public Class frmLine
                                 Name_Xlt = Name_Xlt.Replace(".xlt", ".ots")
                             End If
                             Nameur = FileNameToURL(UserXLT_Dir & "\" & Name_Xlt.Trim)
-                            att(0) = MakePropertyValue("As Template", True)
+                            att(0) = MakePropertyValue("AsTemplate", True)
                             ' The document is loaded hidden and shown only at the end, after
                             ' all rows are filled.
                             att(1) = MakePropertyValue("Hidden", True)
@@ -198,7 +198,7 @@ Partial Public Class frmLine
                             End If
 
                             Nameur = FileNameToURL(XLT_Dir & "\" & Name_Xlt.Trim)
-                            att(0) = MakePropertyValue("As Template", True)
+                            att(0) = MakePropertyValue("AsTemplate", True)
                             att(1) = MakePropertyValue("Hidden", True)
 
                             oDoc2 = oDesktop.loadComponentFromUrl(Nameur, "_blank", 0, att)
@@ -554,7 +554,7 @@ Partial Public Class frmLine
                         worker.ReportProgress(28)
                         '{{ 1-ви Под.Таблица}}
 
-                        If (N_Table2 <> "") And (i_z2 <> 0) And (In_a2 <> 0) Then
+                        If (N_Table2 <> "") And flg_j Then
                             TabVert = In_a2 - i_z2
                             ' An empty detail table blanks its mapped cells so the column
                             ' names do not appear in the report. The master table gets no such
@@ -647,7 +647,7 @@ Partial Public Class frmLine
                         worker.ReportProgress(46)
                         '2-ра Подчинена Таблица
 
-                        If (N_Table3 <> "") And (i_z3 <> 0) And (In_a3 <> 0) Then
+                        If (N_Table3 <> "") And flg_k Then
 
                             TabVert = In_a3 - i_z3
 
@@ -727,7 +727,7 @@ Partial Public Class frmLine
                         End If
                         worker.ReportProgress(64)
                         'Код за 3-та подчинена таблица 
-                        If (N_Table4 <> "") And (i_z4 <> 0) And (In_a4 <> 0) Then
+                        If (N_Table4 <> "") And flg_l Then
 
                             TabVert = In_a4 - i_z4
 
@@ -808,7 +808,7 @@ Partial Public Class frmLine
                         End If
 
                         worker.ReportProgress(82)
-                        If (N_Table5 <> "") And (i_z5 <> 0) And (In_a5 <> 0) Then
+                        If (N_Table5 <> "") And flg_w Then
 
                             TabVert = In_a5 - i_z5
 
@@ -886,9 +886,9 @@ Partial Public Class frmLine
                             Next
                         End If
 
-                        ' Success depends only on the master section having been found.
+                        ' Success depends on a section of any table having been found.
                         ' Otherwise NoudalXlStr is shown and progress stops below 100.
-                        If flg_i Then
+                        If flg_i Or flg_j Or flg_k Or flg_l Or flg_w Then
                             worker.ReportProgress(100)
                             If ToExcel Then
                                 Try
@@ -926,6 +926,7 @@ Partial Public Class frmLine
                 ' stays open for the user. Releasing the COM object and collecting drops this
                 ' process's hold on the Excel instance.
                 If ToExcel Then
+                    ExcelApp.DisplayAlerts = True
                     ExcelApp.Visible = True
                     If System.Runtime.InteropServices.Marshal.IsComObject(ExcelApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcelApp)
                     ExcelApp = Nothing
