@@ -83,7 +83,7 @@ Partial Public Class frmLine
                             If Not IO.File.Exists(UserXLT_Dir & "\" & m_Name_Xlt.Trim) Then m_Name_Xlt = m_Name_Xlt.Replace(".xlt", ".ots")
                             DocUrl = FileNameToURL(UserXLT_Dir & "\" & m_Name_Xlt.Trim)
                             '' ------------------------ START --------------------------
-                            Par2(0) = MakePropertyValue("As Template", True)
+                            Par2(0) = MakePropertyValue("AsTemplate", True)
                             Par2(1) = MakePropertyValue("Hidden", True)
                             Doc = oDocument.loadComponentFromUrl(DocUrl, "_blank", 0, Par2)
                         End If
@@ -93,7 +93,7 @@ Partial Public Class frmLine
                         Else
                             If Not IO.File.Exists(XLT_Dir & "\" & m_Name_Xlt.Trim) Then m_Name_Xlt = m_Name_Xlt.Replace(".xlt", ".ots")
                             DocUrl = FileNameToURL(XLT_Dir & "\" & m_Name_Xlt.Trim)
-                            Par2(0) = MakePropertyValue("As Template", True)
+                            Par2(0) = MakePropertyValue("AsTemplate", True)
                             Par2(1) = MakePropertyValue("Hidden", True)
                             Doc = oDocument.loadComponentFromUrl(DocUrl, "_blank", 0, Par2)
                         End If
@@ -207,6 +207,7 @@ Partial Public Class frmLine
                 If ToExcel Then '  ======= В Excel ======
                     ' Excel is made visible before its reference is released, so the user keeps
                     ' the filled workbook open.
+                    ExcVar.DisplayAlerts = True
                     ExcVar.Visible = True
                     If System.Runtime.InteropServices.Marshal.IsComObject(ExcVar) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ExcVar)
                     ExcVar = Nothing
