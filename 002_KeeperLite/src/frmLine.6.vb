@@ -352,7 +352,7 @@ Partial Public Class frmLine
                         'заполнение строк
                         'вставляем в конец
 
-                        If (nsta <> 0) And (NStrF <> 0) Then
+                        If sta Then
 
                             ' These are block spans minus one. Fields on rows 5 and 6 give NStarF
                             ' = 1, a two-row block. NStarF_crit stays 0 when the template has no
@@ -748,14 +748,15 @@ Partial Public Class frmLine
                 ' Excel stays running and visible with the filled workbook, and only this
                 ' process's COM reference is released.
                 If ToExcel Then
+                    BuRes.DisplayAlerts = True
                     BuRes.Visible = True
                     If Marshal.IsComObject(BuRes) Then Marshal.ReleaseComObject(BuRes)
                     BuRes = Nothing
                     GC.Collect()
                 Else
                     ' The document was loaded hidden, so its window is shown here. If loading
-                    ' failed, BuDoc is Nothing and the outer handler reports the error.
-                    BuDoc.getCurrentController.getFrame.getContainerWindow.setVisible(True)
+                    ' failed, BuDoc is Nothing and nothing is shown.
+                    If Not BuDoc Is Nothing Then BuDoc.getCurrentController.getFrame.getContainerWindow.setVisible(True)
 
                     s_Sheet = Nothing
                     BuDoc = Nothing
