@@ -263,6 +263,7 @@ Partial Public Class frmLine
 
                     ' Excel is left open and visible for the user. Only this process's COM
                     ' reference is released.
+                    xspreadsheetdocument.DisplayAlerts = True
                     xspreadsheetdocument.Visible = True
 
                     If IsComObject(xspreadsheetdocument) Then ReleaseComObject(xspreadsheetdocument)
