@@ -91,4 +91,19 @@ Public Class ReportTests
         AssertFilled(Shown())
     End Sub
 
+    ' The certificate export (Export_At_Excel1) switches to en-US only while it talks to Excel: a
+    ' Russian user's dates and numbers keep their format afterwards.
+    <Fact>
+    Public Sub ExcelExportLeavesTheCultureAsItWas()
+        ToExcel = True
+        Dim old As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ru-RU")
+        Try
+            Export_At_Excel1("Device\DeviceList.xlt", "Device", Devices(), "tblDevice", 20, 20, True, 20, 20, Markers(), 1, False, Nothing)
+            Assert.Equal("ru-RU", Threading.Thread.CurrentThread.CurrentCulture.Name)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = old
+        End Try
+    End Sub
+
 End Class
