@@ -16,7 +16,7 @@ Partial Public Class frmMain
                 If CStr(ex.ActiveSheet.Cells(StartCode + 3, i).value) <> "" Then
                     If CStr(ex.ActiveSheet.Cells(StartCode + 1, i).value) <> "" Then
 
-                        If sFields.IndexOf(Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 0) & "." & Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, ex.ActiveSheet.Cells(StartCode + 1, i).value)) < 0 Then
+                        If (sFields & ",").IndexOf(" As " & Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 0) & "_" & Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, ex.ActiveSheet.Cells(StartCode + 1, i).value) & ",") < 0 Then
                             sFields = sFields + IIf(sFields.Trim.Length = 0, " ", ", ") +
                             IIf(ex.ActiveSheet.Cells(StartCode + 2, i).value <> "", ex.ActiveSheet.Cells(StartCode + 2, i).value + "(", "") + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 0) + "." + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, ex.ActiveSheet.Cells(StartCode + 1, i).value) +
                             IIf(ex.ActiveSheet.Cells(StartCode + 2, i).value <> "", ")", "") + " As " + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 0) + "_" + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, ex.ActiveSheet.Cells(StartCode + 1, i).value)
@@ -74,8 +74,8 @@ Partial Public Class frmMain
                     If (CStr(ex.GetCellByPosition(i, StartCode + 1).string) <> "") Or _
                     (Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode + 1).string) <> "0") Then
 
-                        If sFields.IndexOf(Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), 0) & "." & _
-                                            Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode + 1).string))) < 0 Then
+                        If (sFields & ",").IndexOf(" As " & Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), 0) & "_" & _
+                                            Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode + 1).string)) & ",") < 0 Then
                             sFields = sFields + IIf(sFields.Trim.Length = 0, " ", ", ") + _
                             IIf((CStr(ex.GetCellByPosition(i, StartCode + 2).string) <> "") Or _
                             (Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode + 2).string) <> "0"), _
