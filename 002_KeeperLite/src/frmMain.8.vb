@@ -16,7 +16,7 @@ Partial Public Class frmMain
 
     Private Sub add_from1(ByRef sFrom As String, ByVal s As String)
         If s <> "" Then
-            If sFrom.IndexOf(s & " ") < 0 Then sFrom = sFrom & IIf(sFrom.Trim <> "", ", ", "") & s & " "
+            If (" " & sFrom).IndexOf(" " & s & " ") < 0 Then sFrom = sFrom & IIf(sFrom.Trim <> "", ", ", "") & s & " "
         End If
     End Sub
 
