@@ -11,7 +11,7 @@ Partial Public Class frmReports
             ' Scanning stops at row MaxString * 4, or at the first empty table-index cell.
             While StartCode < MaxString * 4
                 Dim t2 As frmReports.TNode
-                If ex.ActiveSheet.Cells(StartCode, i).value <> "" Then
+                If CStr(ex.ActiveSheet.Cells(StartCode, i).value) <> "" Then
                     t2 = New frmReports.TNode
                     t2.Tag = ex.ActiveSheet.Cells(StartCode, i).value
                     StartCode = StartCode + 1
@@ -21,8 +21,8 @@ Partial Public Class frmReports
                     StartCode = StartCode + 1
                     ' A non-empty flag cell checks the node. The value "2" also marks it as a
                     ' header.
-                    t2.Checked = CBool(IIf(ex.ActiveSheet.Cells(StartCode, i).value <> "", True, False))
-                    t2.Zag = CBool(IIf((ex.ActiveSheet.Cells(StartCode, i).value <> ""), IIf(ex.ActiveSheet.Cells(StartCode, i).value = "2", True, False), False))
+                    t2.Checked = CBool(IIf(CStr(ex.ActiveSheet.Cells(StartCode, i).value) <> "", True, False))
+                    t2.Zag = CBool(IIf((CStr(ex.ActiveSheet.Cells(StartCode, i).value) <> ""), IIf(ex.ActiveSheet.Cells(StartCode, i).value = "2", True, False), False))
                     StartCode = StartCode + 1
                     If t2.KodField = "" Then
                         t2.ImageIndex = 0
@@ -50,7 +50,7 @@ Partial Public Class frmReports
                     ' An empty cell in this column after a node means the following rows are its
                     ' children, one column to the right.
                     If StartCode < MaxString * 4 Then
-                        If ex.ActiveSheet.Cells(StartCode, i).value = "" Then
+                        If CStr(ex.ActiveSheet.Cells(StartCode, i).value) = "" Then
 
                             fill_TX2(t2, StartCode, ex, MaxString, i + 1)
                         End If
