@@ -994,10 +994,10 @@ Public Class frmList
     ''' </summary>
     Private Sub frmList_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Me.Cursor = Cursors.WaitCursor
+        SaveLsv(Me, lsv)
         lsv.Dispose()
         iml1.Dispose()
         ds.Dispose()
-        SaveLsv(Me, lsv)
         Me.Cursor = Cursors.Default
     End Sub
 
