@@ -909,11 +909,11 @@ Public Class frmShowOrder
         If c.State = ConnectionState.Open Then
             c.Close()
         End If
+        Module_Main.SaveLsv(Me, lsv1)
         lsv1.Dispose()
         iml1.Dispose()
         ds.Dispose()
 
-        Module_Main.SaveLsv(Me, lsv1)
         Me.Cursor = Cursors.Default
     End Sub
 
