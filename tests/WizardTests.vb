@@ -199,4 +199,48 @@ Public Class WizardTests
         Assert.Equal("Device_InvNom" & vbTab & "Device_Price" & vbTab & "SprModel_Name" & vbTab & "SprPlace_Name", lines(Array.IndexOf(lines, "[List]") + 2))
     End Sub
 
+    ' Два поля одной таблицы, имя одного - начало имени другого: в запрос идут оба.
+    <Fact>
+    Public Sub Wizard_FieldWhoseNameStartsAnotherIsKept()
+        Using c As New SqliteConnection("Data Source=" & Path.Combine(Dir, "Keeper Lite.mdb"))
+            c.Open()
+            Using cmd As New SqliteCommand("create table tblDeviceMolPeople (fldKodDeviceMolPeople text primary key, fldKodDevice text, fldKodMolPeople text)", c)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        frmReports.fill_TableInfo()
+        Using f As New frmReports
+            f.Show()
+            OnForm("MessageBoxForm", Sub(m) Answer(m, ""))
+            f.cmbMainTable.SelectedIndex = f.cmbMainTable.Items.IndexOf("DeviceMolPeople - tblDeviceMolPeople")
+            Node(f.trv2.Nodes, "fldKodDeviceMolPeople").Checked = True
+            Node(f.trv2.Nodes, "fldKodDevice").Checked = True
+            f.Button1.PerformClick()
+            Assert.Equal(" tblDeviceMolPeople.fldKodDeviceMolPeople As tblDeviceMolPeople_fldKodDeviceMolPeople, tblDeviceMolPeople.fldKodDevice As tblDeviceMolPeople_fldKodDevice", PSQFields)
+        End Using
+    End Sub
+
+    ' Пересборка существующего шаблона, прерванная ошибкой (номер строки не число), оставляет
+    ' файл пользователя на месте.
+    <Fact>
+    Public Sub Template_RebuildFailed_UserFileKept()
+        Using f As frmReports = Build()
+            f.tNameFile.Text = "Devices"
+            f.Button8.PerformClick()
+        End Using
+        Dim before() As Byte = File.ReadAllBytes(Path.Combine(Dir, "Devices.xlt"))
+        Using f As frmReports = Build()
+            f.tNameFile.Text = "Devices" : f.Job1.Text = "x"
+            OnForm("MessageBoxForm", Sub(m1)
+                                         Answer(m1, "")
+                                         OnForm("MessageBoxForm", Sub(m2)
+                                                                      m2.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()
+                                                                      OnForm("MessageBoxForm", Sub(m3) Answer(m3, ""))
+                                                                  End Sub)
+                                     End Sub)
+            f.Button8.PerformClick()
+        End Using
+        Assert.Equal(before, File.ReadAllBytes(Path.Combine(Dir, "Devices.xlt")))
+    End Sub
+
 End Class
