@@ -166,9 +166,9 @@ Partial Public Class frmImportMag
             Case s_Tip10 : add_text(t.DateSetup, s_Name, dr("fldK"))
             Case s_Tip11
                 Try
-                    ' A decimal point becomes a comma, so "3.5" is stored as "3,5".
-                    s_Name = s_Name.Replace(".", ",")
-                    t.Capacity = s_Name
+                    ' A decimal comma becomes a point, so "3,5" and "3.5" both give 3.5.
+                    s_Name = s_Name.Replace(",", ".")
+                    t.Capacity = Double.Parse(s_Name, Globalization.CultureInfo.InvariantCulture)
                 Catch ex As Exception
 
                 End Try
