@@ -32,7 +32,11 @@ Partial Public Class frmImport
         Dim ci_clone As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
 
         If cur_Coding = sccc6 Then
-            xlApp = CreateObject("Excel.Application")
+            Try
+                xlApp = CreateObject("Excel.Application")
+            Catch ex As Exception
+                xlApp = Nothing
+            End Try
             If xlApp Is Nothing Then
                 Exit Sub
             End If
@@ -300,7 +304,7 @@ Partial Public Class frmImport
             mm = trv.GetNodeCount(False) - 1
 
 
-            ij = ij + 1
+            ij = tn.Index + 1
         Loop
     End Sub
     ''' <summary>
@@ -324,7 +328,7 @@ Partial Public Class frmImport
                 tt.Nodes.Add(tn)
                 setup_tree1(tn)
                 ' Removing a root shifts the later ones down, so the scan starts over.
-                i = 0
+                i = -1
             End If
             mm = trv.GetNodeCount(False) - 1
 
