@@ -389,6 +389,11 @@ Partial Public Class frmCfk
     Private Sub MenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles item_move.Click
         If t_drop Is Nothing Then Return
         If trv2.SelectedNode Is Nothing Then Return
+        Dim n As TreeNode = trv2.SelectedNode
+        Do While n IsNot Nothing
+            If n Is t_drop Then Return
+            n = n.Parent
+        Loop
 
 
         t_drop.Remove()
