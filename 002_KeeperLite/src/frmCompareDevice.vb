@@ -762,6 +762,9 @@ Public Class frmCompareDevice
                                     da3.Fill(ds1, "tblSprModel")
                                 End If
 
+                                If ds1.Tables("tblSprModel").Rows.Count > 0 Then
+                                s2 = ds1.Tables("tblSprModel").Rows(0).Item("fldKodModel")
+                                Else
                                 ds1.Clear()
                                 tblNew = ds1.Tables("tblSprModel").NewRow()
                                 add_tmp(tblNew, "fldKodModel")
@@ -795,6 +798,7 @@ Public Class frmCompareDevice
                                 End If
 
                                 s2 = tblNew.Item("fldKodModel")
+                                End If
 
 
                             End If
