@@ -395,4 +395,30 @@ Public Class ImportTests
         Assert.Equal(3L, CLng(Db("select count(*) from tblProgramms where fldKodPlace='P1'")))
         Assert.Equal(1L, CLng(Db("select count(*) from tblProgramms, tblSprProgramms where tblProgramms.fldKodProgramm=tblSprProgramms.fldKodProgramm and fldKodPlace='P1' and fldNameProg='Firefox'")))
     End Sub
+
+    ' Ёмкость с десятичной точкой ("Size = 1.5") импорт .cfk записывает в модель как 1.5, а не 15.
+    <Fact>
+    Public Sub CfkImport_CapacityWithDecimalPoint_StoredAsIs()
+        Using f As New frmCfk
+            f.Show()
+            C(f, "t_Name").Text = "Диски" : C(f, "t_Rasd1").Text = "-" : C(f, "t_F").Text = "dsk"
+            Press(f, "Button1")
+            Group(f, "Диск", "DiskDrive")
+            Par(f, 0, "Type", "Диск")
+            Par(f, 1, "Name", "")
+            Par(f, 10, "Size", "")
+            f.Close()
+        End Using
+        File.WriteAllText(Path.Combine(Cfk_dir, "pc1.dsk"), Hdr("DiskDrive") & vbCrLf & vbCrLf & "Name = HDD 1" & vbCrLf & "Size = 1.5" & vbCrLf & vbCrLf & Hdr("Changes") & vbCrLf)
+        Using f As New frmImport
+            f.Show()
+            SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
+            SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Диски'")))
+            SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.dsk"))
+            Call_(f, "decod")
+            Actor = AddressOf PickP1
+            CType(C(f, "MenuItem3"), ToolStripMenuItem).PerformClick()
+        End Using
+        Assert.Equal(1.5, CDbl(Db("select fldCapacity from tblSprModel where fldNameModel='HDD 1'")))
+    End Sub
 End Class
