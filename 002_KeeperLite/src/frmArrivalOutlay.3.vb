@@ -307,7 +307,7 @@ Partial Public Class frmArrivalOutlay
                     ds.Tables("tblArrival").Rows(0).Item("fldRest") -= showQ
                     If ds.Tables("tblArrival").Rows(0).Item("fldRest") < 0 Then ds.Tables("tblArrival").Rows(0).Item("fldRest") = 0
 
-                    For Each item In lsv1.SelectedItems
+                    For Each item In New ListViewItem() {lsv1.SelectedItems(0)}
                         item.SubItems(6).Text = ds.Tables("tblArrival").Rows(0).Item("fldRest")
                     Next
                     ' The remainder is saved only when fff1 is set. The list column has already
