@@ -114,7 +114,7 @@ Partial Public Class frmArrivalOutlay
                 ' A rest larger than the received quantity is cut back to that quantity. The
                 ' message is shown in every case.
                 If qq1 > qq And qq1 > 0 And qq > 0 Then
-                    tblCommand("UPDATE tblArrivalOutlay SET fldRest=" + qq.ToString + " WHERE fldKodArrivalOutlay='" _
+                    tblCommand("UPDATE tblArrivalOutlay SET fldRest=" + qq.ToString(System.Globalization.CultureInfo.InvariantCulture) + " WHERE fldKodArrivalOutlay='" _
                            + Replace(CStr(lsv1.SelectedItems(0).Tag), "'", "''") + "' ")
                 End If
                 MsgShow(Me, s10, 0, s9)
