@@ -48,15 +48,15 @@ Partial Public Class frmArrivalOutlay
         ' tblSprPeople row in the join below.
         sdaOutlay.SelectCommand.CommandText = "SELECT tblSprDop.fldNameDop, tblSprFirm.fldName as fldNameFirm, tblArrivalOutlay.*, tblTypeOutlay.fldNameTypeOutlay, tblModelOutlay.fldNameModelOutlay, tblEdizm.fldName, tblSprSupplier.fldName AS fldNameSupplier FROM tblArrivalOutlay, tblTypeOutlay, tblModelOutlay, tblEdizm, tblSprSupplier, tblSprFirm, tblSprDop " & _
             "WHERE tblArrivalOutlay.fldKodTypeOutlay = tblTypeOutlay.fldKodTypeOutlay AND tblArrivalOutlay.fldKodModelOutlay = tblModelOutlay.fldKodModelOutlay AND tblTypeOutlay.fldKodTypeOutlay = tblModelOutlay.fldKodTypeOutlay AND tblArrivalOutlay.fldKodEdizm = tblEdizm.fldKodEdizm AND tblArrivalOutlay.fldKodSupplier = tblSprSupplier.fldKodSupplier AND tblArrivalOutlay.fldKodPayer=tblSprFirm.fldKodFirm AND tblArrivalOutlay.fldKodAdd=tblSprDop.fldKodAdd AND " & _
-            "tblArrivalOutlay.fldDate>=? and tblArrivalOutlay.fldDate<=? " & _
-            " and tblArrivalOutlay.fldDateLife>=? and tblArrivalOutlay.fldDateLife<=? and tblArrivalOutlay.fldKodPeopleM='xxx' " & s_x1
+            "tblArrivalOutlay.fldDate>=? and tblArrivalOutlay.fldDate<? " & _
+            " and tblArrivalOutlay.fldDateLife>=? and tblArrivalOutlay.fldDateLife<? and tblArrivalOutlay.fldKodPeopleM='xxx' " & s_x1
 
         ' Second half joins tblSprPeople; both halves must keep the same column list for UNION
         ' ALL.
         sdaOutlay.SelectCommand.CommandText = sdaOutlay.SelectCommand.CommandText & " UNION ALL SELECT tblSprDop.fldNameDop, tblSprFirm.fldName as fldNameFirm, tblArrivalOutlay.*, tblTypeOutlay.fldNameTypeOutlay, tblModelOutlay.fldNameModelOutlay, tblEdizm.fldName, tblSprSupplier.fldName AS fldNameSupplier FROM tblArrivalOutlay, tblTypeOutlay, tblModelOutlay, tblEdizm, tblSprSupplier, tblSprFirm, tblSprDop, tblSprPeople " & _
             "WHERE tblArrivalOutlay.fldKodTypeOutlay = tblTypeOutlay.fldKodTypeOutlay AND tblArrivalOutlay.fldKodModelOutlay = tblModelOutlay.fldKodModelOutlay AND tblTypeOutlay.fldKodTypeOutlay = tblModelOutlay.fldKodTypeOutlay AND tblArrivalOutlay.fldKodEdizm = tblEdizm.fldKodEdizm AND tblArrivalOutlay.fldKodSupplier = tblSprSupplier.fldKodSupplier AND tblArrivalOutlay.fldKodPayer=tblSprFirm.fldKodFirm AND tblArrivalOutlay.fldKodAdd=tblSprDop.fldKodAdd AND " & _
-            "tblArrivalOutlay.fldDate>=? and tblArrivalOutlay.fldDate<=? " & _
-            " and tblArrivalOutlay.fldDateLife>=? and tblArrivalOutlay.fldDateLife<=? and tblArrivalOutlay.fldKodPeopleM=tblSprPeople.fldKodPeople  " & s_x1
+            "tblArrivalOutlay.fldDate>=? and tblArrivalOutlay.fldDate<? " & _
+            " and tblArrivalOutlay.fldDateLife>=? and tblArrivalOutlay.fldDateLife<? and tblArrivalOutlay.fldKodPeopleM=tblSprPeople.fldKodPeople  " & s_x1
 
         ' ORDER BY applies to the whole union.
         sdaOutlay.SelectCommand.CommandText = sdaOutlay.SelectCommand.CommandText & " ORDER BY tblArrivalOutlay.fldDate , tblTypeOutlay.fldNameTypeOutlay, tblModelOutlay.fldNameModelOutlay"
@@ -108,8 +108,8 @@ Partial Public Class frmArrivalOutlay
             ' d_x1F and d_x2F must parse as dates for CDate or this throws.
             sdaOutlay.SelectCommand.Parameters("fldDateLife").Value = CDate(d_x1F)
             sdaOutlay.SelectCommand.Parameters("fldDateLife2").Value = CDate(d_x1F)
-            sdaOutlay.SelectCommand.Parameters("fldDateLife1").Value = CDate(d_x2F)
-            sdaOutlay.SelectCommand.Parameters("fldDateLife3").Value = CDate(d_x2F)
+            sdaOutlay.SelectCommand.Parameters("fldDateLife1").Value = CDate(d_x2F).AddDays(1)
+            sdaOutlay.SelectCommand.Parameters("fldDateLife3").Value = CDate(d_x2F).AddDays(1)
         End If
         ' Fill adds to "tblArr"; the Clear at the top keeps rows from a previous load out.
         sdaOutlay.Fill(ds, "tblArr")
