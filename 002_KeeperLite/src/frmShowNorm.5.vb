@@ -462,6 +462,7 @@ Partial Public Class frmShowNorm
                                         "FROM tblNorm, tblMotionOutlay, tblArrivalOutlay, tblTypeOutlay " & _
                                         "WHERE tblNorm.fldKodTypeOutlay=tblArrivalOutlay.fldKodTypeOutlay " & _
                                         "AND tblNorm.fldKodTypeOutlay=tblTypeOutlay.fldKodTypeOutlay " & _
+                                        "AND tblNorm.fldKodModelOutlay='xxx' " & _
                                         "AND tblMotionOutlay.fldKodArrivalOutlay=tblArrivalOutlay.fldKodArrivalOutlay " & _
                                         "AND tblMotionOutlay.fldKodPeople=tblNorm.fldKodPeople " & _
                                         "AND tblMotionOutlay.fldKodPlace=tblNorm.fldKodPlace " & _
@@ -484,6 +485,7 @@ Partial Public Class frmShowNorm
                                         "FROM tblNorm, tblDevice, tblSprType " & _
                                         "WHERE tblNorm.fldKodType=tblDevice.fldKodType " & _
                                         "AND tblNorm.fldKodType=tblSprType.fldKodType " & _
+                                        "AND tblNorm.fldKodModel='xxx' " & _
                                         "AND tblNorm.fldKodPeople=tblDevice.fldKodPeople " & _
                                         "AND tblNorm.fldKodPlace=tblDevice.fldKodPlace " & _
                                         "AND tblNorm.fldKodDepot=tblDevice.fldKodDepot " & wf2 & wf2Sql2 & " GROUP BY fldKodNorm "
