@@ -362,4 +362,16 @@ Public Class ConsumablesTests
         Assert.Equal(1, lsv.Items.Count)
         Assert.Equal(kod, lsv.Items(0).Tag)
     End Sub
+
+    ' Правило: фильтр по дате поставки до вчерашнего дня не показывает партию, поставленную сегодня.
+    <Fact>
+    Public Sub Batches_DateRangeEndsYesterday_TodaysBatchNotListed()
+        Dim f As frmArrivalOutlay = Open(Of frmArrivalOutlay)()
+        NewBatch(f, 10)
+        C(f, "cDateA").Checked = True
+        CType(C(f, "DateA"), DateTimePicker).Value = Today.AddDays(-10)
+        CType(C(f, "DateA1"), DateTimePicker).Value = Today.AddDays(-1)
+        Click(f, "Button9_Click")
+        Assert.Equal(0, CType(C(f, "lsv1"), ListView).Items.Count)
+    End Sub
 End Class
