@@ -374,4 +374,28 @@ Public Class ConsumablesTests
         Click(f, "Button9_Click")
         Assert.Equal(0, CType(C(f, "lsv1"), ListView).Items.Count)
     End Sub
+
+    ' Правило: норма на вид материала (тип и вид заданы) считает факт по этому виду: на складе 5
+    ' картриджей другого вида того же типа - факт 0, не 5.
+    <Fact>
+    Public Sub Norm_OnKind_CountsOnlyThatKind()
+        Dim a As frmArrivalOutlay = Open(Of frmArrivalOutlay)()
+        NewBatch(a, 5)
+        MoveBatch(a, 5, "Depot", "D1")
+        Ins("tblModelOutlay", "fldKodModelOutlay", "MO2", "fldKodTypeOutlay", "TO1", "fldNameModelOutlay", "CE285A", "fldLife", 365)
+        strKodNorm = "0"
+        Dim f As frmShowNorm = Open(Of frmShowNorm)()
+        C(f, "txtNameNorm").Text = "CE285A на складе"
+        C(f, "cTypeOutlay").Checked = True
+        C(f, "cModelOutlay").Checked = True
+        C(f, "txtModelOutlay").Tag = "MO2"
+        C(f, "cDepot").Checked = True
+        C(f, "txtDepot").Tag = "D1"
+        C(f, "txtNorm").Text = "2"
+        C(f, "txtCRValue").Text = "1"
+        Click(f, "Button7_Click")
+        Dim lsv As ListView = C(f, "lsv1")
+        Assert.NotEmpty(lsv.Items)
+        Assert.All(lsv.Items.Cast(Of ListViewItem), Sub(i) Assert.Equal("0", i.SubItems(5).Text))
+    End Sub
 End Class
