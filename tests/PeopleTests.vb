@@ -372,4 +372,25 @@ Public Class PeopleTests
         Assert.EndsWith("PC-IVANOV", p.Text)
     End Sub
 
+    ' Rule: of several devices moved at once, only those with the history mark get a history line.
+    <Fact>
+    Public Sub MoveToDepot_HistoryOnlyForMarkedDevices()
+        Dim p As MTr = NewPerson()
+        Dim marked As String = NewDevice(p)
+        Dim other As String = NewDevice(p, False)
+        Click("Button60_Click")
+        Assert.Equal(marked, CType(DevTree.Nodes(0), MDev).KodDevice)
+        Dim depot As String = Db("select fldKodDepot from tblSprDepot")
+        Answers("frmSeleDepot") = Sub(w)
+                                       strKodDepot = depot : enable_Depot = True
+                                   End Sub
+        For Each n As TreeNode In DevTree.Nodes
+            n.Checked = True
+        Next
+        Click("Button55_Click")
+        Assert.Equal(depot, Db("select fldKodDepot from tblDevice where fldKodDevice=?", other))
+        Assert.Equal(1, CInt(Db("select count(*) from tblHistoryMove")))
+        Assert.Equal(marked, Db("select fldKodDevice from tblHistoryMove"))
+    End Sub
+
 End Class
