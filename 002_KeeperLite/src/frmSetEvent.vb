@@ -703,12 +703,12 @@ Public Class frmSetEvent
         Me.Cursor = Cursors.WaitCursor
         ' Only c1 is closed here; c2 is not touched.
         If c1.State = ConnectionState.Open Then c1.Close()
+        SaveLsv(Me, lsv1)
+        SaveLsv(Me, lsv2)
         lsv1.Dispose()
         lsv2.Dispose()
         iml1.Dispose()
         iml2.Dispose()
-        SaveLsv(Me, lsv1)
-        SaveLsv(Me, lsv2)
         ds1.Dispose()
         Me.Cursor = Cursors.Default
     End Sub
