@@ -400,10 +400,11 @@ Public Class frmSprModelNew
         Dim tf As String
         tf = System.IO.Path.GetTempFileName
         pct1.Image.Save(tf)
-        ' New Byte(1500) gives 1501 bytes (indexes 0 to 1500). The icon file read in must fit in
-        ' this buffer, and the stored value is always 1501 bytes, zero-padded after the image.
+        ' New Byte(1500) gives 1501 bytes (indexes 0 to 1500). A smaller icon file is stored as
+        ' 1501 bytes, zero-padded after the image; a larger one gets a buffer of its own length.
         data = New Byte(1500) {}
         fs = New FileStream(tf, FileMode.OpenOrCreate, FileAccess.Read)
+        If fs.Length > data.Length Then data = New Byte(CInt(fs.Length) - 1) {}
         fs.Read(data, 0, CInt(fs.Length))
         dr1("fldIcoType") = data
         iml1.Images.Add(Image.FromStream(New MemoryStream(data)))
@@ -674,11 +675,12 @@ Public Class frmSprModelNew
                 Dim fs As FileStream
                 Dim tf As String
                 tf = System.IO.Path.GetTempFileName
-                ' The icon is stored in ICO format, and the same 1501-byte buffer limit as in
-                ' subAdd applies.
+                ' The icon is stored in ICO format, in the same 1501-byte buffer as in subAdd, or a
+                ' larger one for a larger file.
                 selected_image.Save(tf, Imaging.ImageFormat.Icon)
                 fs = New FileStream(tf, FileMode.OpenOrCreate, FileAccess.Read)
                 data = New Byte(1500) {}
+                If fs.Length > data.Length Then data = New Byte(CInt(fs.Length) - 1) {}
                 fs.Read(data, 0, CInt(fs.Length))
                 ds.Tables("tblSprType").Rows(0)("fldIcoType") = data
                 fs.Close()
