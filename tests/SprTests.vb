@@ -321,4 +321,28 @@ Public Class SprTests
             f.Close()
         End Using
     End Sub
+
+    ' Окно моделей: пёстрый рисунок типа 32x32, чей файл длиннее 1501 байта, тоже сохраняется.
+    <Fact>
+    Public Sub ModelWindow_ColourfulTypeIconChosenInIcon()
+        BuiltDb("")
+        Module_Main.User_Pictures = Path.Combine(Path.GetTempPath(), "hspr_" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(Module_Main.User_Pictures)
+        Dim rnd As New Random(1)
+        Using b As New Drawing.Bitmap(32, 32)
+            For x As Integer = 0 To 31 : For y As Integer = 0 To 31 : b.SetPixel(x, y, Drawing.Color.FromArgb(rnd.Next(256), rnd.Next(256), rnd.Next(256))) : Next : Next
+            b.SetPixel(8, 8, Drawing.Color.Red)
+            b.Save(Path.Combine(Module_Main.User_Pictures, "pc.png"), Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Using m As New frmMain
+            Dim f As frmSprModelNew = Models(m)
+            Dim kod As String = f.trvType.SelectedNode.Tag
+            Answering(AddressOf f.btnImg.PerformClick, Sub(w) CType(w, frmIcon).btnOk.PerformClick())
+            Using ms As New MemoryStream(CType(Rows("select fldIcoType from tblSprType where fldKodType='" & kod & "'").Rows(0)(0), Byte())),
+                  img As New Drawing.Bitmap(ms)
+                Assert.Equal(Drawing.Color.Red.ToArgb, img.GetPixel(8, 8).ToArgb)
+            End Using
+            f.Close()
+        End Using
+    End Sub
 End Class
