@@ -749,7 +749,7 @@ Public Class frmShowPrograms
         f.ShowDialog(Me)
         ' The code of the current choice is taken before the list is rebuilt, so the same program
         ' can be selected again afterwards.
-        Dim ss As String = ar_L(cmb.SelectedIndex)
+        Dim ss As String = If(cmb.SelectedIndex >= 0, ar_L(cmb.SelectedIndex), Nothing)
 
 
         ds1 = New DataSet
@@ -781,7 +781,7 @@ Public Class frmShowPrograms
         ' A code chosen in the dialog wins; otherwise the previous choice is restored.
         If PSprKod <> "xxx" Then
             set_indexM(ar_L, PSprKod, cmb)
-        Else
+        ElseIf ss IsNot Nothing Then
             set_indexM(ar_L, ss, cmb)
         End If
         ' PEnableSprSele and PSprKod are shared with the dictionary form, so they go back to their
@@ -921,7 +921,7 @@ Public Class frmShowPrograms
             lsv1.Select()
         Else
             ' With an empty list the detail fields are reset, so a new entry can be typed at once.
-            cmbProg.SelectedIndex = 0
+            If cmbProg.Items.Count > 0 Then cmbProg.SelectedIndex = 0
             txtInvNom.Text = EmptyString
             txtPrice.Text = 0
             txtBillNom.Text = EmptyString
