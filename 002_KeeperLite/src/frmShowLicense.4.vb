@@ -23,7 +23,7 @@ Partial Public Class frmShowLicense
         Dim k As String
         ' The code of the previous selection is read before the combo is refilled. If the dialog
         ' picks nothing, it is used to restore the selection.
-        k = cb(c.SelectedIndex)
+        If c.SelectedIndex >= 0 Then k = cb(c.SelectedIndex)
 
         Dim ds2 As DataSet
         ds2 = New DataSet
@@ -63,7 +63,7 @@ Partial Public Class frmShowLicense
         ' previous selection.
         If PSprKod <> "xxx" Then
             set_indexM(cb, PSprKod, c)
-        Else
+        ElseIf k IsNot Nothing Then
             set_indexM(cb, k, c)
         End If
         PEnableSprSele = False
