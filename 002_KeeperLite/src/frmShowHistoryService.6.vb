@@ -118,10 +118,10 @@ Partial Public Class frmShowHistoryService
             txtPrice.Text = 0
             txtPrice1.Text = 0
             txtTime.Text = 0
-            txtHar.Tag = EmptyString
+            txtHar.Text = EmptyString
             txtNote.Text = EmptyString
             txtNAkt.Text = EmptyString
-            txtGar.Tag = EmptyString
+            txtGar.Text = EmptyString
             Set_RecDate(EmptyString, txtDateakt)
             tPeople.Text = EmptyString
             tPeople.Tag = "xxx"
