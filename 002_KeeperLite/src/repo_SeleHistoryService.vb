@@ -245,7 +245,7 @@ Public Class repo_SeleHistoryService
         ' arrService and arrSupp hold the codes in the same order the combo items were added, so
         ' SelectedIndex picks the matching code.
         If cService.Checked = True Then fil1 = fil1 & " and tblHistoryService.fldKodService='" & arrService(cmbService.SelectedIndex) & "' "
-        If cSupplier.Checked = True Then fil1 = fil1 & " and tblHistoryService.fldKodSupplier='" & arrSupp(cmbSupplier.SelectedIndex) & "' "
+        If cSupplier.Checked = True AndAlso cmbSupplier.SelectedIndex >= 0 Then fil1 = fil1 & " and tblHistoryService.fldKodSupplier='" & arrSupp(cmbSupplier.SelectedIndex) & "' "
 
         Dim table1 As String = ""
         ' The employee filter joins tblHistoryServicePeople into every UNION branch through
