@@ -277,7 +277,7 @@ Public Class repo_SelePlanService
         ' The code is looked up through the current SelectedIndex, which depends on the arrays
         ' staying aligned with the combos.
         If cService.Checked Then s = s & " and tblPlanService.fldKodServiceP='" & arrService(cmbService.SelectedIndex) & "' "
-        If cSupplier.Checked Then s = s & " and tblPlanService.fldKodSupplierP='" & arrSupp(cmbSupplier.SelectedIndex) & "' "
+        If cSupplier.Checked AndAlso cmbSupplier.SelectedIndex >= 0 Then s = s & " and tblPlanService.fldKodSupplierP='" & arrSupp(cmbSupplier.SelectedIndex) & "' "
 
         Dim s_People_1 As String = ""
         ' The employee filter needs tblPlanServicePeople. s_People_1 adds it to the FROM list of
