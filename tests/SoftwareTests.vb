@@ -427,4 +427,20 @@ Public Class SoftwareTests
         Dim lines() As String = File.ReadAllLines(Directory.GetFiles(rep)(0), Text.Encoding.UTF8)
         Assert.Contains(lines, Function(l) l.StartsWith("Принтер" & vbTab & "LJ 1010" & vbTab & "I1"))
     End Sub
+    ' Rule: a line of a completed work whose kind differs from the one shown keeps its own price
+    ' when selected and saved; the catalogue price of its kind does not replace it.
+    <Fact>
+    Public Sub Works_SelectLine_KeepsItsOwnPrice()
+        Db("insert into tblSprKindService (fldKodKindService, fldNameKindService, fldPrice, fldPrice1, fldTime) values ('K1', 'Альфа', 10, 1, '1')")
+        Db("insert into tblSprKindService (fldKodKindService, fldNameKindService, fldPrice, fldPrice1, fldTime) values ('K2', 'Бета', 20, 2, '2')")
+        Db("insert into tblWorks (fldKodWorks, fldKodHistory, fldKodKindService, fldHar, fldNote, fldPrice, fldPrice1, fldTime) values ('W1', 'H1', 'K1', 'а', 'а', 111, 11, '5')")
+        Db("insert into tblWorks (fldKodWorks, fldKodHistory, fldKodKindService, fldHar, fldNote, fldPrice, fldPrice1, fldTime) values ('W2', 'H1', 'K2', 'б', 'б', 222, 22, '6')")
+        strKodHistory = "H1"
+        Dim w As frmShowWorks = Open(Of frmShowWorks)()
+        Lsv(w).Items(0).Selected = False
+        Lsv(w).Items(1).Selected = True
+        Assert.Equal("222", C(w, "txtPrice").Text)
+        Click(w, "Button5_Click")
+        Assert.Equal(222.0, CDbl(Db("select fldPrice from tblWorks where fldKodWorks='W2'")))
+    End Sub
 End Class
