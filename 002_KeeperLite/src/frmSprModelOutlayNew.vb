@@ -273,10 +273,11 @@ Public Class frmSprModelOutlayNew
         ' bytes for the row.
         pic = IO.Path.GetTempFileName()
         pct1.Image.Save(pic)
-        ' Bounds 0 to 1500 give 1501 bytes. The stored icon is always that length, zero-filled
-        ' past the end of the file, and the file must not be longer.
+        ' Bounds 0 to 1500 give 1501 bytes. A shorter icon is stored at that length, zero-filled
+        ' past the end of the file; a longer one gets a buffer of its own length.
         Dim bContent(1500) As Byte
         Dim fs As New FileStream(pic, FileMode.OpenOrCreate, FileAccess.Read)
+        If fs.Length > bContent.Length Then bContent = New Byte(CInt(fs.Length) - 1) {}
         fs.Read(bContent, 0, fs.Length)
         row("fldIcoTypeOutlay") = bContent
         iml1.Images.Add(Image.FromStream(New System.IO.MemoryStream(bContent)))
@@ -715,6 +716,7 @@ Public Class frmSprModelOutlayNew
                 Dim fs As New FileStream(pic, FileMode.OpenOrCreate, FileAccess.Read)
                 Dim ss() As Byte
                 ss = New Byte(1500) {}
+                If fs.Length > ss.Length Then ss = New Byte(CInt(fs.Length) - 1) {}
                 fs.Read(ss, 0, fs.Length)
                 ds.Tables("tblTypeOutlay").Rows(0).Item("fldIcoTypeOutlay") = ss
                 fs.Close()
@@ -750,6 +752,7 @@ Public Class frmSprModelOutlayNew
                 Dim fs As New FileStream(pic, FileMode.OpenOrCreate, FileAccess.Read)
                 Dim ss() As Byte
                 ss = New Byte(1500) {}
+                If fs.Length > ss.Length Then ss = New Byte(CInt(fs.Length) - 1) {}
                 fs.Read(ss, 0, fs.Length)
                 fs.Close()
                 File.Delete(pic)
