@@ -774,10 +774,11 @@ Public Class frmTest
             Else
                 Dim s_tmp As String = IO.Path.GetTempFileName()
                 pct.Image.Save(s_tmp)
-                ' New Byte(1500) gives 1501 elements, and the whole buffer is stored. The saved
-                ' image file must fit in it, and bytes past its length stay zero.
+                ' New Byte(1500) gives 1501 elements, and the whole buffer is stored. A longer saved
+                ' image file gets a buffer of its own length; bytes past its length stay zero.
                 Dim aby() As Byte = New Byte(1500) {}
                 Dim fs As New IO.FileStream(s_tmp, IO.FileMode.OpenOrCreate, IO.FileAccess.Read)
+                If fs.Length > aby.Length Then aby = New Byte(CInt(fs.Length) - 1) {}
                 fs.Read(aby, 0, CInt(fs.Length))
                 dbSet0(sk) = aby
                 fs.Close()
