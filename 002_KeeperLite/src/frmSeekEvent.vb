@@ -232,9 +232,9 @@ Public Class frmSeekEvent
 
     Private Sub frmSeekEvent_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Me.Cursor = Cursors.WaitCursor
+        SaveLsv(Me, lsv1)
         lsv1.Dispose()
         If c1.State = ConnectionState.Open Then c1.Close()
-        SaveLsv(Me, lsv1)
         iml1.Dispose() : ds1.Dispose() : Me.Cursor = Cursors.Default
     End Sub
 
