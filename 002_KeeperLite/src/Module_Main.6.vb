@@ -91,7 +91,7 @@ Partial Module Module_Main
 		Dim fr As New frmSpr
 		fr.ShowDialog(f)
 		f.Cursor = Cursors.Default
-		Dim ii As String = arr(cmb.SelectedIndex)
+		Dim ii As String = If(cmb.SelectedIndex >= 0, arr(cmb.SelectedIndex), Nothing)
 		If PSprKod <> ii And PSprKod <> "xxx" Then
 			Dim dts As New DataSet()
 			If TypeOfVersion = "0" Then 'Choise Access
