@@ -1,8 +1,8 @@
 Partial Module Module_Main
     ''' <summary>
     ''' Fills the tree with item types as roots and their models as children. Only rows whose
-    ''' receipt date lies in d1..d2 and whose lifetime date lies in dd1..dd2 are used, both ends
-    ''' inclusive. The tree is hidden while it is rebuilt.
+    ''' receipt date lies in d1..d2 and whose lifetime date lies in dd1..dd2 are used, the upper
+    ''' ends excluded. The tree is hidden while it is rebuilt.
     ''' </summary>
     Public Sub fill_trvOutlayArrD(ByRef f As Form, ByRef trv1 As TreeView, ByRef iml As ImageList, ByVal d1 As Date, ByVal d2 As Date, ByVal dd1 As Date, ByVal dd2 As Date)
         f.Cursor = Cursors.WaitCursor
@@ -28,7 +28,7 @@ Partial Module Module_Main
         If TypeOfVersion = "0" Then
             cnn = New OleDb.OleDbConnection(S_Con)
             ' DISTINCTROW returns each type once even when many receipt rows match it in the join.
-            dar1 = New OleDb.OleDbDataAdapter("SELECT distinctrow tblTypeOutlay.fldKodTypeOutlay, tblTypeOutlay.fldNameTypeOutlay, tblTypeOutlay.fldIcoTypeOutlay FROM tblTypeOutlay, tblArrivalOutlay WHERE tblTypeoutlay.fldKodTypeOutlay=tblArrivalOutlay.fldKodTypeOutlay AND tblArrivalOutlay.fldDate>=? and tblArrivalOutlay.fldDate<=?  and tblArrivalOutlay.fldDateLife>=? and tblArrivalOutlay.fldDateLife<=? ORDER BY tblTypeOutlay.fldNameTypeOutlay ", cnn)
+            dar1 = New OleDb.OleDbDataAdapter("SELECT distinctrow tblTypeOutlay.fldKodTypeOutlay, tblTypeOutlay.fldNameTypeOutlay, tblTypeOutlay.fldIcoTypeOutlay FROM tblTypeOutlay, tblArrivalOutlay WHERE tblTypeoutlay.fldKodTypeOutlay=tblArrivalOutlay.fldKodTypeOutlay AND tblArrivalOutlay.fldDate>=? and tblArrivalOutlay.fldDate<?  and tblArrivalOutlay.fldDateLife>=? and tblArrivalOutlay.fldDateLife<? ORDER BY tblTypeOutlay.fldNameTypeOutlay ", cnn)
             ' OLE DB binds "?" by position, not by name, so these parameters must be added in the
             ' same order as the placeholders in the SQL.
             dar1.SelectCommand.Parameters.Add("fldDate", OleDb.OleDbType.DBDate)
@@ -43,7 +43,7 @@ Partial Module Module_Main
             ' is needed.
             dar1.Fill(ds, "tblTypeOutlay")
             Call SetPgr(10)
-            dar2 = New OleDb.OleDbDataAdapter("SELECT distinctrow tblModelOutlay.fldKodTypeOutlay, tblModelOutlay.fldNameModelOutlay, tblModelOutlay.fldKodModelOutlay FROM tblModelOutlay, tblArrivalOutlay WHERE tblModelOutlay.fldKodModelOutlay=tblArrivalOutlay.fldKodModelOutlay AND tblArrivalOutlay.fldDate>=? and tblArrivalOutlay.fldDate<=?  and tblArrivalOutlay.fldDateLife>=? and tblArrivalOutlay.fldDateLife<=? ORDER BY tblModelOutlay.fldNameModelOutlay ", cnn)
+            dar2 = New OleDb.OleDbDataAdapter("SELECT distinctrow tblModelOutlay.fldKodTypeOutlay, tblModelOutlay.fldNameModelOutlay, tblModelOutlay.fldKodModelOutlay FROM tblModelOutlay, tblArrivalOutlay WHERE tblModelOutlay.fldKodModelOutlay=tblArrivalOutlay.fldKodModelOutlay AND tblArrivalOutlay.fldDate>=? and tblArrivalOutlay.fldDate<?  and tblArrivalOutlay.fldDateLife>=? and tblArrivalOutlay.fldDateLife<? ORDER BY tblModelOutlay.fldNameModelOutlay ", cnn)
             dar2.SelectCommand.Parameters.Add("fldDate", OleDb.OleDbType.DBDate)
             dar2.SelectCommand.Parameters.Add("fldDate1", OleDb.OleDbType.DBDate)
             dar2.SelectCommand.Parameters.Add("fldDateLife", OleDb.OleDbType.DBDate)
@@ -216,7 +216,7 @@ Partial Module Module_Main
             cnn = New OleDb.OleDbConnection(S_Con)
             ' Here the movement range comes first in the SQL, so the movement parameters are added
             ' first.
-            dar1 = New OleDb.OleDbDataAdapter("SELECT distinctrow tblTypeOutlay.fldKodTypeOutlay, tblTypeOutlay.fldNameTypeOutlay, tblTypeOutlay.fldIcoTypeOutlay FROM tblTypeOutlay, tblArrivalOutlay, tblMotionOutlay WHERE tblTypeoutlay.fldKodTypeOutlay=tblArrivalOutlay.fldKodTypeOutlay AND tblArrivalOutlay.fldKodArrivalOutlay=tblMotionOutlay.fldKodArrivalOutlay AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion <= ? AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<=? ORDER BY tblTypeOutlay.fldNameTypeOutlay ", cnn)
+            dar1 = New OleDb.OleDbDataAdapter("SELECT distinctrow tblTypeOutlay.fldKodTypeOutlay, tblTypeOutlay.fldNameTypeOutlay, tblTypeOutlay.fldIcoTypeOutlay FROM tblTypeOutlay, tblArrivalOutlay, tblMotionOutlay WHERE tblTypeoutlay.fldKodTypeOutlay=tblArrivalOutlay.fldKodTypeOutlay AND tblArrivalOutlay.fldKodArrivalOutlay=tblMotionOutlay.fldKodArrivalOutlay AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion < ? AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<? ORDER BY tblTypeOutlay.fldNameTypeOutlay ", cnn)
             dar1.SelectCommand.Parameters.Add("fldDateMotion", OleDb.OleDbType.DBDate)
             dar1.SelectCommand.Parameters.Add("fldDateMotion1", OleDb.OleDbType.DBDate)
             dar1.SelectCommand.Parameters.Add("fldDateLife", OleDb.OleDbType.DBDate)
@@ -227,7 +227,7 @@ Partial Module Module_Main
             dar1.SelectCommand.Parameters("fldDateLife1").Value = dd2
             dar1.Fill(ds, "tblTypeOutlay")
             Call SetPgr(10)
-            dar2 = New OleDb.OleDbDataAdapter("SELECT distinctrow tblModelOutlay.fldKodTypeOutlay, tblModelOutlay.fldNameModelOutlay, tblModelOutlay.fldKodModelOutlay FROM tblModelOutlay, tblArrivalOutlay, tblMotionOutlay WHERE tblModelOutlay.fldKodModelOutlay=tblArrivalOutlay.fldKodModelOutlay AND tblArrivalOutlay.fldKodArrivalOutlay=tblMotionOutlay.fldKodArrivalOutlay AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion <= ? AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<=? ORDER BY tblModelOutlay.fldNameModelOutlay ", cnn)
+            dar2 = New OleDb.OleDbDataAdapter("SELECT distinctrow tblModelOutlay.fldKodTypeOutlay, tblModelOutlay.fldNameModelOutlay, tblModelOutlay.fldKodModelOutlay FROM tblModelOutlay, tblArrivalOutlay, tblMotionOutlay WHERE tblModelOutlay.fldKodModelOutlay=tblArrivalOutlay.fldKodModelOutlay AND tblArrivalOutlay.fldKodArrivalOutlay=tblMotionOutlay.fldKodArrivalOutlay AND tblMotionOutlay.fldDateMotion >= ? AND tblMotionOutlay.fldDateMotion < ? AND tblArrivalOutlay.fldDateLife>=? AND tblArrivalOutlay.fldDateLife<? ORDER BY tblModelOutlay.fldNameModelOutlay ", cnn)
             dar2.SelectCommand.Parameters.Add("fldDateMotion", OleDb.OleDbType.DBDate)
             dar2.SelectCommand.Parameters.Add("fldDateMotion1", OleDb.OleDbType.DBDate)
             dar2.SelectCommand.Parameters.Add("fldDateLife", OleDb.OleDbType.DBDate)
