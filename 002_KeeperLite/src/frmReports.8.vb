@@ -71,9 +71,9 @@ Partial Public Class frmReports
                                                            Editable:=False, UpdateLinks:=3)
                             Else
                                 FileName = FileNameToURL(sFile)
-                                ' "As Template" opens the file as a new untitled document, and
+                                ' "AsTemplate" opens the file as a new untitled document, and
                                 ' "Hidden" keeps its window off screen.
-                                Args(0) = Module_Main.MakePropertyValue("As Template", True)
+                                Args(0) = Module_Main.MakePropertyValue("AsTemplate", True)
                                 Args(1) = Module_Main.MakePropertyValue("Hidden", True)
 
                                 oDocument = oTmp.loadComponentFromUrl(FileName, "_blank", 0, Args)
