@@ -33,7 +33,7 @@ Namespace OfficeStub
 
     Public Class OooDesktop
         ''' <summary>
-        ''' Reads the document file (Workbook.vb format). "As Template" makes it a new untitled
+        ''' Reads the document file (Workbook.vb format). "AsTemplate" makes it a new untitled
         ''' document; without "Hidden" = True it is shown (written) at once.
         ''' </summary>
         Public Function loadComponentFromURL(ByVal URL As String, ByVal TargetFrameName As String, ByVal SearchFlags As Integer, ByVal Arguments As Object) As OooDocument
@@ -44,7 +44,7 @@ Namespace OfficeStub
                     Dim pv As OooPropertyValue = TryCast(p, OooPropertyValue)
                     If pv Is Nothing Then Continue For
                     If String.Equals(pv.Name, "Hidden", StringComparison.OrdinalIgnoreCase) Then hidden = CBool(pv.Value)
-                    If String.Equals(pv.Name, "As Template", StringComparison.OrdinalIgnoreCase) Then asTemplate = CBool(pv.Value)
+                    If String.Equals(pv.Name, "AsTemplate", StringComparison.OrdinalIgnoreCase) Then asTemplate = CBool(pv.Value)
                 Next
             End If
             Dim wb As StubWorkbook = StubWorkbook.Load(URL)
