@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports KeeperLite
 
-' Расходные материалы (issue 9): партии frmArrivalOutlay, перемещение frmMove, окно frmShowOutlay,
+' Расходные материалы: партии frmArrivalOutlay, перемещение frmMove, окно frmShowOutlay,
 ' нормы frmShowNorm, заявки frmShowOrder. Каждый тест - на новой базе, построенной frmTest из
 ' database.xml, со справочниками (сотрудник, рабочее место, склад, тип и вид материала), и идёт
 ' через обработчики самих форм. Модальные окна отвечает таймер: frmMsg - MsgAnswer, другим -

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports KeeperLite
 
-' The device windows (issue 8): frmSeek, frmList, frmDetailsDevice, frmQuery/frmModel, frmShowPeople,
+' The device windows: frmSeek, frmList, frmDetailsDevice, frmQuery/frmModel, frmShowPeople,
 ' frmShowHistoryMove. Each test starts on a fresh database built by the program's own frmTest from
 ' database.xml; the employee is added in the Placement window (frmSprPeopleNew) and the devices through
 ' its "add device" (model chosen, then the card filled and saved), as a user would. Modal dialogs are

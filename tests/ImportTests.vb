@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports System.Windows.Forms
 Imports KeeperLite
 
-' Импорт (issue 11): формат файла (frmCfk), импорт .cfk на рабочее место (frmImport), общий импорт
+' Импорт: формат файла (frmCfk), импорт .cfk на рабочее место (frmImport), общий импорт
 ' (frmImportMag) с журналом (frmMagazineImport), поиск событий (frmSetEvent, frmSeekEvent).
 ' Каждый тест - на новой базе, построенной frmTest из database.xml, с рабочим местом P1 (файл
 ' импорта pc1.cfk), состоянием и складом. Формат .cfk заводится окном frmCfk: заголовок раздела

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports KeeperLite
 Imports KeeperLite.Module_Main
 
-' Printing through report templates (issue 12): the program's own filling code fills a shipped
+' Printing through report templates: the program's own filling code fills a shipped
 ' template (XLT\Device\DeviceList.xlt, copied beside KeeperLite.exe) in the Excel and the
 ' OpenOffice stand-ins (stubs/Office), and the shown workbook is read back from the folder that
 ' KEEPER_REPORTS names. Needs Xvfb (frmLine is a form) and LANG.

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Imports Mono.Data.Sqlite
 Imports KeeperLite
 
-' Справочники (issue 6): список frmSpr, выбор периода frmPeriod, объединение моделей frmMergeModel,
+' Справочники: список frmSpr, выбор периода frmPeriod, объединение моделей frmMergeModel,
 ' каталог программ frmSprPrograms; на базе, построенной frmTest: виды работ frmSprKindService, параметры
 ' моделей frmSprParametersNew, окно моделей frmSprModelNew (рисунок типа - frmIcon, рисунок модели - frmPict).
 ' База - файл SQLite за заменой OleDb. Нужны LANG=en_US.UTF-8 и

@@ -4,7 +4,7 @@ Imports Mono.Data.Sqlite
 Imports KeeperLite
 Imports KeeperLite.Module_Main
 
-' Мастер отчётов (issue 13): frmReports строит запрос по выбранным таблицам и полям, frmSeleDialog
+' Мастер отчётов: frmReports строит запрос по выбранным таблицам и полям, frmSeleDialog
 ' добавляет условия диалога и показывает строки в frmShowSele, шаблон сохраняется в UserXLT_Dir.
 ' База - файл SQLite за заменой OleDb. Нужны LANG=en_US.UTF-8 и DISPLAY (Xvfb).
 <Collection("Module_Main")>
