@@ -52,27 +52,27 @@ Partial Module Module_Main
 	''' string.
 	''' </summary>
 	Public Function tblCommand1(ByVal cm As String, ByVal ParamArray v() As Object)
-		Dim frm As Object
+		Dim cmd As Object
 		Try
 			Select Case TypeOfVersion
 				Case "1"
-					frm = New SqlClient.SqlCommand(" ", New SqlClient.SqlConnection(S_Con1))
+					cmd = New SqlClient.SqlCommand(" ", New SqlClient.SqlConnection(S_Con1))
 				Case Else
-					frm = New OleDb.OleDbCommand(" ", New OleDb.OleDbConnection(S_Con))
+					cmd = New OleDb.OleDbCommand(" ", New OleDb.OleDbConnection(S_Con))
 			End Select
 
-			frm.CommandText = cm
-			For Each x As Object In v : frm.Parameters.AddWithValue("?", x) : Next
-			If frm.Connection.State = ConnectionState.Closed Then
-				frm.Connection.Open()
+			cmd.CommandText = cm
+			For Each x As Object In v : cmd.Parameters.AddWithValue("?", x) : Next
+			If cmd.Connection.State = ConnectionState.Closed Then
+				cmd.Connection.Open()
 			End If
-			Dim r3 As Object = frm.ExecuteScalar()
-			frm.Connection.Close()
+			Dim r3 As Object = cmd.ExecuteScalar()
+			cmd.Connection.Close()
 
 			tblCommand1 = r3
 
 		Catch ex As Exception
-			If frm IsNot Nothing Then frm.Connection.Close()
+			If cmd IsNot Nothing Then cmd.Connection.Close()
 			tblCommand1 = ""
 		End Try
 
@@ -169,25 +169,25 @@ Partial Module Module_Main
 	''' whether the command ran.
 	''' </summary>
 	Public Sub tblCommand(ByVal cm As String, ByVal ParamArray v() As Object)
-		Dim frm As Object
+		Dim cmd As Object
 		Try
 			Select Case TypeOfVersion
 				Case "1"
-					frm = New SqlClient.SqlCommand(" ", New SqlClient.SqlConnection(S_Con1))
+					cmd = New SqlClient.SqlCommand(" ", New SqlClient.SqlConnection(S_Con1))
 				Case Else
-					frm = New OleDb.OleDbCommand(" ", New OleDb.OleDbConnection(S_Con))
+					cmd = New OleDb.OleDbCommand(" ", New OleDb.OleDbConnection(S_Con))
 			End Select
 
-			frm.CommandText = cm
-			For Each x As Object In v : frm.Parameters.AddWithValue("?", x) : Next
-			If frm.Connection.State = ConnectionState.Closed Then
-				frm.Connection.Open()
+			cmd.CommandText = cm
+			For Each x As Object In v : cmd.Parameters.AddWithValue("?", x) : Next
+			If cmd.Connection.State = ConnectionState.Closed Then
+				cmd.Connection.Open()
 			End If
-			Dim r3 As Boolean = frm.ExecuteNonQuery
-			frm.Connection.Close()
+			Dim r3 As Boolean = cmd.ExecuteNonQuery
+			cmd.Connection.Close()
 
 		Catch ex As Exception
-			If frm IsNot Nothing Then frm.Connection.Close()
+			If cmd IsNot Nothing Then cmd.Connection.Close()
 		End Try
 
 	End Sub

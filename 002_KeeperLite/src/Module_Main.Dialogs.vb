@@ -29,7 +29,7 @@ Partial Module Module_Main
     Public Sub ShowSprXX(ByVal nametable As String, ByVal kod As String, ByVal SOrd As String, ByRef f As Form, ByRef txt As String)
         Dim f1 As frmSpr
         Dim StText As String
-        Dim strSQL As String
+        Dim strName As String
         PEnableSprSele = True
         SprNameTable = nametable
         PSprKod = "xxx"
@@ -41,9 +41,9 @@ Partial Module Module_Main
         ' whatever nametable was passed, and txt keeps its value when the lookup returns an empty
         ' string.
         If PSprKod <> "xxx" Then
-            strSQL = tblCommand1("select fldName from tblSprPost where fldKodPost='" & PSprKod.Replace("'", "''") & "' ")
-            If strSQL <> "" Then
-                txt = strSQL
+            strName = tblCommand1("select fldName from tblSprPost where fldKodPost='" & PSprKod.Replace("'", "''") & "' ")
+            If strName <> "" Then
+                txt = strName
             End If
         End If
         PEnableSprSele = False

@@ -195,18 +195,18 @@ Partial Module Module_Main
                     Try
                         app.Sheets(Name_Sheet.Trim).select
 
-                        Dim App_Name As String = ""
+                        Dim Cell_Text As String = ""
                         Try
                             ' Every cell from (1,1) to (m_I1,m_J1) is checked. For example, 50 by
                             ' 10 gives 500 cells, each compared with up to m_Arr_Z+1 markers.
                             For r = 1 To m_I1
                                 For c = 1 To m_J1
                                     Try
-                                        App_Name = CStr(app.ActiveSheet.Cells(r, c).value)
+                                        Cell_Text = CStr(app.ActiveSheet.Cells(r, c).value)
                                     Catch e As Exception
                                         ' A cell that can't be read as text counts as empty, which
                                         ' matches no marker.
-                                        App_Name = ""
+                                        Cell_Text = ""
                                     End Try
                                     ' Arr_Z is read from row 0 to m_Arr_Z inclusive. The first
                                     ' empty marker in column 0 ends the list, so markers after a
@@ -216,7 +216,7 @@ Partial Module Module_Main
                                             ' Only the first matching marker is used, and its cell
                                             ' gets the value from column 2. Column 1 is not read
                                             ' here.
-                                            If App_Name = Arr_Z(k1, 0) Then
+                                            If Cell_Text = Arr_Z(k1, 0) Then
                                                 Try
                                                     app.ActiveSheet.Cells(r, c).value = Arr_Z(k1, 2)
                                                     Exit For
