@@ -7,7 +7,7 @@ Partial Public Class frmMain
     Private Sub fill_SQTX2(ByRef arrzag(,) As String, ByRef countzag As Integer, ByRef sInner As String, ByRef sFields As String,
                            ByVal kt As Integer, ByRef StartCode As Integer, ByRef ex As Object, ByVal MaxString As Integer, ByVal i As Integer, ByRef CountI As Integer, ByRef sFrom As String)
         Dim j As Integer = 0 'номер колонки по порядку 
-        Dim bNoInJoin As Boolean = False
+        Dim bInJoin As Boolean = False
 
         While StartCode < (MaxString * 4)
 
@@ -28,16 +28,16 @@ Partial Public Class frmMain
 
                         CountI += 1
                         j = 1
-                        bNoInJoin = False 'в случае если поле не является частью join
+                        bInJoin = False 'в случае если поле не является частью join
                         Do Until Arr_TableInfo(kt, j) = ""
                             If Arr_TableInfo(kt, j) = Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 1) Then
-                                bNoInJoin = True
+                                bInJoin = True
                                 Exit Do
                             End If
                             j += 1
                         Loop
 
-                        If bNoInJoin Then
+                        If bInJoin Then
                             sInner = sInner + IIf(sInner.Trim <> "", " AND ", "") + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 0) + "." + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 1) + "=" + Arr_TableInfo(kt, 0) + "." + Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 1)
                             add_from(sFrom, Arr_TableInfo(ex.ActiveSheet.Cells(StartCode, i).value, 0), Arr_TableInfo(kt, 0))
                         Else
@@ -92,16 +92,16 @@ Partial Public Class frmMain
                     Else
                         CountI += 1
                         j = 1
-                        bNoInJoin = False 'в случае если поле не является частью join
+                        bInJoin = False 'в случае если поле не является частью join
                         Do Until Arr_TableInfo(kt, j) = ""
                             If Arr_TableInfo(kt, j) = Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), 1) Then
-                                bNoInJoin = True
+                                bInJoin = True
                                 Exit Do
                             End If
                             j += 1
                         Loop
 
-                        If bNoInJoin Then
+                        If bInJoin Then
                             sInner = sInner + IIf(sInner.Trim <> "", " AND ", "") + Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), 0) + "." + Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), 1) + "=" + Arr_TableInfo(kt, 0) + "." + Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), 1)
                             add_from(sFrom, Arr_TableInfo(Module_Main.TestStrForInt(ex.GetCellByPosition(i, StartCode).string), 0), Arr_TableInfo(kt, 0))
                         Else

@@ -16,12 +16,12 @@ Partial Public Class frmMain
         Dim arr_Dial(300, 4) As String
         Dim arrZag(300, 4) As String
         Dim Kodm, cstat As Integer
-        Dim xx As Boolean = False
+        Dim cultureChanged As Boolean = False
         Dim loaded As Boolean = False
-        Dim newculture As System.Globalization.CultureInfo = Nothing
+        Dim oldCulture As System.Globalization.CultureInfo = Nothing
 
         ' The current culture is saved only for Excel, since only the Excel retry path changes it.
-        If ToExcel Then newculture = System.Threading.Thread.CurrentThread.CurrentCulture
+        If ToExcel Then oldCulture = System.Threading.Thread.CurrentThread.CurrentCulture
 
         If Len(sPath) > 0 Then
             Dim sPathT As String = sPath
@@ -73,11 +73,11 @@ Partial Public Class frmMain
                                 'МОЖЕТБЫТЬ МЕНЯЕТСЯ МАКРОС И НЕ ОТКРЫВАЕТ
                                 Try
                                     ' This second attempt runs under en-US culture, because an
-                                    ' Excel open can fail under a non-English thread culture. xx
-                                    ' records the switch so the culture is put back after the work
-                                    ' is done.
+                                    ' Excel open can fail under a non-English thread culture.
+                                    ' cultureChanged records the switch so the culture is put back
+                                    ' after the work is done.
                                     System.Threading.Thread.CurrentThread.CurrentCulture = New System.Globalization.CultureInfo("en-US")
-                                    xx = True
+                                    cultureChanged = True
                                     oManager.WorkBooks.Open(fileName:=sPathT, UpdateLinks:=3)
                                 Catch ex As Exception
                                     MsgBox(ex.Message)
@@ -244,10 +244,10 @@ Partial Public Class frmMain
                 MsgBox(ex.Message)
                 MsgBox(excelNotFound, MsgBoxStyle.Critical)
             End Try
-            ' This restores the culture only when the retry switched it. xx is never set on the
-            ' OpenOffice path, so newculture being Nothing there is never used.
-            If xx = True Then
-                System.Threading.Thread.CurrentThread.CurrentCulture = newculture
+            ' This restores the culture only when the retry switched it. cultureChanged is never set
+            ' on the OpenOffice path, so oldCulture being Nothing there is never used.
+            If cultureChanged = True Then
+                System.Threading.Thread.CurrentThread.CurrentCulture = oldCulture
             End If
         End If
         Cursor = Cursors.Default
