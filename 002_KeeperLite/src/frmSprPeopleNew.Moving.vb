@@ -544,8 +544,8 @@ Partial Public Class frmSprPeopleNew
     Private Sub Button56_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button56.Click
         ' Удаление в трэш
 
-        Dim boolCign As Boolean = False
-        Dim boolSkl As Boolean = False
+        Dim boolAsked As Boolean = False
+        Dim boolConfirmed As Boolean = False
         Dim k1 As Integer = 0
 
         Me.lsv1dev.Items.Clear()
@@ -558,7 +558,7 @@ Partial Public Class frmSprPeopleNew
 
         ' Проверка возможности удаления
         For Each tn As MDev In Me.trv1dev.Nodes
-            deleMDev(cmd, tn, k1, boolCign, boolSkl)
+            deleMDev(cmd, tn, k1, boolAsked, boolConfirmed)
         Next
 
         ' k1 still being 0 after the check means no node qualified for deletion.
