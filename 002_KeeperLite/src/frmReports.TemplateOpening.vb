@@ -31,7 +31,7 @@ Partial Public Class frmReports
 
         fd.Dispose()
 
-        Dim SaveCircleOfThread As Boolean = False
+        Dim CultureSwitched As Boolean = False
 
         Dim CultInfo As Globalization.CultureInfo = Nothing
         ' The culture is saved only for Excel, because only the Excel retry changes it.
@@ -82,7 +82,7 @@ Partial Public Class frmReports
                             If ToExcel Then
                                 Try
                                     Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
-                                    SaveCircleOfThread = True
+                                    CultureSwitched = True
                                     Application.WorkBooks.Open(fileName:=sFile, _
                                                                Editable:=False, UpdateLinks:=3)
                                 Catch ex1 As Exception
@@ -292,7 +292,7 @@ Partial Public Class frmReports
             End Try
             ' This runs after every handled failure as well, so a culture changed by the retry is
             ' always put back.
-            If SaveCircleOfThread Then Thread.CurrentThread.CurrentCulture = CultInfo
+            If CultureSwitched Then Thread.CurrentThread.CurrentCulture = CultInfo
         End If
         Cursor = Cursors.Default
     End Sub

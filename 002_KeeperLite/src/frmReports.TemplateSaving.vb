@@ -73,11 +73,11 @@ a1:
             End Try
 
 
-            Dim mensaje1 As String = s16
-            Dim mensaje3 As String = s17
-            Dim mensaje4 As String = s18 & xlt_ShowSel.Trim & s19
+            Dim msg_NoExcel As String = s16
+            Dim msg_FillError As String = s17
+            Dim msg_NoTemplate As String = s18 & xlt_ShowSel.Trim & s19
 
-            Dim otro_sw As Boolean = False
+            Dim culture_switched As Boolean = False
             Dim oExcel As Object
             Dim oDesktop As Object = Nothing
             Dim oSheet As Object
@@ -114,16 +114,16 @@ a1:
 
                     Catch ex As Exception
                         ' If Excel rejects the call, the thread culture is switched to en-US and
-                        ' the call is retried. otro_sw records the switch so the culture is
+                        ' the call is retried. culture_switched records the switch so the culture is
                         ' restored at the end.
                         If ToExcel Then
                             Try
                                 Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
-                                otro_sw = True
+                                culture_switched = True
                                 oExcel.DisplayAlerts = False
                             Catch es As Exception
                                 MsgBox(es.Message)
-                                MsgBox(mensaje1, MsgBoxStyle.Critical)
+                                MsgBox(msg_NoExcel, MsgBoxStyle.Critical)
                             End Try
                         End If
 
@@ -380,14 +380,14 @@ a1:
                         End Try
 
                     Catch ex As Exception
-                        MsgBox(mensaje4, MsgBoxStyle.Critical)
+                        MsgBox(msg_NoTemplate, MsgBoxStyle.Critical)
                         Exit Try
                     End Try
                 Else
-                    MsgBox(mensaje1, MsgBoxStyle.Critical)
+                    MsgBox(msg_NoExcel, MsgBoxStyle.Critical)
                 End If
             Catch ex As Exception
-                MsgBox(mensaje1, MsgBoxStyle.Critical)
+                MsgBox(msg_NoExcel, MsgBoxStyle.Critical)
             End Try
             If oExcel IsNot Nothing Then
                 Try
@@ -402,7 +402,7 @@ a1:
                 oExcel = Nothing
             End If
             ' The culture is restored only if the Excel fallback changed it.
-            If otro_sw Then Thread.CurrentThread.CurrentCulture = saveCulture
+            If culture_switched Then Thread.CurrentThread.CurrentCulture = saveCulture
         End If
         ' This also resets the cursor after the early exits and error messages.
         Cursor = Cursors.Default
