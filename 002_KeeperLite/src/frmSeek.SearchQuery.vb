@@ -2,7 +2,7 @@ Partial Public Class frmSeek
     Inherits Parent
 
     Private Sub btnList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnList.Click
-        Dim frmPriemka As frmList
+        Dim frmFound As frmList
         Dim s_KodTypeTree, s_KodModelTree, s_KodPlaceTree, s_KodPeopleTree, s_Depot, s_KodDevice As String
         Dim s2 As String
 
@@ -124,16 +124,16 @@ Partial Public Class frmSeek
 
         StrKodOrder = "xxx"
         PEnableGar = False
-        frmPriemka = New frmList
+        frmFound = New frmList
 
         ' With EnableSeekDeviceF the list opens modal and this handler waits for it to close.
         ' Otherwise it opens modeless under this form's owner, or under this form when there is
         ' none.
         If EnableSeekDeviceF = False Then
-            If Owner IsNot Nothing Then frmPriemka.Show(Owner) Else frmPriemka.Show(Me)
+            If Owner IsNot Nothing Then frmFound.Show(Owner) Else frmFound.Show(Me)
         Else
             EnableTestRas = EnableTestRasF
-            frmPriemka.ShowDialog(Me)
+            frmFound.ShowDialog(Me)
         End If
 
         Cursor = Cursors.Default
