@@ -12,7 +12,7 @@ Partial Public Class frmLine
     ''' rows that holds the column markers.
     ''' </summary>
     Private Sub Do_At_Excel(ByVal pp As At_ExcelPar, ByVal worker As System.ComponentModel.BackgroundWorker, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        Dim x As String, Name_OO_Permit As String, Name_OO_NoPermit As String, ss As String, ss1 As String
+        Dim x As String, NoTemplateMsg As String, NoFieldsMsg As String, ss As String, ss1 As String
         Dim XX, xcp, sst
         Dim sk As Integer
 
@@ -25,14 +25,14 @@ Partial Public Class frmLine
         Dim Wd(,) As String
         Dim Ds As DataSet, Arr_Z As String(,), m_Arr_Z As Integer
         Dim NCB As CultureInfo = Nothing, USc As Boolean = False
-        Dim UserValut As Boolean
+        Dim OpenUserXlt As Boolean
         Dim Name_Xlt As String, Name_Sheet As String, N_Table As String
         Dim m_I As Integer, m_J As Integer, m_I1 As Integer, m_J1 As Integer
         Dim ff As Form
         Dim ss_ActiveSheet, ss_Row, ss_Rows, sss
 
         Dim vv(1)
-        Dim ababa As String = ""
+        Dim TemplateUrl As String = ""
 
         Name_Xlt = pp.Name_Xlt
         Name_Sheet = pp.Name_Sheet
@@ -44,15 +44,15 @@ Partial Public Class frmLine
         m_I1 = pp.m_I1 : m_J1 = pp.m_J1
         Arr_Z = pp.Arr_Z.Clone
         m_Arr_Z = pp.m_Arr_Z
-        UserValut = pp.OpenUserXlt
+        OpenUserXlt = pp.OpenUserXlt
         ff = pp.ff
         xcp = Nothing : sst = Nothing : ss_ActiveSheet = Nothing
 
         ss = ps8
         ss1 = ps9
 
-        Name_OO_Permit = ps10 + Name_Xlt.Trim + ps12
-        Name_OO_NoPermit = ps11
+        NoTemplateMsg = ps10 + Name_Xlt.Trim + ps12
+        NoFieldsMsg = ps11
 
         sk = Ds.Tables(N_Table).Columns.Count - 1
         ' Wd per column: 0 = column name, 1 = "1" once its marker is found, 2 = marker row offset
@@ -104,7 +104,7 @@ Partial Public Class frmLine
 
                 Try
 
-                    If UserValut = True Then
+                    If OpenUserXlt = True Then
                         If ToExcel = True Then
                             ' UpdateLinks 3 asks Excel to update both external and remote
                             ' references on open.
@@ -113,22 +113,22 @@ Partial Public Class frmLine
                             ' If the .xlt file is not there, the same name with .ots is tried
                             ' instead.
                             If System.IO.File.Exists(UserXLT_Dir & "\" & Name_Xlt.Trim) = False Then Name_Xlt = Name_Xlt.Replace(".xlt", ".ots")
-                            ababa = FileNameToURL(UserXLT_Dir & "\" & Name_Xlt.Trim)
+                            TemplateUrl = FileNameToURL(UserXLT_Dir & "\" & Name_Xlt.Trim)
                             vv(0) = MakePropertyValue("AsTemplate", True)
                             ' The Calc document loads hidden and its window is shown only after
                             ' filling.
                             vv(1) = MakePropertyValue("Hidden", True)
-                            sst = xcp.loadComponentFromUrl(ababa, "_blank", 0, vv)
+                            sst = xcp.loadComponentFromUrl(TemplateUrl, "_blank", 0, vv)
                         End If
                     Else
                         If ToExcel = True Then
                             XX.Workbooks.Open(fileName:=XLT_Dir & "\" & Name_Xlt.Trim, UpdateLinks:=3)
                         Else
                             If System.IO.File.Exists(XLT_Dir & "\" & Name_Xlt.Trim) = False Then Name_Xlt = Name_Xlt.Replace(".xlt", ".ots")
-                            ababa = FileNameToURL(XLT_Dir & "\" & Name_Xlt.Trim)
+                            TemplateUrl = FileNameToURL(XLT_Dir & "\" & Name_Xlt.Trim)
                             vv(0) = MakePropertyValue("AsTemplate", True)
                             vv(1) = MakePropertyValue("Hidden", True)
-                            sst = xcp.loadComponentFromUrl(ababa, "_blank", 0, vv)
+                            sst = xcp.loadComponentFromUrl(TemplateUrl, "_blank", 0, vv)
                         End If
                     End If
 
@@ -399,7 +399,7 @@ Partial Public Class frmLine
                             End Try
 
                         Else
-                            MsgBox(Name_OO_NoPermit, MsgBoxStyle.Exclamation)
+                            MsgBox(NoFieldsMsg, MsgBoxStyle.Exclamation)
                         End If
 
                     Catch
@@ -408,7 +408,7 @@ Partial Public Class frmLine
 
                 Catch e1 As Exception
 
-                    MsgBox(Name_OO_Permit, MsgBoxStyle.Critical)
+                    MsgBox(NoTemplateMsg, MsgBoxStyle.Critical)
                 End Try
 
                 If Visible = False Then worker.ReportProgress(0)

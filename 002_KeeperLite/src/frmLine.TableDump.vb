@@ -41,7 +41,7 @@ Partial Public Class frmLine
         Dim NTable4 As String = pp.N_Table3
         Dim NTable5 As String = pp.N_Table4
 
-        Dim Valori_NTable2(1) As Object
+        Dim LoadArgs(1) As Object
 
         Dim url As String = ""
 
@@ -121,9 +121,9 @@ Partial Public Class frmLine
                             url = FileNameToURL(UserXLT_Dir & "\" & Name_Xlt.Trim())
                             ' The template is opened as a new untitled document, hidden until the
                             ' data is written. It is made visible at the end.
-                            Valori_NTable2(0) = MakePropertyValue("AsTemplate", True)
-                            Valori_NTable2(1) = MakePropertyValue("Hidden", True)
-                            xComponent = xDesktop.loadComponentFromUrl(url, "_blank", 0, Valori_NTable2)
+                            LoadArgs(0) = MakePropertyValue("AsTemplate", True)
+                            LoadArgs(1) = MakePropertyValue("Hidden", True)
+                            xComponent = xDesktop.loadComponentFromUrl(url, "_blank", 0, LoadArgs)
                         End If
                     Else
                         If ToExcel = True Then
@@ -134,9 +134,9 @@ Partial Public Class frmLine
                                 Name_Xlt = Name_Xlt.Replace(".xlt", ".ots")
                             End If
                             url = FileNameToURL(XLT_Dir & "\" & Name_Xlt.Trim())
-                            Valori_NTable2(0) = MakePropertyValue("AsTemplate", True)
-                            Valori_NTable2(1) = MakePropertyValue("Hidden", True)
-                            xComponent = xDesktop.loadComponentFromUrl(url, "_blank", 0, Valori_NTable2)
+                            LoadArgs(0) = MakePropertyValue("AsTemplate", True)
+                            LoadArgs(1) = MakePropertyValue("Hidden", True)
+                            xComponent = xDesktop.loadComponentFromUrl(url, "_blank", 0, LoadArgs)
                         End If
 
                     End If
@@ -173,7 +173,7 @@ Partial Public Class frmLine
                         Dim perc As Integer = 10
                         Dim num_tot_dataR As Integer = DS1.Tables(0).Rows.Count
                         Dim perc_tot_dataR As Integer = 0
-                        Dim messaggio_error As String = ""
+                        Dim errorMessage As String = ""
 
                         Try
 
