@@ -7,7 +7,7 @@ Partial Public Class frmImport
     Private Sub decod()
         Me.Cursor = Cursors.WaitCursor
         pg1.Value = 0
-        Label23.Text = s_zzz + " - " + s_fN.Substring(s_fN.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
+        Label23.Text = s_FileLabel + " - " + s_fN.Substring(s_fN.LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
         Me.Refresh()
 
         Dim fileName As String = s_fN

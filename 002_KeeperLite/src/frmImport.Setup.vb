@@ -64,10 +64,10 @@ Partial Public Class frmImport
         Module_Main.InitPgr(100.0#)
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         ' When Lang is "2", every message and caption is switched to English; otherwise the
-        ' initial field values stay. s_zzz must be set here, before Label23 copies it further
+        ' initial field values stay. s_FileLabel must be set here, before Label23 copies it further
         ' down.
         If Lang = "2" Then
-            s_zzz = "File"
+            s_FileLabel = "File"
             ss1 = "Choose a file with a configuration of a computer."
             ss2 = Module_Main.s_err2
             ss3 = "Data on devices already exist." & vbCr & "Wish to add?"
@@ -156,7 +156,7 @@ Partial Public Class frmImport
         t_Capacity.Text = 0
         ' This must come after the language switch so that the caption follows the chosen
         ' language.
-        Label23.Text = s_zzz
+        Label23.Text = s_FileLabel
         If Module_Main.TypeOfVersion = "0" Then
             ' The connection and adapters are only built when TypeOfVersion is "0", and every
             ' later Fill and FillSchema sits behind the same condition.
@@ -308,6 +308,6 @@ Partial Public Class frmImport
     Dim ij As Integer = 0
     Dim StrKodGr As String = ""
     Dim strKodCfk As String = ""
-    Dim s_zzz As String = "Файл"
+    Dim s_FileLabel As String = "Файл"
     Dim flag As Boolean = False
 End Class
