@@ -71,14 +71,14 @@ Partial Public Class frmShowNorm
         Dim row As DataRow
         Dim rows() As DataRow
         Dim wf As String
-        Dim wf2, wf2N, wf2Model, wf2ModelDevice, wf2Order, wf2Sql2 As String
+        Dim wf2, wf2N, wf2Model, wf2ModelDevice, wf2Order, wf2TypeDevice As String
 
         ' wf2 goes into every branch of both queries. wf2N goes only into outlay-type branches,
-        ' wf2Model into outlay-model branches, wf2Sql2 into device-type branches, and
+        ' wf2Model into outlay-model branches, wf2TypeDevice into device-type branches, and
         ' wf2ModelDevice into device-model branches. A filter on one kind belongs only in the
         ' branches whose FROM list has the table it names. Norms of the other kinds are cut
         ' through wf2 by requiring 'xxx' in their code columns.
-        wf2 = "" : wf2N = "" : wf2Model = "" : wf2Sql2 = "" : wf2ModelDevice = ""
+        wf2 = "" : wf2N = "" : wf2Model = "" : wf2TypeDevice = "" : wf2ModelDevice = ""
         ' strKodNormF picks the mode. "0" applies the on-screen filters or a fixed holder. "3" and
         ' "4" take only equipment norms, and "5" and "6" take only outlay norms; those four are
         ' narrowed again once the fact is known. Any other value leaves wf2 empty and lists every
@@ -107,7 +107,7 @@ Partial Public Class frmShowNorm
                         If ccModelDevice.Checked = False Then wf2 = wf2 & " and tblNorm.fldKodModel='xxx' "
                     End If
                     If ccTypeDevice.Checked Then
-                        wf2Sql2 = wf2Sql2 & " and tblSprType.fldKodType='" & SqlQuote(arr_type1(cmbTModel.SelectedIndex)) & "' "
+                        wf2TypeDevice = wf2TypeDevice & " and tblSprType.fldKodType='" & SqlQuote(arr_type1(cmbTModel.SelectedIndex)) & "' "
                         If ccTypeOutlay.Checked = False Then wf2 = wf2 & " and tblNorm.fldKodTypeOutlay='xxx' "
                         If ccModelOutlay.Checked = False Then wf2 = wf2 & " and tblNorm.fldKodModelOutlay='xxx' "
                         ' This is the same pattern as for outlays. With no device model chosen,
@@ -329,9 +329,9 @@ Partial Public Class frmShowNorm
                                         "tblNorm.fldCRValue, " & _
                                         "tblNorm.fldNorm " & _
                                         "from tblNorm, tblSprType, tblSprPeople " & _
-                                        "where tblNorm.fldKodType=tblSprType.fldKodType and tblNorm.fldKodPeople=tblSprPeople.fldKodPeople " & wf2 & wf2Sql2
-        ' Device-type branches join tblSprType instead of tblTypeOutlay, so only wf2 and wf2Sql2
-        ' apply here.
+                                        "where tblNorm.fldKodType=tblSprType.fldKodType and tblNorm.fldKodPeople=tblSprPeople.fldKodPeople " & wf2 & wf2TypeDevice
+        ' Device-type branches join tblSprType instead of tblTypeOutlay, so only wf2 and
+        ' wf2TypeDevice apply here.
         da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & " union all " & _
                                         "select " & _
                                         "'' as fldNameModelOutlay, " & _
@@ -354,7 +354,7 @@ Partial Public Class frmShowNorm
                                         "tblNorm.fldCRValue, " & _
                                         "tblNorm.fldNorm " & _
                                         "from tblNorm, tblSprType, tblSprPlace " & _
-                                        "where tblNorm.fldKodType=tblSprType.fldKodType and tblNorm.fldKodPlace=tblSprPlace.fldKodPlace " & wf2 & wf2Sql2
+                                        "where tblNorm.fldKodType=tblSprType.fldKodType and tblNorm.fldKodPlace=tblSprPlace.fldKodPlace " & wf2 & wf2TypeDevice
         da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & " union all " & _
                                         "select " & _
                                         "'' as fldNameModelOutlay, " & _
@@ -377,7 +377,7 @@ Partial Public Class frmShowNorm
                                         "tblNorm.fldCRValue, " & _
                                         "tblNorm.fldNorm " & _
                                         "from tblNorm, tblSprType, tblSprDepot " & _
-                                        "where tblNorm.fldKodType=tblSprType.fldKodType and tblNorm.fldKodDepot=tblSprDepot.fldKodDepot " & wf2 & wf2Sql2
+                                        "where tblNorm.fldKodType=tblSprType.fldKodType and tblNorm.fldKodDepot=tblSprDepot.fldKodDepot " & wf2 & wf2TypeDevice
         ' MODELEQUIP ===================================================================
         da1.SelectCommand.CommandText = da1.SelectCommand.CommandText & " union all " & _
                                         "select " & _
@@ -488,7 +488,7 @@ Partial Public Class frmShowNorm
                                         "AND tblNorm.fldKodModel='xxx' " & _
                                         "AND tblNorm.fldKodPeople=tblDevice.fldKodPeople " & _
                                         "AND tblNorm.fldKodPlace=tblDevice.fldKodPlace " & _
-                                        "AND tblNorm.fldKodDepot=tblDevice.fldKodDepot " & wf2 & wf2Sql2 & " GROUP BY fldKodNorm "
+                                        "AND tblNorm.fldKodDepot=tblDevice.fldKodDepot " & wf2 & wf2TypeDevice & " GROUP BY fldKodNorm "
         ' This is the same count, matched on device model instead of type.
         da2.SelectCommand.CommandText = da2.SelectCommand.CommandText & " UNION ALL " & _
                                         "SELECT COUNT(tblDevice.fldKodDevice) as s, tblNorm.fldKodNorm " & _
