@@ -140,7 +140,7 @@ Partial Public Class frmShowHistoryService
         Dim strDevice As String
         Dim strPeople As String
         Dim strKodplan1 As String
-        Dim NoAct As Boolean = False
+        Dim planFound As Boolean = False
 
         If lsv1.SelectedItems.Count > 0 Then
 
@@ -163,13 +163,13 @@ Partial Public Class frmShowHistoryService
 
 
             If tblCommand1("SELECT fldKodPlan FROM tblPlanService WHERE fldKodPlace='" & strPlace & "' AND fldKodPeople='" & strPeople & "' AND fldKodDevice='" & strDevice & "' AND fldKodPlan='" & strKodplan11 & "' ") <> "" Then
-                NoAct = True
+                planFound = True
             Else
                 MsgShow(Me, s67, 0, s2)
             End If
 
 
-            If NoAct = True Then
+            If planFound = True Then
 
                 strKodPlace = strPlace
                 strKodPeople = strPeople
