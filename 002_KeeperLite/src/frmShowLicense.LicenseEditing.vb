@@ -5,25 +5,25 @@ Partial Public Class frmShowLicense
 
         Dim nameTable As String
         nameTable = "tblSprProgramms"
-        Dim c As ComboBox
-        Dim cb As String()
-        c = Me.cmbProg
-        cb = Me.arr_Prog
+        Dim cmb As ComboBox
+        Dim codes As String()
+        cmb = Me.cmbProg
+        codes = Me.arr_Prog
         Dim str As String
         str = "fldNameProg"
         Dim strCod As String
         strCod = "fldKodProgramm"
         PEnableSprSele = True
         SprNameTable = nameTable
-        PSprCmb = c
+        PSprCmb = cmb
         PSprKod = "xxx"
-        PSprName = CType(c.SelectedItem, String)
+        PSprName = CType(cmb.SelectedItem, String)
         Dim frm1 As New frmSprPrograms
         frm1.ShowDialog(Me)
         Dim k As String
         ' The code of the previous selection is read before the combo is refilled. If the dialog
         ' picks nothing, it is used to restore the selection.
-        If c.SelectedIndex >= 0 Then k = cb(c.SelectedIndex)
+        If cmb.SelectedIndex >= 0 Then k = codes(cmb.SelectedIndex)
 
         Dim ds2 As DataSet
         ds2 = New DataSet
@@ -45,26 +45,26 @@ Partial Public Class frmShowLicense
         End If
         Dim i As Integer
         i = 0
-        c.Items.Clear()
+        cmb.Items.Clear()
         If ds2.Tables(nameTable).Rows.Count > 0 Then
             Dim ffc As DataRow
             ' Codes are written in the same order as the names, so combo index i always maps to
-            ' cb(i).
+            ' codes(i).
             For Each ffc In ds2.Tables(nameTable).Rows
-                c.Items.Add(ffc.Item(str))
-                cb(i) = CStr(ffc.Item(strCod))
+                cmb.Items.Add(ffc.Item(str))
+                codes(i) = CStr(ffc.Item(strCod))
                 i = i + 1
             Next
         Else
             ' An empty reference table leaves the combo disabled and without items.
-            c.Enabled = False
+            cmb.Enabled = False
         End If
         ' A value other than "xxx" means the dialog returned a chosen code, which wins over the
         ' previous selection.
         If PSprKod <> "xxx" Then
-            set_indexM(cb, PSprKod, c)
+            set_indexM(codes, PSprKod, cmb)
         ElseIf k IsNot Nothing Then
-            set_indexM(cb, k, c)
+            set_indexM(codes, k, cmb)
         End If
         PEnableSprSele = False
         ' PSprKod is reset to "xxx" so the next reference dialog starts with no chosen code.
