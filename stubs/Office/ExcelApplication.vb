@@ -1,8 +1,8 @@
 ' STAND-IN (not the vendor's code) for Excel, reached through CreateObject("Excel.Application"):
 ' there is no COM here, and under Mono CreateObject makes the class of the program whose ProgId
 ' fits. Only the members that KeeperLite calls late-bound on the objects it gets from Excel
-' (Module_Main.3/.4/.9-.13, frmLine*, frmReports.5/.6/.8/.9/.10, FrmReports.7, frmMain.3,
-' frmImport.4, frmImportMag.3) are here, working on the in-memory workbooks of Workbook.vb,
+' (the Excel exports of Module_Main, frmLine, frmReports, frmMain.UserTemplate,
+' frmImport.FileReading, frmImportMag.FileReading) are here, working on the in-memory workbooks of Workbook.vb,
 ' which also describes the file format and where a shown workbook is written.
 ' Rows and columns are 1-based here, as the program uses them.
 Option Strict Off

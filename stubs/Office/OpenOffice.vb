@@ -1,8 +1,8 @@
 ' STAND-IN (not the vendor's code) for OpenOffice Calc, reached through
 ' CreateObject("com.sun.star.ServiceManager") when the setting ToExcel is off: there is no COM or
 ' UNO bridge here, and under Mono CreateObject makes the class of the program whose ProgId fits.
-' Only the members that KeeperLite calls late-bound (Module_Main.12/.13, frmLine*, frmReports.5/
-' .6/.8/.9/.10, FrmReports.7, frmMain.3) are here, working on the in-memory workbooks of
+' Only the members that KeeperLite calls late-bound (Module_Main.ListExport/.DeviceTrees, frmLine,
+' frmReports, frmMain.UserTemplate) are here, working on the in-memory workbooks of
 ' Workbook.vb, which also describes the file format and where a shown document is written.
 ' Positions are 0-based (column, row), as the program uses them.
 Option Strict Off
