@@ -78,7 +78,7 @@ Public Class ConsumablesTests
         Dim d As String = AppDomain.CurrentDomain.BaseDirectory
         If File.Exists(Path.Combine(d, "database.xml")) Then Return Path.Combine(d, "database.xml")
         Do While d IsNot Nothing
-            Dim p As String = Path.Combine(d, "002_KeeperLite", "src", "database.xml")
+            Dim p As String = Path.Combine(d, "KeeperLite", "src", "database.xml")
             If File.Exists(p) Then Return p
             d = Path.GetDirectoryName(d.TrimEnd(Path.DirectorySeparatorChar))
         Loop

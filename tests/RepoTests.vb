@@ -38,7 +38,7 @@ Public Class RepoTests
     ' Новая база (файл SQLite за заменой OleDb) со всеми таблицами database.xml и данными теста; S_Con на неё.
     ' Папка исходников KeeperLite (database.xml, XLT) рядом с папкой тестов.
     Private Shared Function Src(<CallerFilePath> Optional ByVal f As String = "") As String
-        Return Path.Combine(Path.GetDirectoryName(f), "..", "002_KeeperLite", "src")
+        Return Path.Combine(Path.GetDirectoryName(f), "..", "KeeperLite", "src")
     End Function
 
     Private Shared Sub Db(ByVal sql As String)

@@ -44,7 +44,7 @@ Public Class TemplateTests
     End Function
 
     Private Shared Function Xlt(<Runtime.CompilerServices.CallerFilePath> Optional ByVal f As String = "") As String
-        Return Path.Combine(Path.GetDirectoryName(f), "..", "002_KeeperLite", "src", "XLT")
+        Return Path.Combine(Path.GetDirectoryName(f), "..", "KeeperLite", "src", "XLT")
     End Function
 
     ' Таблица или вид tbl по database.xml, как их строит frmTest (Db помощника RepoTests не строит ни ключей,
