@@ -234,6 +234,19 @@ Public Class RepoTests
         End Using
     End Sub
 
+    ' История обслуживания: работа, оконченная в последний день периода, входит; оконченная 16.03 в 00:00 - нет.
+    <Fact>
+    Public Sub HistoryService_WorksEndedByLastDayOfPeriod()
+        Db(Base & "insert into tblSprService (fldKodService, fldNameService) values ('V','Ремонт');" & _
+           "insert into tblSprSupplier (fldKodSupplier, fldName) values ('U','Сервис');" & _
+           "insert into tblHistoryService (fldKodHistory, fldKodPlace, fldKodPeople, fldKodDevice, fldKodService, fldKodSupplier, fldD1, fldD2) values " & _
+           "('w1','P1','xxx','xxx','V','U','2024-03-10 00:00:00','2024-03-15 17:30:00'), ('w2','P1','xxx','xxx','V','U','2024-03-10 00:00:00','2024-03-16 00:00:00');")
+        Using f As New repo_SeleHistoryService
+            Per(f, New Date(2024, 3, 1), New Date(2024, 3, 15))
+            Assert.Equal("w1", Col(Rows(f, "tblHistoryService"), "fldKodHistory"))
+        End Using
+    End Sub
+
     ' ---- Расходные материалы: поступление и расход, расход, затраты ----
 
     <Fact>

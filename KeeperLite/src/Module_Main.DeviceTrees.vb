@@ -256,7 +256,7 @@ Partial Module Module_Main
             Dim dataConnection As OleDbConnection = New OleDbConnection(S_Con)
 
             dataAdapterTypeDevice = New OleDbDataAdapter("SELECT distinctrow tblSprType.fldKodType, tblSprType.fldNameType, tblSprType.fldIcoType, tblSprType.fldCheck, tblSprType.fldCheck1 " & _
-                             " FROM tblSprType, tblDevice, tblHistoryService WHERE tblSprType.fldKodType=tblDevice.fldKodType and tblDevice.fldKodType=tblSprType.fldKodType AND tblHistoryService.fldKodDevice=tblDevice.fldKodDevice AND tblHistoryService.fldD1>=? AND tblHistoryService.fldD2<=? ORDER BY fldNameType ", dataConnection)
+                             " FROM tblSprType, tblDevice, tblHistoryService WHERE tblSprType.fldKodType=tblDevice.fldKodType and tblDevice.fldKodType=tblSprType.fldKodType AND tblHistoryService.fldKodDevice=tblDevice.fldKodDevice AND tblHistoryService.fldD1>=? AND tblHistoryService.fldD2<? ORDER BY fldNameType ", dataConnection)
             ' The parameters bind by position and must follow the order of the ? marks: fldD1
             ' first, then fldD2.
             dataAdapterTypeDevice.SelectCommand.Parameters.Add("fldD1", OleDbType.DBDate)
@@ -268,7 +268,7 @@ Partial Module Module_Main
 
             Dim dataAdapterModelDevice As OleDbDataAdapter
             dataAdapterModelDevice = New OleDbDataAdapter("SELECT distinctrow tblSprModel.fldKodType, tblSprModel.fldKodModel, tblSprModel.fldNameModel, tblSprModel.fldCheck, tblSprModel.fldCheck1" & _
-                    " FROM tblSprModel, tblDevice, tblHistoryService WHERE tblSprModel.fldKodModel=tblDevice.fldKodModel AND tblDevice.fldKodModel=tblSprModel.fldKodModel AND tblHistoryService.fldKodDevice=tblDevice.fldKodDevice AND tblHistoryService.fldD1>=? AND tblHistoryService.fldD2<=? ORDER BY fldNameModel ", dataConnection)
+                    " FROM tblSprModel, tblDevice, tblHistoryService WHERE tblSprModel.fldKodModel=tblDevice.fldKodModel AND tblDevice.fldKodModel=tblSprModel.fldKodModel AND tblHistoryService.fldKodDevice=tblDevice.fldKodDevice AND tblHistoryService.fldD1>=? AND tblHistoryService.fldD2<? ORDER BY fldNameModel ", dataConnection)
             dataAdapterModelDevice.SelectCommand.Parameters.Add("fldD1", OleDbType.DBDate)
             dataAdapterModelDevice.SelectCommand.Parameters.Add("fldD2", OleDbType.DBDate)
             dataAdapterModelDevice.SelectCommand.Parameters.Item("fldD1").Value = d1
