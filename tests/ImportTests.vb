@@ -261,6 +261,38 @@ Public Class ImportTests
         Assert.Equal(1L, CLng(Db("select count(*) from tblImportMag where fldKodMgEvent='00004' and fldDo<>0")))
     End Sub
 
+    ' Удаление отсутствующего в файле устройства убирает его плановое и проведённое обслуживание
+    ' (исполнители, работы) и не трогает обслуживание устройства на складе.
+    <Fact>
+    Public Sub GeneralImport_DeletesMissing_RemovesOnlyItsServiceRows()
+        MakeFormat()
+        Dim ms As New MemoryStream
+        Dim bmp As New Drawing.Bitmap(16, 16)
+        bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
+        Db("insert into tblSprType (fldKodType, fldNameType, fldIcoType) values ('TP', 'Принтер', ?)", ms.ToArray)
+        Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel) values ('MP', 'TP', 'LJ')")
+        For Each k As String In {"A", "C"}
+            Db("insert into tblDevice (fldKodDevice, fldKodDevice1, fldKodPlace, fldKodPeople, fldKodDepot, fldKodType, fldKodModel, fldKodState, fldSerNom, fldInvNom, fldRas, fldKompl, fldHistoryMove) values ('" & k & "', 'xxx', '" & If(k = "A", "P1", "xxx") & "', 'xxx', '" & If(k = "A", "xxx", "D1") & "', 'TP', 'MP', 'ST1', '" & k & "', '" & k & "', 0, 0, 0)")
+            Db("insert into tblPlanService (fldKodPlan, fldKodDevice) values ('PL" & k & "', '" & k & "')")
+            Db("insert into tblPlanServicePeople (fldKodPlanServicePeople, fldKodPlan) values ('PP" & k & "', 'PL" & k & "')")
+            Db("insert into tblHistoryService (fldKodHistory, fldKodDevice) values ('H" & k & "', '" & k & "')")
+            Db("insert into tblHistoryServicePeople (fldKodHistoryServicePeople, fldKodHistory) values ('HP" & k & "', 'H" & k & "')")
+            Db("insert into tblWorks (fldKodWorks, fldKodHistory) values ('W" & k & "', 'H" & k & "')")
+        Next
+        PDepotDeviceDelete = "D1"
+        RunGeneral(False, True)
+        Assert.Equal(0L, Devices("fldKodDevice='A'"))
+        Assert.Equal(1L, Devices("fldKodDevice='C'"))
+        For Each k As String In {"A", "C"}
+            Dim n As Long = If(k = "A", 0L, 1L)
+            Assert.Equal(n, CLng(Db("select count(*) from tblPlanService where fldKodPlan=?", "PL" & k)))
+            Assert.Equal(n, CLng(Db("select count(*) from tblPlanServicePeople where fldKodPlanServicePeople=?", "PP" & k)))
+            Assert.Equal(n, CLng(Db("select count(*) from tblHistoryService where fldKodHistory=?", "H" & k)))
+            Assert.Equal(n, CLng(Db("select count(*) from tblHistoryServicePeople where fldKodHistoryServicePeople=?", "HP" & k)))
+            Assert.Equal(n, CLng(Db("select count(*) from tblWorks where fldKodWorks=?", "W" & k)))
+        Next
+    End Sub
+
     ' Правило события (Настройка поиска событий) и поиск по нему в файлах .cfk (Поиск событий):
     ' правило раздела Monitor находит строку своего раздела и не берёт ту же строку другого раздела.
     <Fact>

@@ -73,14 +73,14 @@ Partial Public Class frmImportMag
                             tblCommand("delete from tblDeviceMolPeople where fldKodDevice='" & tt.KodDevice & "' ")
                             tblCommand("delete from tblDeviceServicePeople where fldKodDevice='" & tt.KodDevice & "' ")
                             If TypeOfVersion = "0" Then
-                                tblCommand("DELETE  tblPlanServicePeople.*  FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where  tblPlanService.fldKodDevice='" & tt.KodDevice & "' )")
+                                tblCommand("DELETE  tblPlanServicePeople.*  FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where tblPlanService.fldKodPlan=tblPlanServicePeople.fldKodPlan and  tblPlanService.fldKodDevice='" & tt.KodDevice & "' )")
                             End If
                             tblCommand("delete from tblPlanService where fldKodDevice='" & tt.KodDevice & "' ")
                             If TypeOfVersion = "0" Then
-                                tblCommand("delete tblHistoryServicePeople.* from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodDevice='" & tt.KodDevice & "' ) ")
+                                tblCommand("delete tblHistoryServicePeople.* from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodHistory=tblHistoryServicePeople.fldKodHistory and tblHistoryService.fldKodDevice='" & tt.KodDevice & "' ) ")
                             End If
                             If TypeOfVersion = "0" Then
-                                tblCommand("delete tblWorks.* from tblWorks where exists (select * from tblHistoryService where tblHistoryService.fldKodDevice='" & tt.KodDevice & "' ) ")
+                                tblCommand("delete tblWorks.* from tblWorks where exists (select * from tblHistoryService where tblHistoryService.fldKodHistory=tblWorks.fldKodHistory and tblHistoryService.fldKodDevice='" & tt.KodDevice & "' ) ")
                             End If
                             tblCommand("delete from tblHistoryService where fldKodDevice='" & tt.KodDevice & "' ")
                             tt.SetDele = True
