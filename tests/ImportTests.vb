@@ -453,4 +453,59 @@ Public Class ImportTests
         End Using
         Assert.Equal(1.5, CDbl(Db("select fldCapacity from tblSprModel where fldNameModel='HDD 1'")))
     End Sub
+
+    ' Правило со столбцом начала дальше конца строки пропускается само, а следующие за ним правила
+    ' раздела по-прежнему разбирают строку: "Name = HDD 1" короче столбца 40 правила SerialNumber.
+    <Fact>
+    Public Sub CfkImport_RuleColumnPastShortLine_OtherRulesStillRead()
+        Using f As New frmCfk
+            f.Show()
+            C(f, "t_Name").Text = "Диски" : C(f, "t_Rasd1").Text = "-" : C(f, "t_F").Text = "dsk"
+            Press(f, "Button1")
+            Group(f, "Диск", "DiskDrive")
+            Par(f, 0, "Type", "Диск")
+            C(f, "t_Column").Text = "40"
+            Par(f, 2, "SerialNumber", "")
+            ' Правила раздела читаются по коду (время заведения до секунды): SerialNumber раньше Name.
+            Threading.Thread.Sleep(1100)
+            C(f, "t_Column").Text = "0"
+            Par(f, 1, "Name", "")
+            f.Close()
+        End Using
+        File.WriteAllText(Path.Combine(Cfk_dir, "pc1.dsk"), Hdr("DiskDrive") & vbCrLf & vbCrLf & "Name = HDD 1" & vbCrLf & vbCrLf & Hdr("Changes") & vbCrLf)
+        Using f As New frmImport
+            f.Show()
+            SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
+            SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Диски'")))
+            SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.dsk"))
+            Call_(f, "decod")
+            Assert.Equal({"Диск ( HDD 1 )"}, Flat(CType(C(f, "trv"), TreeView).Nodes).Select(Function(n) n.Text))
+        End Using
+    End Sub
+
+    ' Правило с дополнительным признаком "Disk" и "Exact coincidence" не берёт строку без признака,
+    ' даже когда в ней на месте длины признака стоит пробел ("Name = HDD 1").
+    <Fact>
+    Public Sub CfkImport_RuleWithExactMarker_SkipsLineWithoutMarker()
+        Using f As New frmCfk
+            f.Show()
+            C(f, "t_Name").Text = "Диски" : C(f, "t_Rasd1").Text = "-" : C(f, "t_F").Text = "dsk"
+            Press(f, "Button1")
+            Group(f, "Диск", "DiskDrive")
+            Par(f, 0, "Type", "Диск")
+            Par(f, 2, "SerialNumber", "")
+            C(f, "txt_add").Text = "Disk" : C(f, "cT1").Checked = True
+            Par(f, 1, "Name", "")
+            f.Close()
+        End Using
+        File.WriteAllText(Path.Combine(Cfk_dir, "pc1.dsk"), Hdr("DiskDrive") & vbCrLf & vbCrLf & "Name = HDD 1" & vbCrLf & "SerialNumber = S-1" & vbCrLf & vbCrLf & Hdr("Changes") & vbCrLf)
+        Using f As New frmImport
+            f.Show()
+            SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
+            SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Диски'")))
+            SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.dsk"))
+            Call_(f, "decod")
+            Assert.Equal({"Диск ( ? )"}, Flat(CType(C(f, "trv"), TreeView).Nodes).Select(Function(n) n.Text))
+        End Using
+    End Sub
 End Class

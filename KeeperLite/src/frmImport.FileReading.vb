@@ -422,6 +422,7 @@ Partial Public Class frmImport
             Try
 
                 For Each dr In ds.Tables("tblImportPar").Rows
+                    Try
                     If Not dr.Item("fldPar") Is Nothing Then
                         If Trim(dr.Item("fldPar")) <> "" Then
 
@@ -445,7 +446,7 @@ Partial Public Class frmImport
                                     Catch errr As Exception
 
                                     End Try
-                                    If ss.Trim = "" Then
+                                    If ss.Trim = "" And m_cur_begin_add >= 0 Then
                                         m_cur_begin_add = 0
                                     Else
                                         m_cur_begin_add = -1
@@ -568,6 +569,8 @@ Partial Public Class frmImport
 
                         End If
                     End If
+                    Catch errRule As Exception
+                    End Try
 
                 Next
 
