@@ -254,6 +254,32 @@ Public Class PeopleTests
         Assert.Equal(0, CInt(Db("select count(*) from tblDevice")))
     End Sub
 
+    ' Rule: a deleted device takes its service and plan rows' people and works rows with it; those
+    ' of another device stay.
+    <Fact>
+    Public Sub Devices_Delete_KeepsServiceRowsOfOtherDevice()
+        Dim p As MTr = NewPerson()
+        Dim gone As String = NewDevice(p)
+        Dim kept As String = NewDevice(p)
+        For Each d As String In {gone, kept}
+            Db("insert into tblHistoryService (fldKodHistory, fldKodDevice) values (?, ?)", "H" & d, d)
+            Db("insert into tblHistoryServicePeople (fldKodHistoryServicePeople, fldKodHistory) values (?, ?)", "HP" & d, "H" & d)
+            Db("insert into tblWorks (fldKodWorks, fldKodHistory) values (?, ?)", "W" & d, "H" & d)
+            Db("insert into tblPlanService (fldKodPlan, fldKodDevice) values (?, ?)", "P" & d, d)
+            Db("insert into tblPlanServicePeople (fldKodPlanServicePeople, fldKodPlan) values (?, ?)", "PP" & d, "P" & d)
+        Next
+        Click("Button60_Click")
+        DevTree.Nodes.Cast(Of MDev).First(Function(n) n.KodDevice = gone).Checked = True
+        Click("Button56_Click")
+        Assert.Equal(kept, DevTree.Nodes.Cast(Of MDev).Single.KodDevice)
+        Assert.Equal(1, CInt(Db("select count(*) from tblHistoryServicePeople")))
+        Assert.Equal("HP" & kept, Db("select fldKodHistoryServicePeople from tblHistoryServicePeople"))
+        Assert.Equal(1, CInt(Db("select count(*) from tblWorks")))
+        Assert.Equal("W" & kept, Db("select fldKodWorks from tblWorks"))
+        Assert.Equal(1, CInt(Db("select count(*) from tblPlanServicePeople")))
+        Assert.Equal("PP" & kept, Db("select fldKodPlanServicePeople from tblPlanServicePeople"))
+    End Sub
+
     ' Job and rule: a device moved to a warehouse (moving mark through frmShowPlacing) leaves a
     ' line in tblHistoryMove.
     <Fact>

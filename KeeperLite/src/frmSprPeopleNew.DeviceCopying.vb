@@ -60,10 +60,10 @@ Partial Public Class frmSprPeopleNew
                             ' This exists test reads tblHistoryService, so it has to run before
                             ' those rows are deleted below; otherwise it finds nothing and the
                             ' people rows stay.
-                            sc.CommandText = "delete tblHistoryServicePeople.* from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodDevice='" & kod & "' ) "
+                            sc.CommandText = "delete tblHistoryServicePeople.* from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodHistory=tblHistoryServicePeople.fldKodHistory and tblHistoryService.fldKodDevice='" & kod & "' ) "
                             If sc.Connection.State = ConnectionState.Closed Then sc.Connection.Open()
                             sc.ExecuteNonQuery()
-                            sc.CommandText = "delete tblWorks.* from tblWorks where exists (select * from tblHistoryService where tblHistoryService.fldKodDevice='" & kod & "' ) "
+                            sc.CommandText = "delete tblWorks.* from tblWorks where exists (select * from tblHistoryService where tblHistoryService.fldKodHistory=tblWorks.fldKodHistory and tblHistoryService.fldKodDevice='" & kod & "' ) "
                             If sc.Connection.State = ConnectionState.Closed Then sc.Connection.Open()
                             sc.ExecuteNonQuery()
                         End If
@@ -74,7 +74,7 @@ Partial Public Class frmSprPeopleNew
                         If TypeOfVersion = "0" Then
                             ' Runs before tblPlanService is deleted, for the same reason: the
                             ' exists test needs the plan rows still present.
-                            sc.CommandText = "DELETE  tblPlanServicePeople.*  FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where  tblPlanService.fldKodDevice='" & kod & "' )"
+                            sc.CommandText = "DELETE  tblPlanServicePeople.*  FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where tblPlanService.fldKodPlan=tblPlanServicePeople.fldKodPlan and  tblPlanService.fldKodDevice='" & kod & "' )"
                             If sc.Connection.State = ConnectionState.Closed Then sc.Connection.Open()
                             sc.ExecuteNonQuery()
                         End If
