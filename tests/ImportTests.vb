@@ -198,6 +198,47 @@ Public Class ImportTests
         AssertImported()
     End Sub
 
+    ' Окно сравнения устройств: "Удалить устройства" (A отмечено в дереве места) и "Удалить
+    ' отсутствующие в импорте" (B) удаляют люди плана и истории обслуживания и работы этих
+    ' устройств, а строки устройства C другого места остаются.
+    <Fact>
+    Public Sub CompareDevice_DeletesServiceRowsOfDeletedDevicesOnly()
+        Dim ms As New MemoryStream
+        Dim bmp As New Drawing.Bitmap(16, 16)
+        bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
+        Db("insert into tblSprType (fldKodType, fldNameType, fldIcoType) values ('TP', 'Принтер', ?)", ms.ToArray)
+        Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel) values ('MP', 'TP', 'LJ')")
+        For Each k As String In {"A", "B", "C"}
+            Db("insert into tblDevice (fldKodDevice, fldKodDevice1, fldKodPlace, fldKodPeople, fldKodDepot, fldKodType, fldKodModel, fldKodState, fldSerNom, fldInvNom, fldRas, fldKompl, fldHistoryMove) values (?, 'xxx', ?, 'xxx', ?, 'TP', 'MP', 'ST1', ?, ?, 0, 0, 0)", k, If(k = "C", "xxx", "P1"), If(k = "C", "D1", "xxx"), k, k)
+            Db("insert into tblPlanService (fldKodPlan, fldKodDevice) values (?, ?)", "P" & k, k)
+            Db("insert into tblPlanServicePeople (fldKodPlanServicePeople, fldKodPlan) values (?, ?)", "PP" & k, "P" & k)
+            Db("insert into tblHistoryService (fldKodHistory, fldKodDevice) values (?, ?)", "H" & k, k)
+            Db("insert into tblHistoryServicePeople (fldKodHistoryServicePeople, fldKodHistory) values (?, ?)", "HP" & k, "H" & k)
+            Db("insert into tblWorks (fldKodWorks, fldKodHistory) values (?, ?)", "W" & k, "H" & k)
+        Next
+        Using f As frmImport = ImportWindow()
+            Actor = Sub(w)
+                        If TypeOf w Is frmShowPlace Then PickP1(w) : Return
+                        ' Вопросы "удалить?" отвечает второй таймер: первый занят этим вызовом.
+                        Dim t2 As New Timer With {.Interval = 30}
+                        AddHandler t2.Tick, AddressOf Tm_Tick
+                        t2.Start()
+                        CType(C(w, "trv"), TreeView).Nodes.Cast(Of TreeNode).Single(Function(n) CStr(n.Tag) = "A").Checked = True
+                        Call_(w, "MenuItem1_Click", w, EventArgs.Empty)
+                        Call_(w, "MenuItem4_Click", w, EventArgs.Empty)
+                        t2.Dispose()
+                    End Sub
+            CType(C(f, "MenuItem12"), ToolStripMenuItem).PerformClick()
+        End Using
+        Assert.Equal(1L, Devices("fldKodDevice in ('A', 'B', 'C')"))
+        Assert.Equal("PPC", Db("select fldKodPlanServicePeople from tblPlanServicePeople"))
+        Assert.Equal(1L, CLng(Db("select count(*) from tblPlanServicePeople")))
+        Assert.Equal("HPC", Db("select fldKodHistoryServicePeople from tblHistoryServicePeople"))
+        Assert.Equal(1L, CLng(Db("select count(*) from tblHistoryServicePeople")))
+        Assert.Equal(0L, CLng(Db("select count(*) from tblWorks where fldKodWorks='WB'")))
+        Assert.Equal(1L, CLng(Db("select count(*) from tblWorks where fldKodWorks='WC'")))
+    End Sub
+
     Private Shared Function Flat(ByVal nodes As TreeNodeCollection) As IEnumerable(Of TreeNode)
         Return nodes.Cast(Of TreeNode).SelectMany(Function(n) {n}.Concat(Flat(n.Nodes)))
     End Function

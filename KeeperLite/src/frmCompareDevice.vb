@@ -589,10 +589,10 @@ Public Class frmCompareDevice
                         n = sc.ExecuteNonQuery()
 
                         If TypeOfVersion = "0" Then
-                            sc.CommandText = "DELETE  tblPlanServicePeople.*  FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where  tblPlanService.fldKodDevice='" + t.KodDevice + "' )"
+                            sc.CommandText = "DELETE  tblPlanServicePeople.*  FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where tblPlanService.fldKodPlan=tblPlanServicePeople.fldKodPlan and  tblPlanService.fldKodDevice='" + t.KodDevice + "' )"
                         End If
                         If TypeOfVersion = "1" Then
-                            sc.CommandText = "DELETE FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where  tblPlanService.fldKodDevice='" + t.KodDevice + "' )"
+                            sc.CommandText = "DELETE FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where tblPlanService.fldKodPlan=tblPlanServicePeople.fldKodPlan and  tblPlanService.fldKodDevice='" + t.KodDevice + "' )"
                         End If
 
                         If sc.Connection.State = ConnectionState.Closed Then sc.Connection.Open()
@@ -603,10 +603,10 @@ Public Class frmCompareDevice
                         n = sc.ExecuteNonQuery()
 
                         If TypeOfVersion = "0" Then
-                            sc.CommandText = "delete tblHistoryServicePeople.* from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodDevice='" + t.KodDevice + "' ) "
+                            sc.CommandText = "delete tblHistoryServicePeople.* from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodHistory=tblHistoryServicePeople.fldKodHistory and tblHistoryService.fldKodDevice='" + t.KodDevice + "' ) "
                         End If
                         If TypeOfVersion = "1" Then
-                            sc.CommandText = "delete from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodDevice='" + t.KodDevice + "' ) "
+                            sc.CommandText = "delete from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodHistory=tblHistoryServicePeople.fldKodHistory and tblHistoryService.fldKodDevice='" + t.KodDevice + "' ) "
                         End If
                         If sc.Connection.State = ConnectionState.Closed Then sc.Connection.Open()
                         n = sc.ExecuteNonQuery()
@@ -1125,14 +1125,14 @@ Public Class frmCompareDevice
                             tblCommand("delete from tblDeviceMolPeople where fldKodDevice='" + t.KodDevice + "' ")
                             tblCommand("delete from tblDeviceServicePeople where fldKodDevice='" + t.KodDevice + "' ")
                             If TypeOfVersion = "0" Then
-                                tblCommand("DELETE  tblPlanServicePeople.*  FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where  tblPlanService.fldKodDevice='" + t.KodDevice + "' )")
+                                tblCommand("DELETE  tblPlanServicePeople.*  FROM  tblPlanServicePeople WHERE exists (select * from  tblPlanService where tblPlanService.fldKodPlan=tblPlanServicePeople.fldKodPlan and  tblPlanService.fldKodDevice='" + t.KodDevice + "' )")
                             End If
                             tblCommand("delete from tblPlanService where fldKodDevice='" + t.KodDevice + "' ")
                             If TypeOfVersion = "0" Then
-                                tblCommand("delete tblHistoryServicePeople.* from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodDevice='" + t.KodDevice + "' ) ")
+                                tblCommand("delete tblHistoryServicePeople.* from tblHistoryServicePeople where exists (select * from tblHistoryService where tblHistoryService.fldKodHistory=tblHistoryServicePeople.fldKodHistory and tblHistoryService.fldKodDevice='" + t.KodDevice + "' ) ")
                             End If
                             If TypeOfVersion = "0" Then
-                                tblCommand("delete tblWorks.* from tblWorks where exists (select * from tblHistoryService where tblHistoryService.fldKodDevice='" + t.KodDevice + "' ) ")
+                                tblCommand("delete tblWorks.* from tblWorks where exists (select * from tblHistoryService where tblHistoryService.fldKodHistory=tblWorks.fldKodHistory and tblHistoryService.fldKodDevice='" + t.KodDevice + "' ) ")
                             End If
                             tblCommand("delete from tblHistoryService where fldKodDevice='" + t.KodDevice + "' ")
 
