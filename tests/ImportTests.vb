@@ -151,14 +151,52 @@ Public Class ImportTests
     ' (диалог выбора файла не ведётся): разбор файла в дерево устройств.
     Private Function ImportWindow() As frmImport
         MakeFormat()
+        Return Parse("Снимок", "pc1.cfk")
+    End Function
+
+    ' Окно "Импорт данных" с разобранным по формату fmt файлом file из Cfk_dir.
+    Private Function Parse(ByVal fmt As String, ByVal file As String) As frmImport
         Dim f As New frmImport
         f.Show()
         SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
-        SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Снимок'")))
-        SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.cfk"))
+        SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName=?", fmt)))
+        SetF(f, "s_fN", Path.Combine(Cfk_dir, file))
         Call_(f, "decod")
         Return f
     End Function
+
+    ' Формат "Диски" (*.dsk): группа Диск раздела DiskDrive с правилом типа, затем правила pars.
+    Private Sub DiskFormat(ByVal pars As Action(Of Form))
+        Using f As New frmCfk
+            f.Show()
+            C(f, "t_Name").Text = "Диски" : C(f, "t_Rasd1").Text = "-" : C(f, "t_F").Text = "dsk"
+            Press(f, "Button1")
+            Group(f, "Диск", "DiskDrive")
+            Par(f, 0, "Type", "Диск")
+            pars(f)
+            f.Close()
+        End Using
+    End Sub
+
+    ' Тип "Принтер" (TP) с моделью LJ (MP).
+    Private Sub AddPrinterType()
+        Dim ms As New MemoryStream
+        Dim bmp As New Drawing.Bitmap(16, 16)
+        bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
+        Db("insert into tblSprType (fldKodType, fldNameType, fldIcoType) values ('TP', 'Принтер', ?)", ms.ToArray)
+        Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel) values ('MP', 'TP', 'LJ')")
+    End Sub
+
+    ' Принтер k на месте place или на складе depot с планом обслуживания (P, исполнитель PP) и
+    ' проведённым обслуживанием (H, исполнитель HP, работа W).
+    Private Sub AddServicedPrinter(ByVal k As String, ByVal place As String, ByVal depot As String)
+        Db("insert into tblDevice (fldKodDevice, fldKodDevice1, fldKodPlace, fldKodPeople, fldKodDepot, fldKodType, fldKodModel, fldKodState, fldSerNom, fldInvNom, fldRas, fldKompl, fldHistoryMove) values (?, 'xxx', ?, 'xxx', ?, 'TP', 'MP', 'ST1', ?, ?, 0, 0, 0)", k, place, depot, k, k)
+        Db("insert into tblPlanService (fldKodPlan, fldKodDevice) values (?, ?)", "P" & k, k)
+        Db("insert into tblPlanServicePeople (fldKodPlanServicePeople, fldKodPlan) values (?, ?)", "PP" & k, "P" & k)
+        Db("insert into tblHistoryService (fldKodHistory, fldKodDevice) values (?, ?)", "H" & k, k)
+        Db("insert into tblHistoryServicePeople (fldKodHistoryServicePeople, fldKodHistory) values (?, ?)", "HP" & k, "H" & k)
+        Db("insert into tblWorks (fldKodWorks, fldKodHistory) values (?, ?)", "W" & k, "H" & k)
+    End Sub
 
     ' Выбор рабочего места P1 в окне рабочих мест.
     Private Sub PickP1(ByVal w As Form)
@@ -203,19 +241,10 @@ Public Class ImportTests
     ' устройств, а строки устройства C другого места остаются.
     <Fact>
     Public Sub CompareDevice_DeletesServiceRowsOfDeletedDevicesOnly()
-        Dim ms As New MemoryStream
-        Dim bmp As New Drawing.Bitmap(16, 16)
-        bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
-        Db("insert into tblSprType (fldKodType, fldNameType, fldIcoType) values ('TP', 'Принтер', ?)", ms.ToArray)
-        Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel) values ('MP', 'TP', 'LJ')")
-        For Each k As String In {"A", "B", "C"}
-            Db("insert into tblDevice (fldKodDevice, fldKodDevice1, fldKodPlace, fldKodPeople, fldKodDepot, fldKodType, fldKodModel, fldKodState, fldSerNom, fldInvNom, fldRas, fldKompl, fldHistoryMove) values (?, 'xxx', ?, 'xxx', ?, 'TP', 'MP', 'ST1', ?, ?, 0, 0, 0)", k, If(k = "C", "xxx", "P1"), If(k = "C", "D1", "xxx"), k, k)
-            Db("insert into tblPlanService (fldKodPlan, fldKodDevice) values (?, ?)", "P" & k, k)
-            Db("insert into tblPlanServicePeople (fldKodPlanServicePeople, fldKodPlan) values (?, ?)", "PP" & k, "P" & k)
-            Db("insert into tblHistoryService (fldKodHistory, fldKodDevice) values (?, ?)", "H" & k, k)
-            Db("insert into tblHistoryServicePeople (fldKodHistoryServicePeople, fldKodHistory) values (?, ?)", "HP" & k, "H" & k)
-            Db("insert into tblWorks (fldKodWorks, fldKodHistory) values (?, ?)", "W" & k, "H" & k)
-        Next
+        AddPrinterType()
+        AddServicedPrinter("A", "P1", "xxx")
+        AddServicedPrinter("B", "P1", "xxx")
+        AddServicedPrinter("C", "xxx", "D1")
         Using f As frmImport = ImportWindow()
             Actor = Sub(w)
                         If TypeOf w Is frmShowPlace Then PickP1(w) : Return
@@ -284,11 +313,7 @@ Public Class ImportTests
     <Fact>
     Public Sub GeneralImport_MarkOnly_DeletesMissing_MovesOneWithOutlay()
         MakeFormat()
-        Dim ms As New MemoryStream
-        Dim bmp As New Drawing.Bitmap(16, 16)
-        bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
-        Db("insert into tblSprType (fldKodType, fldNameType, fldIcoType) values ('TP', 'Принтер', ?)", ms.ToArray)
-        Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel) values ('MP', 'TP', 'LJ')")
+        AddPrinterType()
         For Each k As String In {"A", "B"}
             Db("insert into tblDevice (fldKodDevice, fldKodDevice1, fldKodPlace, fldKodPeople, fldKodDepot, fldKodType, fldKodModel, fldKodState, fldSerNom, fldInvNom, fldRas, fldKompl, fldHistoryMove) values ('" & k & "', 'xxx', 'P1', 'xxx', 'xxx', 'TP', 'MP', 'ST1', '" & k & "', '" & k & "', 0, 0, 0)")
         Next
@@ -307,26 +332,16 @@ Public Class ImportTests
     <Fact>
     Public Sub GeneralImport_DeletesMissing_RemovesOnlyItsServiceRows()
         MakeFormat()
-        Dim ms As New MemoryStream
-        Dim bmp As New Drawing.Bitmap(16, 16)
-        bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
-        Db("insert into tblSprType (fldKodType, fldNameType, fldIcoType) values ('TP', 'Принтер', ?)", ms.ToArray)
-        Db("insert into tblSprModel (fldKodModel, fldKodType, fldNameModel) values ('MP', 'TP', 'LJ')")
-        For Each k As String In {"A", "C"}
-            Db("insert into tblDevice (fldKodDevice, fldKodDevice1, fldKodPlace, fldKodPeople, fldKodDepot, fldKodType, fldKodModel, fldKodState, fldSerNom, fldInvNom, fldRas, fldKompl, fldHistoryMove) values ('" & k & "', 'xxx', '" & If(k = "A", "P1", "xxx") & "', 'xxx', '" & If(k = "A", "xxx", "D1") & "', 'TP', 'MP', 'ST1', '" & k & "', '" & k & "', 0, 0, 0)")
-            Db("insert into tblPlanService (fldKodPlan, fldKodDevice) values ('PL" & k & "', '" & k & "')")
-            Db("insert into tblPlanServicePeople (fldKodPlanServicePeople, fldKodPlan) values ('PP" & k & "', 'PL" & k & "')")
-            Db("insert into tblHistoryService (fldKodHistory, fldKodDevice) values ('H" & k & "', '" & k & "')")
-            Db("insert into tblHistoryServicePeople (fldKodHistoryServicePeople, fldKodHistory) values ('HP" & k & "', 'H" & k & "')")
-            Db("insert into tblWorks (fldKodWorks, fldKodHistory) values ('W" & k & "', 'H" & k & "')")
-        Next
+        AddPrinterType()
+        AddServicedPrinter("A", "P1", "xxx")
+        AddServicedPrinter("C", "xxx", "D1")
         PDepotDeviceDelete = "D1"
         RunGeneral(False, True)
         Assert.Equal(0L, Devices("fldKodDevice='A'"))
         Assert.Equal(1L, Devices("fldKodDevice='C'"))
         For Each k As String In {"A", "C"}
             Dim n As Long = If(k = "A", 0L, 1L)
-            Assert.Equal(n, CLng(Db("select count(*) from tblPlanService where fldKodPlan=?", "PL" & k)))
+            Assert.Equal(n, CLng(Db("select count(*) from tblPlanService where fldKodPlan=?", "P" & k)))
             Assert.Equal(n, CLng(Db("select count(*) from tblPlanServicePeople where fldKodPlanServicePeople=?", "PP" & k)))
             Assert.Equal(n, CLng(Db("select count(*) from tblHistoryService where fldKodHistory=?", "H" & k)))
             Assert.Equal(n, CLng(Db("select count(*) from tblHistoryServicePeople where fldKodHistoryServicePeople=?", "HP" & k)))
@@ -442,12 +457,7 @@ Public Class ImportTests
             Db("insert into tblSprProgramms (fldKodProgramm, fldNameProg, fldKodCorp, fldCorp, fldKey, fldNote, fldOperator, fldKodTypeProgram) values (?, ?, 'C1', '', '', '', 'test', 'xxx')", k, k)
             Db("insert into tblProgramms (fldKodProg, fldKodProgramm, fldKodPlace, fldKodPeople, fldDateSetup, fldNote, fldOperator) values (?, ?, 'P1', 'xxx', ?, '', 'test')", k, k, Today)
         Next
-        Using f As New frmImport
-            f.Show()
-            SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
-            SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Снимок'")))
-            SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.cfk"))
-            Call_(f, "decod")
+        Using f As frmImport = Parse("Снимок", "pc1.cfk")
             Dim shown As String = ""
             Actor = Sub(w)
                         If TypeOf w Is frmShowPlace Then PickP1(w) : Return
@@ -472,23 +482,12 @@ Public Class ImportTests
     ' Ёмкость с десятичной точкой ("Size = 1.5") импорт .cfk записывает в модель как 1.5, а не 15.
     <Fact>
     Public Sub CfkImport_CapacityWithDecimalPoint_StoredAsIs()
-        Using f As New frmCfk
-            f.Show()
-            C(f, "t_Name").Text = "Диски" : C(f, "t_Rasd1").Text = "-" : C(f, "t_F").Text = "dsk"
-            Press(f, "Button1")
-            Group(f, "Диск", "DiskDrive")
-            Par(f, 0, "Type", "Диск")
-            Par(f, 1, "Name", "")
-            Par(f, 10, "Size", "")
-            f.Close()
-        End Using
+        DiskFormat(Sub(f)
+                       Par(f, 1, "Name", "")
+                       Par(f, 10, "Size", "")
+                   End Sub)
         File.WriteAllText(Path.Combine(Cfk_dir, "pc1.dsk"), Hdr("DiskDrive") & vbCrLf & vbCrLf & "Name = HDD 1" & vbCrLf & "Size = 1.5" & vbCrLf & vbCrLf & Hdr("Changes") & vbCrLf)
-        Using f As New frmImport
-            f.Show()
-            SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
-            SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Диски'")))
-            SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.dsk"))
-            Call_(f, "decod")
+        Using f As frmImport = Parse("Диски", "pc1.dsk")
             Actor = AddressOf PickP1
             CType(C(f, "MenuItem3"), ToolStripMenuItem).PerformClick()
         End Using
@@ -499,27 +498,16 @@ Public Class ImportTests
     ' раздела по-прежнему разбирают строку: "Name = HDD 1" короче столбца 40 правила SerialNumber.
     <Fact>
     Public Sub CfkImport_RuleColumnPastShortLine_OtherRulesStillRead()
-        Using f As New frmCfk
-            f.Show()
-            C(f, "t_Name").Text = "Диски" : C(f, "t_Rasd1").Text = "-" : C(f, "t_F").Text = "dsk"
-            Press(f, "Button1")
-            Group(f, "Диск", "DiskDrive")
-            Par(f, 0, "Type", "Диск")
-            C(f, "t_Column").Text = "40"
-            Par(f, 2, "SerialNumber", "")
-            ' Правила раздела читаются по коду (время заведения до секунды): SerialNumber раньше Name.
-            Threading.Thread.Sleep(1100)
-            C(f, "t_Column").Text = "0"
-            Par(f, 1, "Name", "")
-            f.Close()
-        End Using
+        DiskFormat(Sub(f)
+                       C(f, "t_Column").Text = "40"
+                       Par(f, 2, "SerialNumber", "")
+                       ' Правила раздела читаются по коду (время заведения до секунды): SerialNumber раньше Name.
+                       Threading.Thread.Sleep(1100)
+                       C(f, "t_Column").Text = "0"
+                       Par(f, 1, "Name", "")
+                   End Sub)
         File.WriteAllText(Path.Combine(Cfk_dir, "pc1.dsk"), Hdr("DiskDrive") & vbCrLf & vbCrLf & "Name = HDD 1" & vbCrLf & vbCrLf & Hdr("Changes") & vbCrLf)
-        Using f As New frmImport
-            f.Show()
-            SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
-            SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Диски'")))
-            SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.dsk"))
-            Call_(f, "decod")
+        Using f As frmImport = Parse("Диски", "pc1.dsk")
             Assert.Equal({"Диск ( HDD 1 )"}, Flat(CType(C(f, "trv"), TreeView).Nodes).Select(Function(n) n.Text))
         End Using
     End Sub
@@ -528,24 +516,13 @@ Public Class ImportTests
     ' даже когда в ней на месте длины признака стоит пробел ("Name = HDD 1").
     <Fact>
     Public Sub CfkImport_RuleWithExactMarker_SkipsLineWithoutMarker()
-        Using f As New frmCfk
-            f.Show()
-            C(f, "t_Name").Text = "Диски" : C(f, "t_Rasd1").Text = "-" : C(f, "t_F").Text = "dsk"
-            Press(f, "Button1")
-            Group(f, "Диск", "DiskDrive")
-            Par(f, 0, "Type", "Диск")
-            Par(f, 2, "SerialNumber", "")
-            C(f, "txt_add").Text = "Disk" : C(f, "cT1").Checked = True
-            Par(f, 1, "Name", "")
-            f.Close()
-        End Using
+        DiskFormat(Sub(f)
+                       Par(f, 2, "SerialNumber", "")
+                       C(f, "txt_add").Text = "Disk" : C(f, "cT1").Checked = True
+                       Par(f, 1, "Name", "")
+                   End Sub)
         File.WriteAllText(Path.Combine(Cfk_dir, "pc1.dsk"), Hdr("DiskDrive") & vbCrLf & vbCrLf & "Name = HDD 1" & vbCrLf & "SerialNumber = S-1" & vbCrLf & vbCrLf & Hdr("Changes") & vbCrLf)
-        Using f As New frmImport
-            f.Show()
-            SetF(f, "Rasd1", "-") : SetF(f, "cur_Coding", sccc1)
-            SetF(f, "strKodCfk", CStr(Db("select fldKodCfk from tblCfk where fldName='Диски'")))
-            SetF(f, "s_fN", Path.Combine(Cfk_dir, "pc1.dsk"))
-            Call_(f, "decod")
+        Using f As frmImport = Parse("Диски", "pc1.dsk")
             Assert.Equal({"Диск ( ? )"}, Flat(CType(C(f, "trv"), TreeView).Nodes).Select(Function(n) n.Text))
         End Using
     End Sub
